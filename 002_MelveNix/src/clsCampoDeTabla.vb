@@ -1,0 +1,3 @@
+Public Class clsCampoDeTabla
+
+End Class

@@ -1,0 +1,212 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class sxfr2TR_Temperatura
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(sxfr2TR_Temperatura))
+        Dim Series1 As DevExpress.XtraCharts.Series = New DevExpress.XtraCharts.Series()
+        Dim PointOptions1 As DevExpress.XtraCharts.PointOptions = New DevExpress.XtraCharts.PointOptions()
+        Dim SwiftPlotSeriesView1 As DevExpress.XtraCharts.SwiftPlotSeriesView = New DevExpress.XtraCharts.SwiftPlotSeriesView()
+        Dim Series2 As DevExpress.XtraCharts.Series = New DevExpress.XtraCharts.Series()
+        Dim PointOptions2 As DevExpress.XtraCharts.PointOptions = New DevExpress.XtraCharts.PointOptions()
+        Dim SwiftPlotSeriesView2 As DevExpress.XtraCharts.SwiftPlotSeriesView = New DevExpress.XtraCharts.SwiftPlotSeriesView()
+        Dim SwiftPlotSeriesView3 As DevExpress.XtraCharts.SwiftPlotSeriesView = New DevExpress.XtraCharts.SwiftPlotSeriesView()
+        Dim SwiftPlotDiagram1 As DevExpress.XtraCharts.SwiftPlotDiagram = New DevExpress.XtraCharts.SwiftPlotDiagram()
+        Dim ChartTitle1 As DevExpress.XtraCharts.ChartTitle = New DevExpress.XtraCharts.ChartTitle()
+        Me.ChartControl = New DevExpress.XtraCharts.ChartControl()
+        Me.ToolTipController1 = New DevExpress.Utils.ToolTipController(Me.components)
+        Me.btnAyuda = New CustomButtons.FadeButton()
+        Me.fbMDI = New CustomButtons.FadeButton()
+        Me.lblAyuda_Text = New DevExpress.XtraEditors.LabelControl()
+        Me.lblAyuda_Caption = New DevExpress.XtraEditors.LabelControl()
+        Me.lblTitulo1 = New DevExpress.XtraEditors.LabelControl()
+        Me.tmr1Minuto = New System.Windows.Forms.Timer(Me.components)
+        CType(Me.ChartControl, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(SwiftPlotDiagram1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Series1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(SwiftPlotSeriesView1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Series2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(SwiftPlotSeriesView2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(SwiftPlotSeriesView3, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'ChartControl
+        '
+        resources.ApplyResources(Me.ChartControl, "ChartControl")
+        Me.ChartControl.AppearanceNameSerializable = "In A Fog"
+        Me.ChartControl.BackColor = System.Drawing.Color.Transparent
+        Me.ChartControl.BorderOptions.Visible = False
+        Me.ChartControl.CrosshairEnabled = DevExpress.Utils.DefaultBoolean.[True]
+        Me.ChartControl.CrosshairOptions.ShowArgumentLine = True
+        Me.ChartControl.CrosshairOptions.ShowValueLine = True
+        SwiftPlotDiagram1.AxisX.DateTimeGridAlignment = DevExpress.XtraCharts.DateTimeMeasurementUnit.Minute
+        SwiftPlotDiagram1.AxisX.DateTimeMeasureUnit = DevExpress.XtraCharts.DateTimeMeasurementUnit.Second
+        SwiftPlotDiagram1.AxisX.DateTimeOptions.Format = DevExpress.XtraCharts.DateTimeFormat.Custom
+        SwiftPlotDiagram1.AxisX.DateTimeOptions.FormatString = resources.GetString("resource.FormatString")
+        SwiftPlotDiagram1.AxisX.GridLines.Color = System.Drawing.Color.Gray
+        SwiftPlotDiagram1.AxisX.GridLines.Visible = True
+        SwiftPlotDiagram1.AxisX.Label.Angle = CType(resources.GetObject("resource.Angle"), Integer)
+        SwiftPlotDiagram1.AxisX.Label.EnableAntialiasing = DevExpress.Utils.DefaultBoolean.[True]
+        SwiftPlotDiagram1.AxisX.Label.Font = CType(resources.GetObject("resource.Font"), System.Drawing.Font)
+        SwiftPlotDiagram1.AxisX.Label.TextColor = System.Drawing.Color.Goldenrod
+        SwiftPlotDiagram1.AxisX.Range.ScrollingRange.SideMarginsEnabled = True
+        SwiftPlotDiagram1.AxisX.Range.SideMarginsEnabled = False
+        SwiftPlotDiagram1.AxisX.VisibleInPanesSerializable = "-1"
+        SwiftPlotDiagram1.AxisY.GridLines.Color = System.Drawing.Color.Gray
+        SwiftPlotDiagram1.AxisY.GridLines.MinorColor = System.Drawing.Color.Silver
+        SwiftPlotDiagram1.AxisY.GridLines.MinorVisible = True
+        SwiftPlotDiagram1.AxisY.Label.EnableAntialiasing = DevExpress.Utils.DefaultBoolean.[True]
+        SwiftPlotDiagram1.AxisY.Label.EndText = resources.GetString("resource.EndText")
+        SwiftPlotDiagram1.AxisY.Label.Font = CType(resources.GetObject("resource.Font1"), System.Drawing.Font)
+        SwiftPlotDiagram1.AxisY.Label.TextColor = System.Drawing.Color.Goldenrod
+        SwiftPlotDiagram1.AxisY.NumericOptions.Format = DevExpress.XtraCharts.NumericFormat.Number
+        SwiftPlotDiagram1.AxisY.NumericOptions.Precision = 1
+        SwiftPlotDiagram1.AxisY.Range.Auto = False
+        SwiftPlotDiagram1.AxisY.Range.MaxValueSerializable = "1"
+        SwiftPlotDiagram1.AxisY.Range.MinValueSerializable = "0"
+        SwiftPlotDiagram1.AxisY.Range.ScrollingRange.SideMarginsEnabled = True
+        SwiftPlotDiagram1.AxisY.Range.SideMarginsEnabled = True
+        SwiftPlotDiagram1.AxisY.VisibleInPanesSerializable = "-1"
+        SwiftPlotDiagram1.DefaultPane.BackColor = System.Drawing.Color.Silver
+        Me.ChartControl.Diagram = SwiftPlotDiagram1
+        Me.ChartControl.FillStyle.FillMode = DevExpress.XtraCharts.FillMode.Empty
+        Me.ChartControl.Legend.Antialiasing = True
+        Me.ChartControl.Legend.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.ChartControl.Legend.Border.Color = System.Drawing.Color.SteelBlue
+        Me.ChartControl.Legend.VerticalIndent = 1
+        Me.ChartControl.Name = "ChartControl"
+        Me.ChartControl.PaletteName = "Grayscale"
+        Me.ChartControl.RuntimeSeriesSelectionMode = DevExpress.XtraCharts.SeriesSelectionMode.Point
+        Series1.ArgumentScaleType = DevExpress.XtraCharts.ScaleType.DateTime
+        PointOptions1.ArgumentDateTimeOptions.Format = DevExpress.XtraCharts.DateTimeFormat.Custom
+        PointOptions1.ArgumentDateTimeOptions.FormatString = resources.GetString("resource.FormatString1")
+        PointOptions1.ValueNumericOptions.Format = DevExpress.XtraCharts.NumericFormat.Number
+        PointOptions1.ValueNumericOptions.Precision = 3
+        Series1.LegendPointOptions = PointOptions1
+        resources.ApplyResources(Series1, "Series1")
+        Series1.SynchronizePointOptions = False
+        Series1.Tag = "T1"
+        SwiftPlotSeriesView1.Antialiasing = True
+        SwiftPlotSeriesView1.Color = System.Drawing.Color.DarkViolet
+        SwiftPlotSeriesView1.LineStyle.Thickness = 2
+        Series1.View = SwiftPlotSeriesView1
+        Series2.ArgumentScaleType = DevExpress.XtraCharts.ScaleType.DateTime
+        PointOptions2.ArgumentDateTimeOptions.Format = DevExpress.XtraCharts.DateTimeFormat.Custom
+        PointOptions2.ArgumentDateTimeOptions.FormatString = resources.GetString("resource.FormatString2")
+        PointOptions2.ValueNumericOptions.Format = DevExpress.XtraCharts.NumericFormat.Number
+        PointOptions2.ValueNumericOptions.Precision = 3
+        Series2.LegendPointOptions = PointOptions2
+        resources.ApplyResources(Series2, "Series2")
+        Series2.SynchronizePointOptions = False
+        Series2.Tag = "T2"
+        SwiftPlotSeriesView2.Antialiasing = True
+        SwiftPlotSeriesView2.Color = System.Drawing.Color.Orange
+        SwiftPlotSeriesView2.LineStyle.Thickness = 2
+        Series2.View = SwiftPlotSeriesView2
+        Me.ChartControl.SeriesSerializable = New DevExpress.XtraCharts.Series() {Series1, Series2}
+        Me.ChartControl.SeriesTemplate.ArgumentScaleType = DevExpress.XtraCharts.ScaleType.Numerical
+        SwiftPlotSeriesView3.LineStyle.Thickness = 2
+        Me.ChartControl.SeriesTemplate.View = SwiftPlotSeriesView3
+        resources.ApplyResources(ChartTitle1, "ChartTitle1")
+        ChartTitle1.TextColor = System.Drawing.Color.Goldenrod
+        Me.ChartControl.Titles.AddRange(New DevExpress.XtraCharts.ChartTitle() {ChartTitle1})
+        '
+        'ToolTipController1
+        '
+        Me.ToolTipController1.AutoPopDelay = 50000
+        Me.ToolTipController1.CloseOnClick = DevExpress.Utils.DefaultBoolean.[False]
+        Me.ToolTipController1.Rounded = True
+        Me.ToolTipController1.RoundRadius = 10
+        Me.ToolTipController1.ToolTipType = DevExpress.Utils.ToolTipType.SuperTip
+        '
+        'btnAyuda
+        '
+        resources.ApplyResources(Me.btnAyuda, "btnAyuda")
+        Me.btnAyuda.BackColor = System.Drawing.Color.Transparent
+        Me.btnAyuda.DefaultImage = My.Resources.Resources.Ayuda_OFF
+        Me.btnAyuda.DisabledImage = My.Resources.Resources.Ayuda_DISABLED
+        Me.btnAyuda.DownImage = My.Resources.Resources.Ayuda_OFF
+        Me.btnAyuda.HoverImage = CType(resources.GetObject("btnAyuda.HoverImage"), System.Drawing.Image)
+        Me.btnAyuda.Name = "btnAyuda"
+        '
+        'fbMDI
+        '
+        resources.ApplyResources(Me.fbMDI, "fbMDI")
+        Me.fbMDI.BackColor = System.Drawing.Color.Transparent
+        Me.fbMDI.DefaultImage = My.Resources.Resources.MoverMDI_OFF
+        Me.fbMDI.DisabledImage = My.Resources.Resources.MoverMDI_DISABLED
+        Me.fbMDI.DownImage = My.Resources.Resources.MoverMDI_OFF
+        Me.fbMDI.HoverImage = My.Resources.Resources.MoverMDI_ON
+        Me.fbMDI.Name = "fbMDI"
+        '
+        'lblAyuda_Text
+        '
+        Me.lblAyuda_Text.Appearance.ForeColor = CType(resources.GetObject("lblAyuda_Text.Appearance.ForeColor"), System.Drawing.Color)
+        resources.ApplyResources(Me.lblAyuda_Text, "lblAyuda_Text")
+        Me.lblAyuda_Text.Name = "lblAyuda_Text"
+        '
+        'lblAyuda_Caption
+        '
+        Me.lblAyuda_Caption.Appearance.ForeColor = CType(resources.GetObject("lblAyuda_Caption.Appearance.ForeColor"), System.Drawing.Color)
+        resources.ApplyResources(Me.lblAyuda_Caption, "lblAyuda_Caption")
+        Me.lblAyuda_Caption.Name = "lblAyuda_Caption"
+        '
+        'lblTitulo1
+        '
+        Me.lblTitulo1.Appearance.ForeColor = CType(resources.GetObject("lblTitulo1.Appearance.ForeColor"), System.Drawing.Color)
+        resources.ApplyResources(Me.lblTitulo1, "lblTitulo1")
+        Me.lblTitulo1.Name = "lblTitulo1"
+        '
+        'tmr1Minuto
+        '
+        Me.tmr1Minuto.Enabled = True
+        Me.tmr1Minuto.Interval = 5000
+        '
+        'sxfr2TR_Temperatura
+        '
+        resources.ApplyResources(Me, "$this")
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.Controls.Add(Me.lblTitulo1)
+        Me.Controls.Add(Me.lblAyuda_Text)
+        Me.Controls.Add(Me.lblAyuda_Caption)
+        Me.Controls.Add(Me.fbMDI)
+        Me.Controls.Add(Me.btnAyuda)
+        Me.Controls.Add(Me.ChartControl)
+        Me.Name = "sxfr2TR_Temperatura"
+        CType(SwiftPlotDiagram1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(SwiftPlotSeriesView1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Series1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(SwiftPlotSeriesView2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Series2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(SwiftPlotSeriesView3, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ChartControl, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Private WithEvents ChartControl As DevExpress.XtraCharts.ChartControl
+    Friend WithEvents btnAyuda As CustomButtons.FadeButton
+    Friend WithEvents ToolTipController1 As DevExpress.Utils.ToolTipController
+    Friend WithEvents fbMDI As CustomButtons.FadeButton
+    Friend WithEvents lblAyuda_Text As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblAyuda_Caption As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblTitulo1 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents tmr1Minuto As System.Windows.Forms.Timer
+End Class
