@@ -1,0 +1,1 @@
+' Stand-in for the DevExpress WinForms controls (no registry serves them); called members only.
