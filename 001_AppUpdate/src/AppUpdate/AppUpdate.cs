@@ -96,7 +96,7 @@ namespace AppUpdate
                 CheckForIllegalCrossThreadCalls = false;
                 targetApplicationFullpath= System.AppDomain.CurrentDomain.BaseDirectory+"CYRETIX Update.exe";
                 
-                sRutaAPP = targetApplicationFullpath.Substring(0, targetApplicationFullpath.LastIndexOf("\\"));
+                sRutaAPP = targetApplicationFullpath.Substring(0, targetApplicationFullpath.LastIndexOf(Path.DirectorySeparatorChar));
                 string sFichXML = "";
 
                 sProgramaALanzar = "";
@@ -180,6 +180,11 @@ namespace AppUpdate
             }
             return ("Unknown");
         }
+        private static long NumeroDeVersion(string version)
+        {
+            Version v = new Version(version);
+            return ((long)v.Major << 48) + ((long)v.Minor << 32) + ((long)Math.Max(v.Build, 0) << 16) + Math.Max(v.Revision, 0);
+        }
         private void FINALIZAR_APLICACION()
         {
             try { System.IO.File.Delete(sRutaAPP + "\\" + "Mark_Update.dlg"); }
@@ -236,16 +241,8 @@ namespace AppUpdate
 
                     if (Version_Local != "Unknown")
                     {
-                        do
-                        {
-                            if (Version_Servidor.Length > Version_Local.Length)
-                                Version_Local = Version_Local + "0";
-                            else if (Version_Servidor.Length < Version_Local.Length)
-                                Version_Servidor = Version_Servidor + "0";
-
-                        } while (Version_Local.Length != Version_Servidor.Length);
-                        versionLocal = Convert.ToInt64(Version_Local.Replace(".", ""));
-                        versionServidor = Convert.ToInt64(Version_Servidor.Replace(".", ""));
+                        versionLocal = NumeroDeVersion(Version_Local);
+                        versionServidor = NumeroDeVersion(Version_Servidor);
                     }
                     else
                     {
@@ -287,7 +284,7 @@ namespace AppUpdate
                                     }
                                     else
                                     {
-                                        versionActualizado = Convert.ToInt64(Version_Actualizado2.Replace(".", ""));
+                                        versionActualizado = NumeroDeVersion(Version_Actualizado2);
                                     }
                                     
                                     if (versionServidor > versionActualizado || (Version_Actualizado2 == "Unknown") && (correcto != false))
@@ -320,7 +317,7 @@ namespace AppUpdate
                                 }
                                 else
                                 {
-                                    versionActualizado = Convert.ToInt64(Version_Actualizado2.Replace(".", ""));
+                                    versionActualizado = NumeroDeVersion(Version_Actualizado2);
                                 }
                                 
                                 if (versionServidor > versionActualizado || (Version_Actualizado2 == "Unknown") && (correcto != false))
@@ -356,7 +353,7 @@ namespace AppUpdate
             //para actualizar un programa diferente...
             if (sIDProgramaQueMeHaLanzado != "")
             {
-                if ((Directory.GetFiles(sRutaUPDATES).Length > 0) || (Directory.GetDirectories(sRutaUPDATES).Length > 0))
+                if (Directory.Exists(sRutaUPDATES) && ((Directory.GetFiles(sRutaUPDATES).Length > 0) || (Directory.GetDirectories(sRutaUPDATES).Length > 0)))
                 {
                     int ID_Aplicacion = 0;
                     if (IsNumeric(sIDProgramaQueMeHaLanzado))
@@ -383,6 +380,7 @@ namespace AppUpdate
                         if (terminado)
                         {
                             MoverActualizaciones(sRutaUPDATES, sRutaAPP);
+                            Process.Start(Path.Combine(sRutaAPP, sProgramaALanzar));
                         }
                         else
                         {
@@ -408,7 +406,7 @@ namespace AppUpdate
                                 {
                                     MoverActualizaciones(sRutaUPDATES, sRutaAPP);
                                     Process po = new Process();
-                                    po.StartInfo = new ProcessStartInfo(sRutaAPP + "\\" + sProgramaALanzar);
+                                    po.StartInfo = new ProcessStartInfo(Path.Combine(sRutaAPP, sProgramaALanzar));
                                     po.Start();
                                 }
                                 else

@@ -1,1 +1,0 @@
-' Stand-in for the DevExpress WinForms controls (no registry serves them); called members only.
