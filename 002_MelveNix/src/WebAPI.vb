@@ -17,7 +17,7 @@ Module WebAPI
     ''' Loaded only when the token URL is https. GET, send and delete calls attach it only when it
     ''' is not Nothing.
     ''' </summary>
-    Public certificadoSSL As Security.Cryptography.X509Certificates.X509Certificate = Nothing
+    Public certificadoSSL As System.Security.Cryptography.X509Certificates.X509Certificate = Nothing
     ''' <summary>
     ''' Nothing means no token is held. WebAPI_GetJSON and WebAPI_Alive request one on demand when
     ''' it is Nothing.

@@ -406,6 +406,7 @@ Public Class frmADMIN_GruposDeTarificacion
 
         If Not (ds Is Nothing) Then
             If (ds.Tables.Count = 2) Then
+                rptTarifaDispositivo.DeTarifas(ds).ShowPreviewDialog()
             End If
         End If
 

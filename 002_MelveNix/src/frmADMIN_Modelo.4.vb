@@ -492,7 +492,7 @@ Partial Public Class frmADMIN_Modelo
                 ' Non-productive quarters are drawn solid in their own colours. Productive
                 ' quarters get a left-to-right gradient from a darkened ColorBarra to ColorBarra.
                 If Not oQH.Productivo Then
-                    opts.FillStyle.FillMode = FillMode.Solid
+                    opts.FillStyle.FillMode = DevExpress.XtraCharts.FillMode.Solid
 
                     oBorde = oQH.ColorBorde
                     oFondo = oQH.ColorFondo
@@ -506,8 +506,8 @@ Partial Public Class frmADMIN_Modelo
                     opts.Color = oFondo
                     opts.Border.Color = oBorde
                 Else
-                    opts.FillStyle.FillMode = FillMode.Gradient
-                    opts.FillStyle.FillMode = FillMode.Gradient
+                    opts.FillStyle.FillMode = DevExpress.XtraCharts.FillMode.Gradient
+                    opts.FillStyle.FillMode = DevExpress.XtraCharts.FillMode.Gradient
                     Dim oColorBarra As Color = oQH.ColorBarra
                     Dim oColor2 As Color = oColorBarra
 
@@ -535,7 +535,7 @@ Partial Public Class frmADMIN_Modelo
 
             ElseIf sr.Name = "Consumo" Then
                 ' Consumo bars are always black and only dimmed outside the selection.
-                opts.FillStyle.FillMode = FillMode.Solid
+                opts.FillStyle.FillMode = DevExpress.XtraCharts.FillMode.Solid
 
                 oBorde = Color.Black
                 oFondo = Color.Black

@@ -77,6 +77,11 @@ Public Class frmADMIN_SeleccionarPlantillaTarifas
         End If
     End Sub
 
+    Private Sub btnCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        _IDTarifa = 0
+        Me.Close()
+    End Sub
+
     Private Sub lbcTAR_Plantillas_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbcTAR_Plantillas.SelectedValueChanged
         Try
             ' Picking a template overwrites any typed name with its NombreTarifa text.

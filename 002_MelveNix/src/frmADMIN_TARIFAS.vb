@@ -369,6 +369,7 @@ Public Class frmADMIN_TARIFAS
         Dim dsTarifas As DataSet = Nothing
         dsTarifas = COMM_GET_ReporteTarifas_PorCliente(GENERAL_IDCliente)
         If dsTarifas IsNot Nothing AndAlso dsTarifas.Tables.Count = 2 Then
+            rptTarifaDispositivo.DeTarifas(dsTarifas).ShowPreviewDialog()
         End If
     End Sub
     Private Sub grvTarifas_RowStyle(sender As Object, e As DevExpress.XtraGrid.Views.Grid.RowStyleEventArgs) Handles grvTarifas.RowStyle

@@ -67,7 +67,7 @@ Partial Public Class frmMain
 
 #Region " EVENTOS DE BARRA MDI "
 
-    Private Sub frmMain_Activated(sender As Object, e As EventArgs)
+    Private Sub frmMain_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         Return
     End Sub
 
@@ -75,7 +75,7 @@ Partial Public Class frmMain
 
 #Region " CARGA FORMULARIO MAIN "
 
-    Private Sub frmMain_Load(sender As Object, e As EventArgs)
+    Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         ' The form stays hidden until the splash screen closes below.
         Me.Hide()
@@ -111,6 +111,7 @@ Partial Public Class frmMain
         SkinManager.EnableFormSkins()
         LookAndFeelHelper.ForceDefaultLookAndFeelChanged()
         SkinManager.EnableMdiFormSkins()
+        InitSkinsGallery()
 
         If LOGIN_EsAdmin = True Then
             Me.rpgAdministrador.Visible = True
@@ -223,7 +224,7 @@ Partial Public Class frmMain
 
 #Region " SOPORTE DRAG&DROP "
 
-    Private Sub frmMain_DragDrop(sender As Object, e As DragEventArgs)
+    Private Sub frmMain_DragDrop(sender As Object, e As DragEventArgs) Handles Me.DragDrop
 
         Dim myForm As XtraForm = DirectCast(e.Data.GetData(GetType(XtraForm)), XtraForm)
 
@@ -285,7 +286,7 @@ Partial Public Class frmMain
 
 #Region " EVENTO CERRAR "
 
-    Private Sub frmMain_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub frmMain_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
         Dim sMensaje As String
 
@@ -622,7 +623,7 @@ Partial Public Class frmMain
 #Region " STATUS BAR "
 
 
-    Private Sub frmMain_FormClosed(sender As Object, e As FormClosedEventArgs)
+    Private Sub frmMain_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
 
         'Graba la posicion del quick toolbar
         '===================================

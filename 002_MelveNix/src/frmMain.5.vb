@@ -345,16 +345,16 @@ Partial Public Class frmMain
                                     Case "QHSAP"
                                         If sNombreDispsoitivo <> "" And sNombreCliente <> "" Then sTituloVentana = mdlFormulario.TituloMDI(sNombreDispsoitivo, My.Resources.gui.formCaption_EnergiaAparente, sNombreCliente)
                                         sVariables = sVariables + "|" + iContadorVentanas.ToString
-                                        frmHijo = mdlFormulario.GRA_QHSEMANA_RAP(sVariables, iIDPanelMonitor, sTituloVentana, Me, TipoVariable.EnergiaAparente)
+                                        frmHijo = mdlFormulario.GRA_QHSEMANA_RAP(sVariables, iIDPanelMonitor, sTituloVentana, Me, sxfrQH_QH_RAP_Semanal.TipoVariable.EnergiaAparente)
 
                                     Case "QHSRE"
                                         If sNombreDispsoitivo <> "" And sNombreCliente <> "" Then sTituloVentana = mdlFormulario.TituloMDI(sNombreDispsoitivo, My.Resources.gui.formCaption_EnergiaReactiva, sNombreCliente)
                                         sVariables = sVariables + "|" + iContadorVentanas.ToString
-                                        frmHijo = mdlFormulario.GRA_QHSEMANA_RAP(sVariables, iIDPanelMonitor, sTituloVentana, Me, TipoVariable.EnergiaReactiva)
+                                        frmHijo = mdlFormulario.GRA_QHSEMANA_RAP(sVariables, iIDPanelMonitor, sTituloVentana, Me, sxfrQH_QH_RAP_Semanal.TipoVariable.EnergiaReactiva)
                                     Case "QHSPH"
                                         If sNombreDispsoitivo <> "" And sNombreCliente <> "" Then sTituloVentana = mdlFormulario.TituloMDI(sNombreDispsoitivo, My.Resources.gui.formCaption_CosenoDePHI, sNombreCliente)
                                         sVariables = sVariables + "|" + iContadorVentanas.ToString
-                                        frmHijo = mdlFormulario.GRA_QHSEMANA_RAP(sVariables, iIDPanelMonitor, sTituloVentana, Me, TipoVariable.CosenoPHI)
+                                        frmHijo = mdlFormulario.GRA_QHSEMANA_RAP(sVariables, iIDPanelMonitor, sTituloVentana, Me, sxfrQH_QH_RAP_Semanal.TipoVariable.CosenoPHI)
                                     Case "DESV"
                                         If sNombreDispsoitivo <> "" And sNombreCliente <> "" Then sTituloVentana = mdlFormulario.TituloMDI(sNombreDispsoitivo, My.Resources.gui.FORMCAPTION_DesviacionesPorAgrupacion, sNombreCliente)
                                         sVariables = sVariables + "|" + iContadorVentanas.ToString

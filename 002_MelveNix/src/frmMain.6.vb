@@ -131,7 +131,7 @@ Partial Public Class frmMain
         xfrmNP.Show()
     End Sub
 
-    Private Sub frmMain_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub frmMain_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragEnter
         e.Effect = DragDropEffects.Move
     End Sub
 #End Region
@@ -324,19 +324,19 @@ Partial Public Class frmMain
                             sKey = iIDCliente.ToString & ":" & iIDAgrupacion.ToString & ";QHSAP" & "|" & iContadorVentanas.ToString
                             sEntidad = TituloMDI(sAgrupacion, My.Resources.GUI.FORMCAPTION_EnergiaAparente)
 
-                            GRA_QHSEMANA_RAP(sKey, iIDAgrupacion, sEntidad, Me, TipoVariable.EnergiaAparente)
+                            GRA_QHSEMANA_RAP(sKey, iIDAgrupacion, sEntidad, Me, sxfrQH_QH_RAP_Semanal.TipoVariable.EnergiaAparente)
 
                         Case "QHSEMANAL_RAP_PRE"
                             sKey = iIDCliente.ToString & ":" & iIDAgrupacion.ToString & ";QHSRE" & "|" & iContadorVentanas.ToString
                             sEntidad = TituloMDI(sAgrupacion, My.Resources.GUI.FORMCAPTION_EnergiaReactiva)
 
-                            GRA_QHSEMANA_RAP(sKey, iIDAgrupacion, sEntidad, Me, TipoVariable.EnergiaReactiva)
+                            GRA_QHSEMANA_RAP(sKey, iIDAgrupacion, sEntidad, Me, sxfrQH_QH_RAP_Semanal.TipoVariable.EnergiaReactiva)
 
                         Case "QHSEMANAL_RAP_PHI"
                             sKey = iIDCliente.ToString & ":" & iIDAgrupacion.ToString & ";QHSPH" & "|" & iContadorVentanas.ToString
                             sEntidad = TituloMDI(sAgrupacion, My.Resources.GUI.FORMCAPTION_CosenoDePHI)
 
-                            GRA_QHSEMANA_RAP(sKey, iIDAgrupacion, sEntidad, Me, TipoVariable.CosenoPHI)
+                            GRA_QHSEMANA_RAP(sKey, iIDAgrupacion, sEntidad, Me, sxfrQH_QH_RAP_Semanal.TipoVariable.CosenoPHI)
 
                         Case "DESVIACION_X_AGRUPACION"
                             sKey = iIDCliente.ToString & ":" & iIDAgrupacion.ToString & ";DESV" & "|" & iContadorVentanas.ToString

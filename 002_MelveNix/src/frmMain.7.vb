@@ -576,7 +576,7 @@ Partial Public Class frmMain
         MuestraAcercaDe()
     End Sub
 
-    Private Sub frmMain_MdiChildActivate(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_MdiChildActivate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.MdiChildActivate
         'RECONOCER FORMULARIO ACTIVADO
 
         Dim sFormName As String = ""
@@ -633,7 +633,7 @@ Partial Public Class frmMain
     End Sub
 
 
-    Private Sub frmMain_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.GotFocus
         ' Re-arms the one-shot check that runs on the next timer tick.
         tmrControlDeMDIsAbiertos.Enabled = True
     End Sub
@@ -692,10 +692,10 @@ Partial Public Class frmMain
     Private Sub Repinta()
         Me.Refresh()
     End Sub
-    Private Sub frmMain_Layout(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LayoutEventArgs)
+    Private Sub frmMain_Layout(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LayoutEventArgs) Handles Me.Layout
         Repinta()
     End Sub
-    Private Sub frmMain_SizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_SizeChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
         Repinta()
     End Sub
 

@@ -78,13 +78,13 @@ Partial Public Class frmMain
         Me.AbrirFormDesdeRibbon("MYM_2TR", My.Resources.GUI.FORMCAPTION_MinimosYMaximos)
     End Sub
 
-    Private Sub frmMain_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         If Me.Visible Then Me.tmrConectadoAServer.Enabled = True
     End Sub
 
     Private Sub bbtnADMIN_PUE_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbtnADMIN_PUE.ItemClick
         Try
-            If LOGIN_EsAdmin() Then
+            If LOGIN_EsAdmin Then
                 ' There is one PUE window per customer, keyed by ID, for example customer 12 gives
                 ' "PUE_ADMIN:12". If that key is already registered, the existing window is
                 ' brought to the front instead of opening another.
@@ -150,7 +150,7 @@ Partial Public Class frmMain
 
     Private Sub bbtnADMIN_Tarifas_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbtnADMIN_Tarifas.ItemClick
         Try
-            If LOGIN_EsAdmin() Then
+            If LOGIN_EsAdmin Then
                 ' My.Forms keeps one default instance of this window for the whole application. If
                 ' it is already visible the click does nothing and the window is not brought to
                 ' the front.
@@ -166,7 +166,7 @@ Partial Public Class frmMain
 
     Private Sub bbtnADMIN_GrupoTarificacion_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbtnADMIN_GrupoTarificacion.ItemClick
         Try
-            If LOGIN_EsAdmin() Then
+            If LOGIN_EsAdmin Then
                 If My.Forms.frmADMIN_GruposDeTarificacion.Visible Then
                 Else
                     My.Forms.frmADMIN_GruposDeTarificacion.MdiParent = Me
@@ -206,7 +206,7 @@ Partial Public Class frmMain
     ''' panel stops 2 px above it, and when hidden it reaches the group's bottom edge. For example,
     ''' group top 400 and panel top 150 give a height of 248. Negative results are clamped to 0.
     ''' </summary>
-    Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         bPrimerPintado = False
         Dim iDist As Integer
 
@@ -357,7 +357,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub sbtEditarPUE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub sbtEditarPUE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sbtEditarPUE.Click
 
         If Not fMainForm.EXISTE_CONEXION() Then Exit Sub
 
@@ -569,7 +569,7 @@ Partial Public Class frmMain
         Return
     End Sub
 
-    Private Sub frmMain_Shown(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         If Not bPintadoPorPrimeraVez Then Exit Sub
         bPintadoPorPrimeraVez = Not bPintadoPorPrimeraVez
 

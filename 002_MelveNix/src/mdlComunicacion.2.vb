@@ -1,18 +1,6 @@
 Module mdlComunicacion
 
     ''' <summary>
-    ''' Pending requests, keyed by the device ID as text. Dispositivo_NoPedir removes a device from
-    ''' all three.
-    ''' </summary>
-    Public cllPidiendo_Medidores As Collection
-    Public cllPidiendo_Medidas As Collection
-    Public cllPidiendo_Medidas_Vinculaciones As Collection
-
-    Public PROP_IDComunicacion As Integer
-
-    Public OPC_EsperaComunicacion As Integer
-
-    ''' <summary>
     ''' Tells the server to stop sending data for a device, but only when no open form is showing it
     ''' and the client is connected. Forms are matched by a Tag that holds the device ID as number
     ''' text.

@@ -565,7 +565,7 @@ Module mdlFormulario
         fMainForm.bbiQHSemanal_LB.Enabled = True
         Return frmX
     End Function
-    Public Function GRA_QHSEMANA_RAP(ByVal sKey As String, ByVal iAgrupacion As Integer, ByVal sTituloMDI As String, ByRef fParent As Form, ByVal tvVariable As TipoVariable) As XtraForm
+    Public Function GRA_QHSEMANA_RAP(ByVal sKey As String, ByVal iAgrupacion As Integer, ByVal sTituloMDI As String, ByRef fParent As Form, ByVal tvVariable As sxfrQH_QH_RAP_Semanal.TipoVariable) As XtraForm
 
         'No vamos a dejar que aparezcan varios: en principio no permitimos 2 HQ de G.G.D.: antes liamos el ratón con 3/4 ventanas y era un lío
 

@@ -29,8 +29,8 @@ Partial Class sxfr2TR_Radiacion
         Dim ChartTitle1 As DevExpress.XtraCharts.ChartTitle = New DevExpress.XtraCharts.ChartTitle()
         Me.ChartControl = New DevExpress.XtraCharts.ChartControl()
         Me.ToolTipController1 = New DevExpress.Utils.ToolTipController(Me.components)
-        Me.btnAyuda = New MelveNix.CustomButtons.FadeButton()
-        Me.fbMDI = New MelveNix.CustomButtons.FadeButton()
+        Me.btnAyuda = New CustomButtons.FadeButton()
+        Me.fbMDI = New CustomButtons.FadeButton()
         Me.lblAyuda_Text = New DevExpress.XtraEditors.LabelControl()
         Me.lblAyuda_Caption = New DevExpress.XtraEditors.LabelControl()
         Me.lblTitulo1 = New DevExpress.XtraEditors.LabelControl()
@@ -182,9 +182,9 @@ Partial Class sxfr2TR_Radiacion
 
     End Sub
     Private WithEvents ChartControl As DevExpress.XtraCharts.ChartControl
-    Friend WithEvents btnAyuda As MelveNix.CustomButtons.FadeButton
+    Friend WithEvents btnAyuda As CustomButtons.FadeButton
     Friend WithEvents ToolTipController1 As DevExpress.Utils.ToolTipController
-    Friend WithEvents fbMDI As MelveNix.CustomButtons.FadeButton
+    Friend WithEvents fbMDI As CustomButtons.FadeButton
     Friend WithEvents lblAyuda_Text As DevExpress.XtraEditors.LabelControl
     Friend WithEvents lblAyuda_Caption As DevExpress.XtraEditors.LabelControl
     Friend WithEvents lblTitulo1 As DevExpress.XtraEditors.LabelControl

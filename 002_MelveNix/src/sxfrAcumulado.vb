@@ -128,13 +128,13 @@ Public Class sxfrAcumulado
             m_Key = Value
         End Set
     End Property
-    Private Sub Form_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub Form_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         CerrarVentana()
     End Sub
     Public Sub CerrarVentana()
         If m_Key <> "" And cllFormsAbiertos_OtrosNoVinculados.Contains(m_Key) Then cllFormsAbiertos_OtrosNoVinculados.Remove(m_Key)
     End Sub
-    Private Sub Form_Shown(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Form_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
         Dim bBorrar As Boolean = False
         If Me._IDAgrupacion <= 0 Then bBorrar = True
         If bBorrar Then
@@ -142,7 +142,7 @@ Public Class sxfrAcumulado
             ChartControl.Series("Actual").Points.Clear()
         End If
     End Sub
-    Private Sub sxfrPotenciaActiva_Load(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub sxfrPotenciaActiva_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         Dim i As Integer
         Dim dHoy As Date
         Dim sDia As String

@@ -363,9 +363,9 @@ Partial Public Class sxfrCONTADOR_FISCAL
 
         ' These skins override the main form's title colour so the caption stays readable.
         If mdlGUI.SKIN_ACTUAL = "Office 2010 Black" Then
-            color_titulo = Drawing.Color.Black
+            color_titulo = Color.Black
         ElseIf mdlGUI.SKIN_ACTUAL = "Pumpkin" Then
-            color_titulo = Drawing.Color.White
+            color_titulo = Color.White
         End If
 
         color_linea_titulo = fMainForm.lblTextoColor.ForeColor

@@ -336,7 +336,7 @@ Public Class sxfrConsumo_PorDispositivoYPeriodo
                     Me.Cursor = Cursors.Default
                 Else
                     Beep()
-                    XtraMessageBox.Show("No se ha seleccionado un dispositivo para consultar sus datos", "Atención", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    DevExpress.XtraEditors.XtraMessageBox.Show("No se ha seleccionado un dispositivo para consultar sus datos", "Atención", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 End If
             End If

@@ -696,6 +696,14 @@ Public Class sxfrMinimosYMaximos
         End If
     End Sub
 
+    Private Sub CargarDia_Seleccionado()
+        If IsDate(Me.dtpDia.EditValue) Then
+            ActivaBotoneraDia(False)
+            CargarDia(Me.dtpDia.DateTime)
+            ActivaBotoneraDia(True)
+        End If
+    End Sub
+
     Private Sub ActivaBotoneraDia(ByVal bActivo As Boolean)
         Me.cmbVariable_Dia.Enabled = bActivo
         Me.cmbVariable_Dia_2TR.Enabled = bActivo

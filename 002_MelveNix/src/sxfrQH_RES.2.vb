@@ -60,7 +60,7 @@ Partial Public Class sxfrQH_RES
 #End Region
 
 #Region "Otro"
-    Private Sub Form_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub Form_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         CerrarVentana()
     End Sub
     Public Sub CerrarVentana()
@@ -71,7 +71,7 @@ Partial Public Class sxfrQH_RES
         End If
     End Sub
 
-    Private Sub Form_Load(sender As System.Object, e As System.EventArgs)
+    Private Sub Form_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
         PonToolTipPanelesMultimonitor(ToolTipController1, fbMDI)
         PonToolFadeButton(ToolTipController1, btnAyuda, lblAyuda_Caption.Text, lblAyuda_Text.Text)
         PonToolFadeButton(ToolTipController1, fbInformacion, lblInfo_Caption.Text, lblInfo_Text.Text)

@@ -164,7 +164,7 @@ Partial Public Class sxfrQH_RES
 
                 ' bCargarQH is False only while CargarDia_ObtenerQH runs.
                 bCargarQH = False
-                CargarDia_ObtenerQH(IDAgrupacion, dDia, dFechaHasta)
+                CargarDia_ObtenerQH(IDAgrupacion, dDia, bMaximoCambiado)
                 bCargarQH = True
             End If
 

@@ -58,22 +58,62 @@ Namespace DevExpress.Utils
 
     <TypeConverter(GetType(ExpandableObjectConverter))>
     Public Class AppearanceObject
-        Public Property BackColor As Color = Color.Empty
+        Private _backColor As Color = Color.Empty
+        Private _foreColor As Color = Color.Empty
+        Private _font As Font = Control.DefaultFont
+        Private _image As Image
         Public Property BackColor2 As Color = Color.Empty
-        Public Property ForeColor As Color = Color.Empty
         Public Property BorderColor As Color = Color.Empty
-        Public Property Font As Font = Control.DefaultFont
+
+        Public Property BackColor As Color
+            Get
+                Return _backColor
+            End Get
+            Set(value As Color)
+                _backColor = value : OnChanged()
+            End Set
+        End Property
+
+        Public Property ForeColor As Color
+            Get
+                Return _foreColor
+            End Get
+            Set(value As Color)
+                _foreColor = value : OnChanged()
+            End Set
+        End Property
+
+        Public Property Font As Font
+            Get
+                Return _font
+            End Get
+            Set(value As Font)
+                _font = value : OnChanged()
+            End Set
+        End Property
+
         Public Property Image As Image
+            Get
+                Return _image
+            End Get
+            Set(value As Image)
+                _image = value : OnChanged()
+            End Set
+        End Property
         Public Property GradientMode As Drawing2D.LinearGradientMode
         Public ReadOnly Property Options As New AppearanceOptions
         Public ReadOnly Property TextOptions As New TextOptions
-        ''' <summary>Raised when a value is changed through Assign.</summary>
+        ''' <summary>Raised when a colour, the font or the image is set, or through Assign.</summary>
         Public Event Changed As EventHandler
 
-        Public Sub Assign(source As AppearanceObject)
-            BackColor = source.BackColor : BackColor2 = source.BackColor2 : ForeColor = source.ForeColor
-            BorderColor = source.BorderColor : Font = source.Font : Image = source.Image
+        Protected Sub OnChanged()
             RaiseEvent Changed(Me, EventArgs.Empty)
+        End Sub
+
+        Public Sub Assign(source As AppearanceObject)
+            _backColor = source.BackColor : BackColor2 = source.BackColor2 : _foreColor = source.ForeColor
+            BorderColor = source.BorderColor : _font = source.Font : _image = source.Image
+            OnChanged()
         End Sub
 
         Public Function GetStringFormat() As StringFormat

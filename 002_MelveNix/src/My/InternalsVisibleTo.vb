@@ -1,0 +1,2 @@
+' The VB tests reach the modules (Friend by default) of the program.
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("MelveNix.Tests")>

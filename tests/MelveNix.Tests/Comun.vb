@@ -1,0 +1,24 @@
+Imports System.Threading
+
+' The program keeps its state in modules, so the MelveNix tests run one at a time.
+<CollectionDefinition("MelveNix", DisableParallelization:=True)>
+Public Class ColeccionMelveNix
+End Class
+
+Friend Module Comun
+    ' Runs the message loop of the test thread until cond holds (False after ms).
+    Friend Function Esperar(ByVal cond As Func(Of Boolean), Optional ByVal ms As Integer = 5000) As Boolean
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        Do Until cond()
+            If sw.ElapsedMilliseconds > ms Then Return False
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop
+        Return True
+    End Function
+
+    ' Events of the program's sockets come back through the WinForms message loop of this thread.
+    Friend Sub UsarBucleDeMensajes()
+        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+    End Sub
+End Module
