@@ -516,6 +516,11 @@ Namespace DevExpress.XtraEditors
     ''' <summary>A list box; a DrawItem handler makes it owner-drawn, and draws each item unless it leaves Handled False.</summary>
     Public Class ListBoxControl
         Inherits ListBox
+        Implements ISupportInitialize
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
 
         Private _drawItem As ListBoxDrawItemEventHandler
 

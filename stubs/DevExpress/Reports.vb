@@ -389,6 +389,11 @@ Namespace DevExpress.XtraReports.UI
 
     Public Class XRPictureBox
         Inherits XRControl
+        Implements ISupportInitialize
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
         Public Property Image As Image
         Public Property ImageUrl As String
         Public Property Sizing As ImageSizeMode = ImageSizeMode.Normal
