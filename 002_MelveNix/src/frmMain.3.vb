@@ -285,6 +285,7 @@ Partial Public Class frmMain
         ' Reset before the request, so that if the reply does not refill it, no rows from an
         ' earlier call are copied.
         dtAgrupacionesAutorizadas = New DataTable
+        dtMedidoresYAgrupaciones = New DataTable
 
         sRecibido = GET_Groups(sAEnviar)
         If sRecibido.Length >= 6 AndAlso sRecibido.Substring(0, 6).Trim.ToUpper = "ERROR:" Then
@@ -300,9 +301,6 @@ Partial Public Class frmMain
                             Dim ROW_NEW, ROW As DataRow
                             Dim bEsGrupo As Boolean
 
-                            ' dtMedidoresYAgrupaciones must already exist and must not yet hold
-                            ' these columns. DataColumnCollection.Add throws on a duplicate name,
-                            ' so this block cannot run twice on the same table.
                             For Each Columna In dtAgrupacionesAutorizadas.Columns
                                 Columna_NEW = New DataColumn(Columna.ColumnName, Columna.DataType)
                                 dtMedidoresYAgrupaciones.Columns.Add(Columna_NEW)

@@ -16,7 +16,7 @@ Namespace DevExpress.XtraEditors
         Public Property BackgroundImageStore As Image
 
         Protected Overrides Sub OnLoad(e As EventArgs)
-            If Appearance.BackColor <> Color.Empty Then BackColor = Appearance.BackColor
+            If Appearance.BackColor.A = 255 Then BackColor = Appearance.BackColor
             If Appearance.ForeColor <> Color.Empty Then ForeColor = Appearance.ForeColor
             MyBase.OnLoad(e)
         End Sub
@@ -194,11 +194,22 @@ Namespace DevExpress.XtraEditors
         Protected Friend Overridable Sub OnPropertiesChanged()
             If _initializing Then Return
             If _inner IsNot Nothing Then
+                _inner.ResetBackColor() : _inner.ResetForeColor()
                 Dim ap = Properties.Appearance
-                If ap.BackColor <> Color.Empty Then _inner.BackColor = ap.BackColor
+                If ap.BackColor.A = 255 Then _inner.BackColor = ap.BackColor
                 If ap.ForeColor <> Color.Empty Then _inner.ForeColor = ap.ForeColor
                 If ap.Options.UseFont OrElse ap.Font IsNot Control.DefaultFont Then _inner.Font = ap.Font
+                If Properties.ReadOnly Then
+                    ap = Properties.AppearanceReadOnly
+                    If ap.BackColor.A = 255 Then _inner.BackColor = ap.BackColor
+                    If ap.ForeColor <> Color.Empty Then _inner.ForeColor = ap.ForeColor
+                End If
             End If
+        End Sub
+
+        ''' <summary>Called when the rows of a data source change; editors showing them refresh.</summary>
+        Protected Friend Overridable Sub OnDataChanged()
+            OnPropertiesChanged()
         End Sub
 
         Public Overridable Property StyleController As StyleController
@@ -272,6 +283,11 @@ Namespace DevExpress.XtraEditors.Repository
         Private _initCount As Integer
 
         Public Event EditValueChanged As EventHandler
+
+        Public Sub New()
+            AddHandler Appearance.Changed, Sub() OnChanged()
+            AddHandler AppearanceReadOnly.Changed, Sub() OnChanged()
+        End Sub
 
         Friend Property OwnerEdit As BaseEdit
 

@@ -517,10 +517,6 @@ Namespace DevExpress.XtraEditors
     Public Class ListBoxControl
         Inherits ListBox
         Implements ISupportInitialize
-        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
-        End Sub
-        Public Sub EndInit() Implements ISupportInitialize.EndInit
-        End Sub
 
         Private _drawItem As ListBoxDrawItemEventHandler
 
@@ -579,6 +575,11 @@ Namespace DevExpress.XtraEditors
             If item Is Nothing OrElse String.IsNullOrEmpty(ValueMember) Then Return item
             Return FilterItemOnProperty(item, ValueMember)
         End Function
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
     End Class
 
 End Namespace

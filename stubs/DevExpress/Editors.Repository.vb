@@ -149,7 +149,6 @@ Namespace DevExpress.XtraEditors.Repository
                 If old IsNot Nothing Then RemoveHandler old.ListChanged, AddressOf OnListChanged
                 _dataSource = value
                 _list = If(value Is Nothing, Nothing, ListBindingHelper.GetList(value, Nothing))
-                If TypeOf _list Is DataView AndAlso TypeOf value Is DataTable Then _list = DirectCast(value, DataTable).DefaultView
                 _props = If(_list Is Nothing, Nothing, ListBindingHelper.GetListItemProperties(_list))
                 Dim bl = TryCast(_list, IBindingList)
                 If bl IsNot Nothing Then AddHandler bl.ListChanged, AddressOf OnListChanged
@@ -158,7 +157,7 @@ Namespace DevExpress.XtraEditors.Repository
         End Property
 
         Private Sub OnListChanged(sender As Object, e As ListChangedEventArgs)
-            OnChanged()
+            If OwnerEdit IsNot Nothing Then OwnerEdit.OnDataChanged()
         End Sub
 
         Public Property DisplayMember As String

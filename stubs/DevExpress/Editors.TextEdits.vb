@@ -322,7 +322,7 @@ Namespace DevExpress.XtraEditors
             Updating = True
             Try
                 If cb.DropDownStyle <> style Then cb.DropDownStyle = style
-                cb.Enabled = Not Properties.ReadOnly OrElse Not Enabled
+                cb.Enabled = Not Properties.ReadOnly
                 cb.MaxDropDownItems = Math.Max(1, Properties.DropDownRows)
                 If Not cb.Items.Cast(Of Object).SequenceEqual(Properties.Items) Then
                     cb.BeginUpdate()
@@ -365,8 +365,13 @@ Namespace DevExpress.XtraEditors
             SetValueFromUser(If(i >= 0 AndAlso i < Properties.Items.Count, Properties.Items(i), Nothing))
         End Sub
 
+        Private _lastIndex As Integer = -1
+
         Protected Overrides Sub OnEditValueChanged()
             MyBase.OnEditValueChanged()
+            Dim i = SelectedIndex
+            If i = _lastIndex Then Return
+            _lastIndex = i
             RaiseEvent SelectedIndexChanged(Me, EventArgs.Empty)
             RaiseEvent SelectedValueChanged(Me, EventArgs.Empty)
         End Sub
@@ -438,10 +443,25 @@ Namespace DevExpress.XtraEditors
 
         Protected Friend Overrides Sub OnPropertiesChanged()
             MyBase.OnPropertiesChanged()
+            Combo.Enabled = Not Properties.ReadOnly
+            FillList()
+        End Sub
+
+        ' Rows added one by one refill the list once, when the message loop next runs.
+        Private _fillPending As Boolean
+
+        Protected Friend Overrides Sub OnDataChanged()
+            If Not IsHandleCreated Then FillList() : Return
+            If _fillPending Then Return
+            _fillPending = True
+            BeginInvoke(New MethodInvoker(AddressOf FillList))
+        End Sub
+
+        Private Sub FillList()
+            _fillPending = False
             Dim cb = Combo
             Updating = True
             Try
-                cb.Enabled = Not Properties.ReadOnly OrElse Not Enabled
                 cb.BeginUpdate()
                 cb.Items.Clear()
                 Dim p = Properties
@@ -545,7 +565,7 @@ Namespace DevExpress.XtraEditors
 
         Public Overrides Property Text As String
             Get
-                Return If(TypeOf EditValue Is Date, Properties.GetDisplayText(EditValue), "")
+                Return If(TypeOf EditValue Is Date, CDate(EditValue).ToString(DateFormat()), "")
             End Get
             Set(value As String)
                 Dim d As Date
@@ -569,7 +589,7 @@ Namespace DevExpress.XtraEditors
 
         Protected Friend Overrides Sub OnPropertiesChanged()
             MyBase.OnPropertiesChanged()
-            Picker.Enabled = Not Properties.ReadOnly OrElse Not Enabled
+            Picker.Enabled = Not Properties.ReadOnly
             Updating = True
             Try
                 ShowEditValue()
@@ -587,6 +607,7 @@ Namespace DevExpress.XtraEditors
                 Picker.Value = d
                 Picker.CustomFormat = DateFormat()
             Else
+                Picker.Value = Date.Today
                 Picker.CustomFormat = " "
             End If
         End Sub

@@ -50,7 +50,6 @@ Module Channel
         Return String.Format("ID={0};LINK={0};MEASURESEVERYSECONDS={1}", dev, Secs(dev))
     End Function
 
-
     ''' <summary>UDISABLE_DEV: nothing more is pushed for the device; no answer.</summary>
     Sub Disable(c As Conn, q As Req)
         Dim s = Sess(c.Session)
@@ -86,7 +85,7 @@ Module Channel
                                 lines.Add(Parameters(dev))
                                 lines.Add(String.Format("ID={0};LINK={0};MEASURESEVERYSECONDS={1}", dev, sec))
                                 lines.Add(MeasuresTable(dev, t.AddSeconds(-Math.Min(300, 60 * sec)), t))
-                            Else
+                            ElseIf Db.Qh(dev).Count > 0 Then
                                 lines.Add(LiveLine(dev, t))
                                 lines.Add(MeasuresTable(dev, t.AddSeconds(-sec), t))
                             End If

@@ -11,6 +11,7 @@ Module Program
     Sub Main(args As String())
         Globalization.CultureInfo.DefaultThreadCurrentCulture = Globalization.CultureInfo.InvariantCulture
         Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InvariantCulture
+        Console.SetOut(New IO.StreamWriter(Console.OpenStandardOutput()) With {.AutoFlush = True})
         If args.Length > 0 Then TcpPort = CInt(args(0))
         Dim webPort As Integer = If(args.Length > 1, CInt(args(1)), 9580)
         Dim dataDir As String = If(args.Length > 2, args(2), IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data"))
@@ -71,7 +72,11 @@ Public Class Conn
         If q.I("COMMID") > 0 Then Session = q.I("COMMID")
         LastActivity = Now
         Select Case q.Action
-            Case "UENABLE_DEV" : Explicit = True : Write(Channel.Enable(Me, q))
+            Case "UENABLE_DEV"
+                Explicit = True
+                Dim r As String
+                SyncLock Handlers.Lock : r = Channel.Enable(Me, q) : End SyncLock
+                Write(r)
             Case "UDISABLE_DEV" : Explicit = True : Channel.Disable(Me, q)
             Case Else : Write(Handlers.Dispatch(q))
         End Select

@@ -20,6 +20,7 @@ Public Class ArranqueTests
 
     ' The server on free ports, on a copy of its sample data; the client's config pointing at it.
     Public Sub New()
+        NuevaVentanaPrincipal()
         Dim sDatos As String = Path.Combine(sCarpeta, "data")
         Directory.CreateDirectory(sDatos)
         For Each f As String In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data"))
@@ -27,9 +28,10 @@ Public Class ArranqueTests
         Next
         Dim iPuerto As Integer = PuertoLibre(), iPuertoWeb As Integer = PuertoLibre()
         Dim sExe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "GceServer.exe")
-        Dim psi As New ProcessStartInfo("mono", String.Format("""{0}"" {1} {2} ""{3}""", sExe, iPuerto, iPuertoWeb, sDatos)) With {
+        Dim bMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+        Dim sArgs As String = String.Format("{0} {1} ""{2}""", iPuerto, iPuertoWeb, sDatos)
+        Dim psi As New ProcessStartInfo(If(bMono, "mono", sExe), If(bMono, """" & sExe & """ ", "") & sArgs) With {
             .UseShellExecute = False, .RedirectStandardOutput = True}
-        If Type.GetType("Mono.Runtime") Is Nothing Then psi = New ProcessStartInfo(sExe, String.Format("{0} {1} ""{2}""", iPuerto, iPuertoWeb, sDatos)) With {.UseShellExecute = False, .RedirectStandardOutput = True}
         pServidor = Process.Start(psi)
         pServidor.StandardOutput.ReadLine()
 
@@ -38,8 +40,6 @@ Public Class ArranqueTests
         cAppConfig = New clsAppConfig With {.Host = "127.0.0.1", .Puerto = iPuerto, .ID = 10, .Usuario = "ADMIN",
                                             .WebAPI = "http://127.0.0.1:" & iPuertoWeb, .RutaCierres = sRutaApp & "EXPORT"}
         cAppConfig.Clave_Descifrada("ADMIN10")
-        UsarBucleDeMensajes()
-        fMainForm = New frmMain
     End Sub
 
     <Fact>

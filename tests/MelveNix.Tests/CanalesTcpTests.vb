@@ -28,7 +28,7 @@ Public Class CanalesTcpTests
     Private Shared Function LeerLinea(ByVal s As Socket) As String
         Dim sb As New StringBuilder
         Dim b(0) As Byte
-        Do While Not sb.ToString.EndsWith(vbCrLf) AndAlso s.Receive(b) = 1
+        Do While Not sb.ToString.EndsWith(vbLf) AndAlso s.Receive(b) = 1
             sb.Append(ChrW(b(0)))
         Loop
         Return sb.ToString.TrimEnd(ControlChars.Cr, ControlChars.Lf)
@@ -47,8 +47,7 @@ Public Class CanalesTcpTests
 
     ' The main window with its persistent channel connected to a listener, receiving.
     Private Shared Sub ConectarCanalPermanente(ByVal puerto As Integer)
-        UsarBucleDeMensajes()
-        If fMainForm Is Nothing Then fMainForm = New frmMain
+        If fMainForm Is Nothing Then NuevaVentanaPrincipal()
         fMainForm.tcpCliente.Connect("127.0.0.1", puerto)
         ReDim COMM_Buffer(fMainForm.tcpCliente.ReceiveBufferSize - 1)
         COMM_Parte_Recibida = ""
@@ -58,14 +57,15 @@ Public Class CanalesTcpTests
     <Fact>
     Public Sub PeticionSincrona_DevuelveSuLineaDeRespuesta()
         Dim sPedido As String = Nothing
+        PROP_IDComunicacion = 3
         CONEX_HOST = "127.0.0.1"
         CONEX_PUERTO_CONEXION = Escuchar(Sub(s)
                                              sPedido = LeerLinea(s)
-                                             Enviar(s, "GROUPNAME=Planta Norte" & vbCrLf & "OTRA=1" & vbCrLf)
+                                             Enviar(s, "GROUPNAME=Planta Norte" & vbCrLf & "GROUPNAME=Otra" & vbCrLf)
                                          End Sub)
 
-        Assert.Equal("GROUPNAME=Planta Norte", COMM_GET_Envio_SINCRONO("ACTION=GETGROUPNAME;ID=7", 0))
-        Assert.Equal("ACTION=GETGROUPNAME;ID=7", sPedido)
+        Assert.Equal("PLANTA NORTE", COMM_NombreAgrupacion(7))
+        Assert.Equal("ACTION=GETGROUPNAME;ID=7;COMMID=3", sPedido)
     End Sub
 
     <Fact>
@@ -94,7 +94,7 @@ Public Class CanalesTcpTests
                                              Thread.Sleep(300)
                                              Enviar(s, "MMID=5" & vbCrLf)
                                          End Sub)
-        Assert.Equal("LOG=OK;COMMID=5", COMM_GET_Envio_SINCRONO("ACTION=CL_IAM", 0))
+        Assert.Equal("LOG=OK;COMMID=5", COMM_GET_Envio_SINCRONO("ACTION=CL_IAM", 0).TrimEnd())
 
         ' Persistent channel: the parts are joined before the packet is processed.
         PROP_IDComunicacion = 0

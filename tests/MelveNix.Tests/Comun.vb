@@ -1,4 +1,5 @@
 Imports System.Threading
+Imports MelveNix
 
 ' The program keeps its state in modules, so the MelveNix tests run one at a time.
 <CollectionDefinition("MelveNix", DisableParallelization:=True)>
@@ -20,5 +21,13 @@ Friend Module Comun
     ' Events of the program's sockets come back through the WinForms message loop of this thread.
     Friend Sub UsarBucleDeMensajes()
         SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+    End Sub
+
+    ' The main window, its socket events coming back through this thread's message loop. Its connection
+    ' watchdog reads the login form, which the tests do not create, so it stays off.
+    Friend Sub NuevaVentanaPrincipal()
+        UsarBucleDeMensajes()
+        fMainForm = New frmMain
+        fMainForm.tmrConectadoAServer.Enabled = False
     End Sub
 End Module

@@ -37,6 +37,15 @@ Public Class FormulariosTests
         pServidor = Process.Start(psi)
         pServidor.StandardOutput.ReadLine()
 
+        Try
+            Preparar(iPuerto, iPuertoWeb)
+        Catch
+            Dispose()
+            Throw
+        End Try
+    End Sub
+
+    Private Sub Preparar(ByVal iPuerto As Integer, ByVal iPuertoWeb As Integer)
         sRutaApp = sCarpeta & Path.DirectorySeparatorChar
         sFicheroXMLConfig = sRutaApp & "XMLConfig_BClient.xml"
         cAppConfig = New clsAppConfig With {.Host = "127.0.0.1", .Puerto = iPuerto, .ID = 10, .Usuario = "ADMIN",
@@ -45,6 +54,7 @@ Public Class FormulariosTests
         UsarBucleDeMensajes()
         fMainForm = New frmMain
         Assert.True(REALIZA_LOGIN(False))
+        fMainForm.dtMedidoresYAgrupaciones = New DataTable ' TEMP
         Assert.True(fMainForm.MAIN_ReiniciaComunicacion())
     End Sub
 
@@ -160,14 +170,17 @@ Public Class FormulariosTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Try
+            pServidor.Kill()
+            pServidor.WaitForExit(5000)
+        Catch ex As Exception
+        End Try
+        Try
             For Each f As Form In cllFormsAbiertos
                 f.Dispose()
             Next
             cllFormsAbiertos = New Collection
             fMainForm.tcpCliente.Close()
             fMainForm.Dispose()
-            pServidor.Kill()
-            pServidor.WaitForExit(5000)
             Directory.Delete(sCarpeta, True)
         Catch ex As Exception
         End Try
