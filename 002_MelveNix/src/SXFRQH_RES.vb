@@ -135,11 +135,10 @@ Partial Public Class sxfrQH_RES
     Dim iSplit As Integer
 
     ''' <summary>
-    ''' This stays Nothing until the array is created, so indexing it before then throws
-    ''' NullReferenceException.
+    ''' One element per quarter-hour of the day (0 to 95).
     ''' </summary>
-    Dim dKW() As Double 'Vector para sumar el consumo por horas
-    Dim cColores() As Color
+    Dim dKW(95) As Double 'Vector para sumar el consumo por horas
+    Dim cColores(95) As Color
 
     Dim dtModelo As DataTable
 

@@ -109,7 +109,7 @@ Public Class frmADMIN_IndicesPUE
         For Each someRow As DataRow In tableAux.Rows
             row = dtAgrupaciones.NewRow
             row("IDAgrupacion") = someRow("IDAgrupacion")
-            row("NombreAgrupacion") = someRow("NombreAgrupacion")
+            row("NombreAgrupacion") = someRow("Agrupacion")
             dtAgrupaciones.Rows.Add(row)
 
         Next

@@ -285,7 +285,7 @@ Partial Public Class frmMain
         ' Reset before the request, so that if the reply does not refill it, no rows from an
         ' earlier call are copied.
         dtAgrupacionesAutorizadas = New DataTable
-        dtMedidoresYAgrupaciones = New DataTable
+        dtMedidoresYAgrupaciones = New DataTable("MedidoresYAgrupaciones")
 
         sRecibido = GET_Groups(sAEnviar)
         If sRecibido.Length >= 6 AndAlso sRecibido.Substring(0, 6).Trim.ToUpper = "ERROR:" Then

@@ -357,7 +357,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub sbtEditarPUE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sbtEditarPUE.Click
+    Private Sub sbtEditarPUE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sbtEditarPUE.Click, bbiPUE.ItemClick
 
         If Not fMainForm.EXISTE_CONEXION() Then Exit Sub
 

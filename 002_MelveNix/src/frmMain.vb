@@ -104,16 +104,13 @@ Partial Public Class frmMain
 #End Region
 
 #Region "CONTROL DE LAS POSICIONES DE LAS LINK LABEL"
-    Dim iLL_Top As Integer
+    Dim iLL_Top As Integer = 4
     Dim iLL_Top_PorAgrupacion As Integer
-    Dim iLL_Left As Integer
-    ''' <summary>
-    ''' Size is a structure, so this starts as 0 by 0 rather than Nothing. The Integer layout values
-    ''' around it start at 0.
-    ''' </summary>
-    Dim sLL_Tamaño As Size
-    Dim iLL_EspaciadoNormal As Integer
-    Dim iLL_Separador As Integer
+    Dim iLL_Left As Integer = 4
+    ' As the designer's template label lblControlColor (4, 4; 200 x 17); nothing else sets them.
+    Dim sLL_Tamaño As Size = New Size(200, 17)
+    Dim iLL_EspaciadoNormal As Integer = 20
+    Dim iLL_Separador As Integer = 10
 #End Region
 
 #Region "CONTROL SOBRE COMO CARGAR LA INFO EN EL TREEVIEW LATERAL"

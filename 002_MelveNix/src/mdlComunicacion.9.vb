@@ -581,7 +581,7 @@ Partial Module mdlComunicacion
                 End If
                 If H.Contains("PUEVALUE") = True Then
                     If IsNumeric(H.Item("PUEVALUE")) Then
-                        COMM_GET_PUE_PorDefecto = CDbl(H.Item("PUEVALUE"))
+                        COMM_GET_PUE_PorDefecto = CDbl(N2Local(H.Item("PUEVALUE")))
                         If COMM_GET_PUE_PorDefecto < 0 Then
                             COMM_GET_PUE_PorDefecto = 0
                         End If

@@ -182,6 +182,7 @@ Module mdlXML
             AñadirTablPaneles()
             AñadirTablaDisposiciones()
             AñadirTablaVentanas()
+            XML_tTempDisposiciones = XML_dsDisposiciones.Tables("Disposiciones")
 
             ' The file was missing at the check above, so append mode just creates it with
             ' this header and the data.
@@ -316,6 +317,8 @@ Module mdlXML
         XML_tTempDisposiciones.Columns.Add(cColumn)
         cColumn = New DataColumn("ViewGraphicsList", GetType(Integer))
         XML_tTempDisposiciones.Columns.Add(cColumn)
+        cColumn = New DataColumn("RibbonMinimized", GetType(Integer))
+        XML_tTempDisposiciones.Columns.Add(cColumn)
 
         'Añade primera disposicion
         rRow = XML_tTempDisposiciones.NewRow()
@@ -326,6 +329,7 @@ Module mdlXML
         rRow("Titulo") = My.Resources.UserMessages.TXT_NuevaDisposicionDeVentanas
         rRow("LastView") = "1"
         rRow("ViewGraphicsList") = "1"
+        rRow("RibbonMinimized") = "0"
         XML_tTempDisposiciones.Rows.Add(rRow)
 
         XML_dsDisposiciones.Tables.Add(XML_tTempDisposiciones)

@@ -232,11 +232,11 @@ Partial Public Class sxfrQH_RES
             If OPC_INI_MostrarEuros Then
                 sLin1 = TXT_QH_Linea2
                 sLin1 = String.Format(sLin1, sHora, 0.ToString(sDecimalesKWH), sGND _
-                                      , TXT_GastoExtraordinario, sGNDHasta)
+                                      , TXT_GastoExtraordinario, 0.ToString(sDecimalesKWH), sGNDHasta)
             Else
                 sLin1 = TXT_QH_Linea2_SinEuros
                 sLin1 = String.Format(sLin1, sHora, 0.ToString(sDecimalesKWH) _
-                                      , TXT_GastoExtraordinario)
+                                      , TXT_GastoExtraordinario, 0.ToString(sDecimalesKWH))
             End If
 
             ChartControl.Titles(1).Text = sLin1

@@ -11,6 +11,7 @@ Namespace Dart.PowerTCP.Sockets
     Public Class Tcp
         Inherits Component
 
+        ' EndConnect and Trace are there for the handlers: nothing connects asynchronously or traces.
         Public Event EndConnect(ByVal sender As Object, ByVal e As ExceptionEventArgs)
         Public Event EndReceive(ByVal sender As Object, ByVal e As SegmentEventArgs)
         Public Event Trace(ByVal sender As Object, ByVal e As SegmentEventArgs)

@@ -82,6 +82,7 @@ Namespace DevExpress.XtraEditors
             _props = CreateRepositoryItem()
             _props.OwnerEdit = Me
             SetStyle(ControlStyles.Selectable, False)
+            SetStyle(ControlStyles.SupportsTransparentBackColor, True)
             _inner = CreateInnerControl()
             If _inner IsNot Nothing Then
                 _inner.Dock = DockStyle.Fill

@@ -67,6 +67,8 @@ Namespace DevExpress.XtraEditors
             End Get
             Set(value As BorderStyles)
                 MyBase.BorderStyle = If(value = BorderStyles.NoBorder OrElse value = BorderStyles.Default, Windows.Forms.BorderStyle.None, Windows.Forms.BorderStyle.FixedSingle)
+                ' Mono draws no text in a bordered auto-size Label through TextRenderer; GDI+ text shows.
+                UseCompatibleTextRendering = (MyBase.BorderStyle <> Windows.Forms.BorderStyle.None)
             End Set
         End Property
 
@@ -188,6 +190,16 @@ Namespace DevExpress.XtraEditors
             If TypeOf _imageList Is ImageCollection Then imgs = DirectCast(_imageList, ImageCollection).Images
             If TypeOf _imageList Is ImageList Then imgs = DirectCast(_imageList, ImageList).Images
             If imgs IsNot Nothing AndAlso _imageIndex >= 0 AndAlso _imageIndex < imgs.Count Then Image = DirectCast(imgs(_imageIndex), Image)
+        End Sub
+
+        ' An image-only button whose image the resources lack shows its tooltip instead.
+        Protected Overrides Sub OnPaint(e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            If Image Is Nothing AndAlso Text = "" AndAlso Not String.IsNullOrEmpty(ToolTip) Then
+                Using f As New Font(Font.FontFamily, 7)
+                    TextRenderer.DrawText(e.Graphics, ToolTip, f, ClientRectangle, If(Enabled, ForeColor, SystemColors.GrayText))
+                End Using
+            End If
         End Sub
 
         Private Sub ApplyAppearance()

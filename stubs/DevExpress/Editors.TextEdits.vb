@@ -796,6 +796,7 @@ Namespace DevExpress.XtraEditors
         Inherits ButtonEdit
 
         Public Event OpenLink As OpenLinkEventHandler
+        Public Property BorderStyle As BorderStyles
 
         Public Sub New()
             AddHandler Link.LinkClicked, Sub() PerformOpenLink()

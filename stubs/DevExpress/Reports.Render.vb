@@ -66,8 +66,11 @@ Namespace DevExpress.XtraReports.UI
             If Rpt.Landscape AndAlso pageW < pageH Then pageW = Rpt.PageHeight : pageH = Rpt.PageWidth
             _scale = CSng(96 / Rpt.Dpi)
             Dim ph As PageHeaderBand = Band(Of PageHeaderBand)(), pf As PageFooterBand = Band(Of PageFooterBand)()
-            Dim top As Single = Rpt.Margins.Top + If(ph Is Nothing, 0, ph.HeightF)
-            Dim bottom As Single = pageH - Rpt.Margins.Bottom - If(pf Is Nothing, 0, pf.HeightF)
+            ' The margin bands are as tall as the margins (the designer may set either).
+            Dim mTop As Single = Math.Max(Rpt.Margins.Top, If(Band(Of TopMarginBand)()?.HeightF, 0))
+            Dim mBottom As Single = Math.Max(Rpt.Margins.Bottom, If(Band(Of BottomMarginBand)()?.HeightF, 0))
+            Dim top As Single = mTop + If(ph Is Nothing, 0, ph.HeightF)
+            Dim bottom As Single = pageH - mBottom - If(pf Is Nothing, 0, pf.HeightF)
 
             ' Pagination by band heights
             Dim pages As New List(Of List(Of Placed)) From {New List(Of Placed)}
@@ -92,13 +95,13 @@ Namespace DevExpress.XtraReports.UI
                 _g.Clear(Color.White)
                 _g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
                 DrawBand(Band(Of TopMarginBand)(), 0)
-                DrawBand(ph, Rpt.Margins.Top)
+                DrawBand(ph, mTop)
                 For Each p As Placed In page
                     If p.Row >= 0 Then SetRow(p.Row)
                     DrawBand(p.Band, p.Y)
                 Next
                 DrawBand(pf, bottom)
-                DrawBand(Band(Of BottomMarginBand)(), pageH - Rpt.Margins.Bottom)
+                DrawBand(Band(Of BottomMarginBand)(), pageH - mBottom)
                 _g.Dispose()
                 result.Add(bmp)
             Next

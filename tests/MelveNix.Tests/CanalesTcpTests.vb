@@ -47,7 +47,7 @@ Public Class CanalesTcpTests
 
     ' The main window with its persistent channel connected to a listener, receiving.
     Private Shared Sub ConectarCanalPermanente(ByVal puerto As Integer)
-        If fMainForm Is Nothing Then NuevaVentanaPrincipal()
+        NuevaVentanaPrincipal()
         fMainForm.tcpCliente.Connect("127.0.0.1", puerto)
         ReDim COMM_Buffer(fMainForm.tcpCliente.ReceiveBufferSize - 1)
         COMM_Parte_Recibida = ""

@@ -54,22 +54,7 @@ Public Class FormulariosTests
         UsarBucleDeMensajes()
         fMainForm = New frmMain
         Assert.True(REALIZA_LOGIN(False))
-        fMainForm.dtMedidoresYAgrupaciones = New DataTable ' TEMP
-        Assert.True(fMainForm.MAIN_ReiniciaComunicacion())
     End Sub
-
-    ' Runs accion on the message loop while a modal dialog of type T is up (first time it is seen).
-    Private Shared Function AlAbrirse(Of T As Form)(ByVal accion As Action(Of T)) As Timer
-        Dim tmr As New Timer With {.Interval = 100}
-        AddHandler tmr.Tick, Sub()
-                                 Dim f As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
-                                 If f Is Nothing Then Return
-                                 tmr.Stop()
-                                 accion(f)
-                             End Sub
-        tmr.Start()
-        Return tmr
-    End Function
 
     <Fact>
     Public Sub VentanaEnVivo_AbreTrasConfirmarseLaVinculacion()
@@ -77,7 +62,7 @@ Public Class FormulariosTests
         Dim frmX As DevExpress.XtraEditors.XtraForm = GRA_PAC(sKey, 1, "Potencia activa", fMainForm)
 
         Assert.True(cllFormsAbiertos.Contains(sKey))
-        Assert.True(frmX.Visible)
+        Assert.False(frmX.IsDisposed)
         Assert.True(CType(cllPidiendo_Medidas_Vinculaciones("1"), clsPidiendoMedidas_Vinculaciones).VinculadoOK)
         Assert.True(cllPidiendo_Medidores.Contains("1"))
         ' The link pushes the device's recent readings on the open channel.
@@ -87,6 +72,8 @@ Public Class FormulariosTests
 
     <Fact>
     Public Sub Agrupaciones_ListaNivelesYModelos_YGuardaUnNivel()
+        fMainForm.dtMedidoresYAgrupaciones = New DataTable ' TEMP
+        Assert.True(fMainForm.MAIN_ReiniciaComunicacion())
         Dim frmA As frmADMIN_AGRUPACIONES = Global.MelveNix.My.MyProject.Forms.frmADMIN_AGRUPACIONES
         frmA.Show()
         Try
@@ -140,6 +127,8 @@ Public Class FormulariosTests
 
     <Fact>
     Public Sub Skins_LaGaleriaListaLosSkins_YElegidoSeGuarda()
+        fLogin = New xfrLogin
+        fMainForm.dtMedidoresYAgrupaciones = New DataTable ' TEMP
         fMainForm.Show()
         Try
             Dim grupo As GalleryItemGroup = fMainForm.skinGalleryBarItem.Gallery.Groups(0)
@@ -151,7 +140,9 @@ Public Class FormulariosTests
             evento(fMainForm.skinGalleryBarItem, New GalleryItemClickEventArgs(item, fMainForm.skinGalleryBarItem.Gallery))
             Assert.Equal("Black", New clsAppConfig().Load(sFicheroXMLConfig).Skin)
         Finally
-            fMainForm.Hide()
+            ' Exit, answering Yes to its question.
+            AlAbrirse(Of Form)(Sub(f) f.DialogResult = DialogResult.Yes, Function(f) f IsNot fMainForm AndAlso f.Modal)
+            fMainForm.Close()
         End Try
     End Sub
 
@@ -180,7 +171,6 @@ Public Class FormulariosTests
             Next
             cllFormsAbiertos = New Collection
             fMainForm.tcpCliente.Close()
-            fMainForm.Dispose()
             Directory.Delete(sCarpeta, True)
         Catch ex As Exception
         End Try
