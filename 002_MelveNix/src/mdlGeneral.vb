@@ -156,11 +156,14 @@ Module mdlGeneral
         fLogin = New xfrLogin
 
         For iIntento As Integer = 1 To 3
-            ' El inicio automático solo se salta el formulario en el primer intento.
-            If Not (iIntento = 1 And cAppConfig.AutoLogin) Then
-                fLogin.OK = False
-                fLogin.ShowDialog()
-                If Not fLogin.OK Then Return False
+            ' Con inicio automático (solo el primer intento) tmrAutoLogin oculta el formulario en cuanto se carga.
+            Dim bAutomatico As Boolean = (iIntento = 1 And cAppConfig.AutoLogin)
+            fLogin.OK = False
+            fLogin.tmrAutoLogin.Enabled = bAutomatico
+            fLogin.ShowDialog()
+            fLogin.tmrAutoLogin.Enabled = False
+            If Not fLogin.OK And Not bAutomatico Then Return False
+            If fLogin.OK Then
                 cAppConfig.Host = fLogin.SERVER
                 cAppConfig.Puerto = fLogin.PORT
                 cAppConfig.ID = fLogin.ID
@@ -172,7 +175,11 @@ Module mdlGeneral
                 cAppConfig.Save(sFicheroXMLConfig, cAppConfig)
             End If
 
-            If REALIZA_LOGIN(False) Then Return True
+            If REALIZA_LOGIN(False) Then
+                ' frmMain_Load la cierra al terminar el arranque.
+                DevExpress.XtraSplashScreen.SplashScreenManager.ShowForm(fLogin, GetType(INICIO_Splash), True, True, False)
+                Return True
+            End If
 
             Beep()
             XtraMessageBox.Show(fLogin, My.Resources.UserMessages.MSG_ERROR_IDNombreOClaveInvalidos, MSG_Caption, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

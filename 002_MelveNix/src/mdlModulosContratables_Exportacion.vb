@@ -59,7 +59,7 @@ Module mdlModulosContratables_Exportacion
                 Select Case sFormName
                     Case "SXFRMEDIDAS", _
                         "SXFRGASTOINSTANTANEO", _
-                        "SXFRPOTENCIAACTIVA", _
+                        "SXFRPOTENCIAACTIVA_LINEA", _
                         "SXFRPOTENCIAAPARENTE_LINEA", _
                         "SXFRPOTENCIAREACTIVA_LINEA", _
                         "SXFRCOSENOPHI", _

@@ -12,6 +12,7 @@ Public Class AdminTests
     Public Sub Sonda()
         Using s As New Sesion(20, "GESTOR", "GESTOR20")
             s.Arrancar()
+            fMainForm.tmrConectadoAServer.Enabled = False
             fMainForm.bbtnADMIN_Dispositivos.PerformClick()
             Dim f As frmADMIN_Dispositivos = Abierto(Of frmADMIN_Dispositivos)()
             Dim u = f.uAgrYDisp
@@ -25,10 +26,38 @@ Public Class AdminTests
                                    x.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
                                End Sub, Function(x) x.Text = "Nueva Agrupación")
             u.sbtGROUP_Agregar.PerformClick()
-            Dim dt As DataTable = u.lbcAgrupaciones.DataSource
-            For Each r As DataRow In dt.Rows
+            u.lbcAgrupaciones.SelectedValue = 131
+            Console.WriteLine("grupo sel {0} disp={1}", u.Column_IDAgrupacion, CType(u.lbcDispositivos.DataSource, DataTable).Rows.Count)
+            AlAbrirse(Of frmADMIN_VincularDispositivo)(Sub(x)
+                                   Console.WriteLine(x.lbcDispositivos.DataSource.GetType.FullName & " " & x.lbcDispositivos.ValueMember & " " & x.lbcDispositivos.DisplayMember)
+                                   For Each r As DataRow In CType(x.lbcDispositivos.DataSource, DataTable).Rows
+                                       Console.WriteLine("  disp " & String.Join("|", r.ItemArray))
+                                   Next
+                                   x.lbcDispositivos.SelectedValue = 6
+                                   x.sbtVincular.PerformClick()
+                               End Sub)
+            u.sbtDISP_Agregar.PerformClick()
+            For Each r As DataRow In CType(u.lbcDispositivos.DataSource, DataTable).Rows
+                Console.WriteLine("  en grupo " & String.Join("|", r.ItemArray))
+            Next
+            AlAbrirse(Of frmADMIN_DatosAgrupacion)(Sub(x)
+                                   Console.WriteLine("datos '{0}' '{1}'", x.txtAgrupacion_Descripcion.Text, x.txtAgrupacion_Observaciones.Text)
+                                   x.txtAgrupacion_Observaciones.Text = "Vitrinas"
+                                   x.sbtGROUP_Guardar.PerformClick()
+                               End Sub)
+            u.sbtGROUP_Editar.PerformClick()
+            For Each r As DataRow In CType(u.lbcAgrupaciones.DataSource, DataTable).Rows
                 Console.WriteLine(String.Join("|", r.ItemArray))
             Next
+            AlAbrirse(Of Form)(Sub(x)
+                                   Console.WriteLine("form {0} '{1}'", x.GetType.FullName, x.Text)
+                                   x.DialogResult = DialogResult.Yes
+                               End Sub, Function(x) x.Text = MSG_Caption)
+            u.sbtDISP_Eliminar.PerformClick()
+            Console.WriteLine("disp tras quitar={0}", CType(u.lbcDispositivos.DataSource, DataTable).Rows.Count)
+            AlAbrirse(Of Form)(Sub(x) x.DialogResult = DialogResult.Yes, Function(x) x.Text = MSG_Caption)
+            u.sbtGROUP_Eliminar.PerformClick()
+            Console.WriteLine("grupos tras quitar={0}", CType(u.lbcAgrupaciones.DataSource, DataTable).Rows.Count)
         End Using
     End Sub
 End Class

@@ -33,7 +33,7 @@ Friend Module Comun
 
     ' Runs accion on the message loop once a visible form of type T (meeting cond) is up, e.g. a modal dialog.
     Friend Sub AlAbrirse(Of T As Form)(ByVal accion As Action(Of T), Optional ByVal cond As Func(Of T, Boolean) = Nothing)
-        Dim tmr As New Timer With {.Interval = 100}
+        Dim tmr As New System.Windows.Forms.Timer With {.Interval = 100}
         AddHandler tmr.Tick, Sub()
                                  Dim f As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible AndAlso (cond Is Nothing OrElse cond(x)))
                                  If f Is Nothing Then Return

@@ -19,28 +19,21 @@ Public Class ConsultasTests
         Using s As New Sesion()
             s.Arrancar()
             Elegir(10, "Contador General")
-            fMainForm.bbiConsumosMensual.PerformClick()
-            For Each f As Form In fMainForm.MdiChildren
-                Console.WriteLine(f.Name & " | " & f.Text)
-            Next
-            Dim fq As sxfrConsumosMensuales = fMainForm.MdiChildren.OfType(Of sxfrConsumosMensuales).First
-            Dim dt As DataTable = fq.grdConsumos.DataSource
-            For Each c As DataColumn In dt.Columns : Console.Write(c.ColumnName & " | ") : Next
-            Console.WriteLine()
-            For Each r As DataRow In dt.Rows.Cast(Of DataRow).Take(4)
-                Console.WriteLine(String.Join(" | ", r.ItemArray.Select(Function(x) x.ToString)))
-            Next
-            Console.WriteLine(dt.Rows.Count & " " & fq.cmbMes.SelectedIndex & " " & fq.speAño.Text)
+            Dim tcp As New Dart.PowerTCP.Sockets.Tcp
+            Try
+                tcp.Connect(CONEX_HOST, CONEX_PUERTO_CONEXION)
+                Console.WriteLine("c1 " & tcp.Connected & CONEX_HOST & CONEX_PUERTO_CONEXION)
+                Application.DoEvents()
+                Console.WriteLine("c2 " & tcp.Connected)
+                tcp.Send("ACTION=GETCONSMES;COMMID=" & PROP_IDComunicacion & ";IDCUST=10;ID=101;GET_DATE=2026/12" & vbCrLf)
+                Console.WriteLine("c3 " & tcp.Stream.Read(vbCrLf).Length)
+            Catch ex As Exception
+                Console.WriteLine(ex.ToString)
+            End Try
             Dim sw As Stopwatch = Stopwatch.StartNew()
             For i As Integer = 1 To 30
                 Dim sR As String = COMM_GET_Envio_SINCRONO("ACTION=GETCONSMES;COMMID=" & PROP_IDComunicacion & ";IDCUST=10;ID=101;GET_DATE=2026/12", 5000)
                 Console.WriteLine(sw.ElapsedMilliseconds & " " & sR.Length & " " & Left(sR, 30))
-            Next
-            For k As Integer = 1 To 4
-                fq.Close()
-                fMainForm.bbiConsumosMensual.PerformClick()
-                fq = fMainForm.MdiChildren.OfType(Of sxfrConsumosMensuales).First
-                Console.WriteLine("again " & CType(fq.grdConsumos.DataSource, DataTable).Rows.Count)
             Next
             If IO.File.Exists(sPathLOG_DEBUG) Then Console.WriteLine(IO.File.ReadAllText(sPathLOG_DEBUG))
             If IO.File.Exists(sPathLOG_DEBUG_ERROR) Then Console.WriteLine(IO.File.ReadAllText(sPathLOG_DEBUG_ERROR))

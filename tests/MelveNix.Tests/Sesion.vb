@@ -43,6 +43,7 @@ Public Class Sesion
                                             .WebAPI = "http://127.0.0.1:" & PuertoWeb, .RutaCierres = sRutaApp & "EXPORT"}
         cAppConfig.Clave_Descifrada(sClave)
         fMainForm = New frmMain
+        fLogin = New xfrLogin
     End Sub
 
     ' The start after the login form: REALIZA_LOGIN, then the main window (its Load does the start-up work).
