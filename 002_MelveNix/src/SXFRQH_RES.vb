@@ -132,7 +132,7 @@ Partial Public Class sxfrQH_RES
 
     Dim bActualizandoGraficoQH As Boolean
     Dim bPRIMER_CAMBIO_DIA As Boolean
-    Dim iSplit As Integer
+    Dim iSplit As Integer = 140
 
     ''' <summary>
     ''' One element per quarter-hour of the day (0 to 95).
@@ -142,12 +142,12 @@ Partial Public Class sxfrQH_RES
 
     Dim dtModelo As DataTable
 
-    Dim sNombreConsumoSinDefinir As String
-    Dim sTituloHorasConsumo As String
-    Dim sTCS_Horas As String
+    Dim sNombreConsumoSinDefinir As String = My.Resources.UserMessages.DATA_QH_NombreDeConsumoSinDefinir
+    Dim sTituloHorasConsumo As String = My.Resources.UserMessages.DATA_QH_NombreDeConsumoSinDefinir
+    Dim sTCS_Horas As String = My.Resources.UserMessages.DATA_QH_TituloChartParaSeleccion_Horas
     Dim sTCS_KWDelModelo As String
     Dim sTCS_PotenciaMediaEfectiva As String
-    Dim sTCS_Consumo As String
+    Dim sTCS_Consumo As String = My.Resources.UserMessages.DATA_QH_TituloChartParaSeleccion_Consumo
     Dim sTCS_CO2 As String
     Dim StrVertical_Centro As Strip
     Dim bAñadiendoQH As Boolean

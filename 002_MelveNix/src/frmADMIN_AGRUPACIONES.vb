@@ -35,6 +35,11 @@ Public Class frmADMIN_AGRUPACIONES
     End Sub
 
     Private Sub InitializeComponent()
+        ' El tamaño primero: los controles anclados guardan su distancia a los bordes del tamaño al que se añaden.
+        ClientSize = New Size(792, 416)
+        MinimumSize = New Size(600, 300)
+        Name = "frmADMIN_AGRUPACIONES"
+        Text = My.Resources.GUI.FORMCAPTION_ADMIN_Agrupaciones
         lblAgrupacion_Caption = New LabelControl With {.Location = New Point(12, 15), .Text = "Agrupación:"}
         lueAgrupaciones = New LookUpEdit With {.Location = New Point(90, 12), .Size = New Size(300, 20)}
         lueAgrupaciones.Properties.DisplayMember = "Agrupacion"
@@ -57,10 +62,6 @@ Public Class frmADMIN_AGRUPACIONES
         sbtMOD_Eliminar = NuevoBoton(grpModelos, 2, "Eliminar")
 
         Controls.AddRange(New Control() {lblAgrupacion_Caption, lueAgrupaciones, grpNiveles, grpModelos})
-        ClientSize = New Size(792, 416)
-        MinimumSize = New Size(600, 300)
-        Name = "frmADMIN_AGRUPACIONES"
-        Text = My.Resources.GUI.FORMCAPTION_ADMIN_Agrupaciones
     End Sub
 
     ''' <summary>Rejilla de solo lectura que llena el grupo sobre sus botones; aColumnas: campo, título, campo, título...</summary>

@@ -266,6 +266,7 @@ Partial Public Class frmMain
                     myLocation = New Point(iPosX, iPosY)
 
 
+                    CObj(myForm).PanelNumber = 0
                     myForm.MdiParent = Me
                     myForm.Location = myLocation
                     myForm.Activate()

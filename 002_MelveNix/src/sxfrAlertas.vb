@@ -32,6 +32,7 @@ Public Class sxfrAlertas
 
         '1. Identificación: del cliente y agrupación (ambos pueden ser nothing)
         If IdentificacionDeAgrupacion > 0 Then m_IDAgrupacion = IdentificacionDeAgrupacion
+        m_Agrupacion = NombreAgrupacion
 
         '2. Captions del Form
         lblCaption.Text = String.Format(My.Resources.UserMessages.DATA_VARIOS_LABEL_Agrupacion, NombreAgrupacion)

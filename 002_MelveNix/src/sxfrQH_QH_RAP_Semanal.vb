@@ -693,6 +693,7 @@ Public Class sxfrQH_QH_RAP_Semanal
 
             If Variable = TipoVariable.CosenoPHI Then
 
+                If dTotalHoras_Real > 0 Then dConsumoGastado /= dTotalHoras_Real
                 sLinea3 = String.Format(TXT_QH_RAP_Linea2, TXT_PHIMedio, dConsumoGastado.ToString(DecimalesSegunValor(dConsumoGastado)), _Unidad.Trim)
                 Me.ChartControl.Titles(1).Text = sLinea3
                 Me.ChartControl.Titles(2).Text = ("")

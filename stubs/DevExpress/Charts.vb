@@ -279,7 +279,16 @@ Namespace DevExpress.XtraCharts
             End Set
         End Property
         Public Property DataSource As Object
-        Public Property Visible As Boolean = True
+        Private _visible As Boolean = True
+        Public Property Visible As Boolean
+            Get
+                Return _visible
+            End Get
+            Set(value As Boolean)
+                _visible = value
+                If Owner IsNot Nothing Then Owner.Changed()
+            End Set
+        End Property
         Public Property ShowInLegend As Boolean = True
         Public Property LegendText As String
         Public Property Label As SeriesLabelBase = New PointSeriesLabel()
@@ -946,7 +955,18 @@ Namespace DevExpress.XtraCharts
 
     Public Class TitleBase
         Inherits ChartElement
+        Friend Chart As ChartControl
+        Private _text As String
+        ' A chart's title redraws the chart when its text changes.
         Public Property Text As String
+            Get
+                Return _text
+            End Get
+            Set(value As String)
+                _text = value
+                If Chart IsNot Nothing Then Chart.Changed()
+            End Set
+        End Property
         Public Property TextColor As Color = Color.Empty
         Public Property Font As Font
         Public Property Visible As Boolean = True
@@ -997,6 +1017,10 @@ Namespace DevExpress.XtraCharts
         Private ReadOnly _owner As ChartControl
         Friend Sub New(owner As ChartControl)
             _owner = owner
+        End Sub
+        Protected Overrides Sub InsertItem(index As Integer, item As ChartTitle)
+            item.Chart = _owner
+            MyBase.InsertItem(index, item)
         End Sub
         Public Sub AddRange(items As ChartTitle())
             For Each t As ChartTitle In items

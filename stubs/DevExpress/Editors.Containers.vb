@@ -487,9 +487,23 @@ Namespace DevExpress.XtraEditors
                     Controls.SetChildIndex(shown, 0)
                 End If
                 _splitter.Visible = Not (hide1 OrElse hide2)
+                ' The docked sizes at once: designer code anchors the panels' children while layout is suspended.
+                Dim cs = ClientSize, used = If(hide1 OrElse hide2, 0, _position + If(_horizontal, _splitter.Width, _splitter.Height))
+                For Each p As SplitGroupPanel In {Panel1, Panel2}
+                    If p.Dock = DockStyle.Fill Then
+                        p.Size = If(_horizontal, New Size(Math.Max(0, cs.Width - used), cs.Height), New Size(cs.Width, Math.Max(0, cs.Height - used)))
+                    ElseIf p Is fixedP Then
+                        p.Size = If(_horizontal, New Size(_position, cs.Height), New Size(cs.Width, _position))
+                    End If
+                Next
             Finally
                 _layingOut = False
             End Try
+        End Sub
+
+        Protected Overrides Sub OnSizeChanged(e As EventArgs)
+            MyBase.OnSizeChanged(e)
+            LayoutPanels()
         End Sub
 
         Private Sub OnSplitterMoved(sender As Object, e As SplitterEventArgs)

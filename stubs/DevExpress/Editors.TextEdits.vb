@@ -174,7 +174,7 @@ Namespace DevExpress.XtraEditors
             _buttonPanel.Controls.Clear()
             For Each eb In Properties.Buttons
                 If Not eb.Visible OrElse (HasOwnDropDown AndAlso (eb.Kind = ButtonPredefines.Combo OrElse eb.Kind = ButtonPredefines.DropDown)) Then Continue For
-                Dim b As New Button With {.Text = ButtonText(eb), .Image = eb.Image, .Enabled = eb.Enabled, .Tag = eb,
+                Dim b As New Button With {.Text = ButtonText(eb), .Image = If(eb.Kind = ButtonPredefines.Glyph, eb.Image, Nothing), .Enabled = eb.Enabled, .Tag = eb,
                     .Margin = Padding.Empty, .FlatStyle = FlatStyle.Flat, .TabStop = False,
                     .Width = If(eb.Width > 0, eb.Width, If(eb.Caption <> "" AndAlso eb.Kind = ButtonPredefines.Glyph, TextRenderer.MeasureText(eb.Caption, Font).Width + 10, 20)),
                     .Height = Math.Max(Height - 2, 16)}
@@ -182,7 +182,8 @@ Namespace DevExpress.XtraEditors
                 _buttonPanel.Controls.Add(b)
             Next
             _buttonPanel.ResumeLayout()
-            Dim hide = Properties.TextEditStyle = TextEditStyles.HideTextEditor AndAlso _buttonPanel.Controls.Count > 0
+            ' A combo or date picker stays shown: it is where the value is seen and chosen.
+            Dim hide = Properties.TextEditStyle = TextEditStyles.HideTextEditor AndAlso Not HasOwnDropDown AndAlso _buttonPanel.Controls.Count > 0
             Inner.Visible = Not hide
             _buttonPanel.Dock = If(hide, DockStyle.Fill, DockStyle.Right)
             If Box IsNot Nothing AndAlso Properties.TextEditStyle = TextEditStyles.DisableTextEditor Then Box.ReadOnly = True

@@ -256,17 +256,17 @@ Module Queries
     End Function
 
     Function EvoCons(q As Req) As String
-        Return Tbl("GETEVOCONS", "FECHA;CONSUMO;CO2;QH", Periods(q).Select(Function(p) New Object() {p.Key, p.Sum(Function(x) x.EA), p.Sum(Function(x) x.CO2), p.Count}))
+        Return Tbl("GETEVOCONS", "FECHA;CONSUMO;CO2;QH", Periods(q).Select(Function(p) New Object() {p.Key, p.Sum(Function(x) x.COST), p.Sum(Function(x) x.CO2), p.Count}))
     End Function
 
-    ''' <summary>GETEVOGND / GETDIARYEXPEND: per day (or month) and level, the excess energy (GND); level list after the end.</summary>
+    ''' <summary>GETEVOGND / GETDIARYEXPEND: per day (or month) and level, the cost of the excess energy (GND; EXPEND = the
+    ''' level's whole cost); level list after the end.</summary>
     Function Gnd(q As Req, name As String, withColor As Boolean) As String
         Dim g = Gid(q), rows As New List(Of Object())
         For Each p In Periods(q)
             For Each lv In p.GroupBy(Function(x) Calc.LevelAt(g, x.T).Item1).Where(Function(x) x.Key IsNot Nothing)
-                Dim gnd1 = lv.Sum(Function(x) Math.Max(0, x.EA - Calc.LevelTo(lv.Key)))
-                Dim expend = lv.Sum(Function(x) If(x.EA > 0, x.COST * Math.Max(0, x.EA - Calc.LevelTo(lv.Key)) / x.EA, 0))
-                rows.Add(If(withColor, New Object() {p.Key, lv.Key!IDLEVEL, gnd1}, New Object() {p.Key, lv.Key!IDLEVEL, expend, gnd1, lv.First.PER}))
+                Dim gnd1 = lv.Sum(Function(x) If(x.EA > 0, x.COST * Math.Max(0, x.EA - Calc.LevelTo(lv.Key)) / x.EA, 0))
+                rows.Add(If(withColor, New Object() {p.Key, lv.Key!IDLEVEL, gnd1}, New Object() {p.Key, lv.Key!IDLEVEL, lv.Sum(Function(x) x.COST), gnd1, lv.First.PER}))
             Next
         Next
         Dim levels = String.Join(";", Db.Rows("levels", "IDGROUP", g).Select(Function(r) r!IDLEVEL & "=" & Wire.V(r!DESC).Replace("=", "-") & If(withColor, CStr(r!COLOR), "")))
@@ -349,12 +349,14 @@ Module Queries
                        "MAX=" & Wire.F(lv.Select(Function(r) Db.Num(r!TO)).DefaultIfEmpty(0).Max) & ";")
     End Function
 
+    ''' <summary>GETDEVIATIONBYGROUP: per day the cost of the energy, of the part the levels admit, of the excess and of what
+    ''' was saved below the levels, all at the quarter-hour's price.</summary>
     Function Deviation(q As Req) As String
         Dim g = Gid(q), sum = q.S("SUMMARY").ToUpper = "TRUE", name = If(sum, "DEVBYGROUP_SUMMARY", "DEVBYGROUP")
         Dim days = Calc.Days(g, q.D("FROM"), q.D("TO")).GroupBy(Function(x) x.T.Date).Select(Function(d)
-                                                                                                  Dim v = d.Select(Function(x) Tuple.Create(x.EA, Calc.LevelTo(Calc.LevelAt(g, x.T).Item1))).ToList
-                                                                                                  Dim un = v.Sum(Function(x) Math.Max(0, x.Item1 - x.Item2)), tot = v.Sum(Function(x) x.Item1)
-                                                                                                  Return New Object() {d.Key, tot, tot - un, un, v.Sum(Function(x) If(x.Item2 < Double.MaxValue, Math.Max(0, x.Item2 - x.Item1), 0))}
+                                                                                                  Dim v = d.Select(Function(x) Tuple.Create(x.EA, Calc.LevelTo(Calc.LevelAt(g, x.T).Item1), If(x.EA > 0, x.COST / x.EA, Calc.PriceOf(x.PER, x.T.Date)))).ToList
+                                                                                                  Dim un = v.Sum(Function(x) Math.Max(0, x.Item1 - x.Item2) * x.Item3), tot = v.Sum(Function(x) x.Item1 * x.Item3)
+                                                                                                  Return New Object() {d.Key, tot, tot - un, un, v.Sum(Function(x) If(x.Item2 < Double.MaxValue, Math.Max(0, x.Item2 - x.Item1) * x.Item3, 0))}
                                                                                               End Function).ToList
         If sum Then
             Return Tbl(name, "TOTAL;ADMITTED;UNWANTED;SAVED", {Enumerable.Range(1, 4).Select(Function(i) CObj(days.Sum(Function(r) CDbl(r(i))))).ToArray}, "IDGROUP=" & g)

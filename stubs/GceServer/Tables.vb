@@ -46,8 +46,8 @@ Module Tables
             "FISCAL/Boolean;IDDEV/Int32;NAME/String;ZONE/String;DEVTYPE/String;READTYPE/String;HOST/String;PORT/Int32;VERSION/String;ENABLED/Boolean;SECONDS/String;CO2/String;BEGIN/String;END/String;IDCUST/Int32;CUSTOMER/String;CURRENCY/Int32",
             Db.Rows("devices", "IDCUST", q.I("IDCUST")).Select(Function(r) New Object() {B(r!FISCAL), r!IDDEV, r!NAME, r!ZONE, r!DEVTYPE, r!READTYPE, r!HOST, r!PORT,
                 r!VERSION, B(r!ENABLED), r!READSECONDS, r!CO2, r!BEGIN, "", r!IDCUST, Db.Find("customers", "IDCUST", r!IDCUST)!NAME, Db.Find("customers", "IDCUST", r!IDCUST)!IDCURRENCY}))
-        Defs("RES_QH_BYIDGROUP") = Function(q) PA("RES_QH_BYIDGROUP", "FECHAHORA/DateTime;ENERGIA/Double;COSTE/Double;CO2/Double",
-            Calc.GrpQh(q.I("IDGROUP"), q.D("FROM"), q.D("TO").Date.AddDays(1)).Select(Function(x) New Object() {x.T, x.EA, x.COST, x.CO2}))
+        Defs("RES_QH_BYIDGROUP") = Function(q) PA("RES_QH_BYIDGROUP", "FECHAHORA/DateTime;ENERGIA/Double;COSTE/Double;CO2/Double;EXTRA/Double",
+            Calc.GrpQh(q.I("IDGROUP"), q.D("FROM"), q.D("TO").Date.AddDays(1)).Select(Function(x) New Object() {x.T, x.EA, x.COST, x.CO2, Calc.Excess(q.I("IDGROUP"), x)}))
         Defs("MEASURES_BY_DEVICE") = Function(q) PA("MEASURES_BY_DEVICE", "Periodo_Inicio/DateTime;Periodo_Fin/DateTime;Cantidad/Double",
             Db.Rows("relatedmeasures", "IDREL", q.I("ID")).Where(Function(r) InDays(r!FROM, q.D("FROM"), q.D("TO"))).
                 Select(Function(r) New Object() {Db.ParseDate(r!FROM), Db.ParseDate(r!TO), Db.Num(r!QTY)}))

@@ -10,54 +10,54 @@ Public Class AdminTests
 
     <Fact>
     Public Sub Sonda()
+        Dim ci = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES")
         Using s As New Sesion(20, "GESTOR", "GESTOR20")
             s.Arrancar()
             fMainForm.tmrConectadoAServer.Enabled = False
+            Dim wd As New System.Windows.Forms.Timer With {.Interval = 500}
+            AddHandler wd.Tick, Sub()
+                                    For Each x As Form In Application.OpenForms.Cast(Of Form).ToList
+                                        If x.GetType.Name = "MessageBoxForm" Then
+                                            Console.WriteLine("MSGBOX: " & String.Join(" / ", x.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                                            Console.Out.Flush()
+                                            x.Close()
+                                        End If
+                                    Next
+                                End Sub
+            wd.Start()
             fMainForm.bbtnADMIN_Dispositivos.PerformClick()
             Dim f As frmADMIN_Dispositivos = Abierto(Of frmADMIN_Dispositivos)()
             Dim u = f.uAgrYDisp
-            Console.WriteLine("cli={0} grupos={1} alertas={2} agregar={3} editar={4}", u.lueClientes.EditValue, CType(u.lbcAgrupaciones.DataSource, DataTable).Rows.Count, u.sbtGROUP_Alertas.Enabled, u.sbtGROUP_Agregar.Enabled, u.sbtGROUP_Editar.Enabled)
-            AlAbrirse(Of Form)(Sub(x)
-                                   Console.WriteLine("form {0} '{1}'", x.GetType.FullName, x.Text)
-                                   For Each c As Control In x.Controls
-                                       Console.WriteLine("  {0} '{1}'", c.GetType.Name, c.Text)
-                                   Next
-                                   x.Controls.OfType(Of TextBox).First.Text = "Escaparates"
-                                   x.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
-                               End Sub, Function(x) x.Text = "Nueva Agrupación")
-            u.sbtGROUP_Agregar.PerformClick()
-            u.lbcAgrupaciones.SelectedValue = 131
-            Console.WriteLine("grupo sel {0} disp={1}", u.Column_IDAgrupacion, CType(u.lbcDispositivos.DataSource, DataTable).Rows.Count)
-            AlAbrirse(Of frmADMIN_VincularDispositivo)(Sub(x)
-                                   Console.WriteLine(x.lbcDispositivos.DataSource.GetType.FullName & " " & x.lbcDispositivos.ValueMember & " " & x.lbcDispositivos.DisplayMember)
-                                   For Each r As DataRow In CType(x.lbcDispositivos.DataSource, DataTable).Rows
-                                       Console.WriteLine("  disp " & String.Join("|", r.ItemArray))
-                                   Next
-                                   x.lbcDispositivos.SelectedValue = 6
-                                   x.sbtVincular.PerformClick()
-                               End Sub)
-            u.sbtDISP_Agregar.PerformClick()
-            For Each r As DataRow In CType(u.lbcDispositivos.DataSource, DataTable).Rows
-                Console.WriteLine("  en grupo " & String.Join("|", r.ItemArray))
-            Next
-            AlAbrirse(Of frmADMIN_DatosAgrupacion)(Sub(x)
-                                   Console.WriteLine("datos '{0}' '{1}'", x.txtAgrupacion_Descripcion.Text, x.txtAgrupacion_Observaciones.Text)
-                                   x.txtAgrupacion_Observaciones.Text = "Vitrinas"
-                                   x.sbtGROUP_Guardar.PerformClick()
-                               End Sub)
-            u.sbtGROUP_Editar.PerformClick()
-            For Each r As DataRow In CType(u.lbcAgrupaciones.DataSource, DataTable).Rows
-                Console.WriteLine(String.Join("|", r.ItemArray))
-            Next
-            AlAbrirse(Of Form)(Sub(x)
-                                   Console.WriteLine("form {0} '{1}'", x.GetType.FullName, x.Text)
-                                   x.DialogResult = DialogResult.Yes
-                               End Sub, Function(x) x.Text = MSG_Caption)
-            u.sbtDISP_Eliminar.PerformClick()
-            Console.WriteLine("disp tras quitar={0}", CType(u.lbcDispositivos.DataSource, DataTable).Rows.Count)
-            AlAbrirse(Of Form)(Sub(x) x.DialogResult = DialogResult.Yes, Function(x) x.Text = MSG_Caption)
-            u.sbtGROUP_Eliminar.PerformClick()
-            Console.WriteLine("grupos tras quitar={0}", CType(u.lbcAgrupaciones.DataSource, DataTable).Rows.Count)
+            u.lbcAgrupaciones.SelectedValue = 105
+            AlAbrirse(Of frmADMIN_Alertas)(Sub(a)
+                    Console.Out.Flush() : Console.WriteLine("alertas={0} sel={1} '{2}' val={3} seg={4} esp={5} cad={6} var={7} tipo={8} h={9}:{10}-{11}:{12} ini={13} exc={14} acc={15}", CType(a.lbcAlertas.DataSource, DataTable).Rows.Count, a.lbcAlertas.SelectedValue, a.txtDescripcion.Text, a.txtValorAlerta.Text, a.txtSegundos.Text, a.txtEsperaEntreAlertas.Text, a.txtCaducidadAlerta.Text, a.cmbVariable.Text, a.cmbTipoAlerta.Text, a.cmbHoraInicio.Text, a.cmbMinutoInicio.Text, a.cmbHoraFin.Text, a.cmbMinutoFin.Text, a.dtpFechaInicio.Text, a.lstExcepciones.Items.Count, CType(a.grdAcciones.DataSource, DataTable).Rows.Count)
+                    a.sbtCLIENTE_Editar.PerformClick()
+                    a.txtValorAlerta.Text = "5,2"
+                    a.txtSegundos.Text = "20"
+                    a.dtpExcepcion.Text = "24/12/2026"
+                    a.btnExcepcion_Añadir.PerformClick()
+                    a.btnGuardar.PerformClick()
+                    Console.WriteLine("exc={0}", String.Join(",", a.lstExcepciones.Items.Cast(Of Object)))
+                    AlAbrirse(Of frmADMIN_Alertas_Historico)(Sub(h)
+                            h.dtpFechaInicio.DateTime = New Date(2026, 12, 1)
+                            h.dtpFechaFin.DateTime = New Date(2026, 12, 10)
+                            h.btnAplicarFiltro.PerformClick()
+                            Dim dt As DataTable = h.grdAlertas.DataSource
+                            Console.WriteLine("hist={0}", If(dt Is Nothing, -1, dt.Rows.Count))
+                            If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then Console.WriteLine(String.Join("|", dt.Rows(0).ItemArray))
+                            Dim da As DataTable = h.grdAcciones.DataSource
+                            Console.WriteLine("hacc={0}", If(da Is Nothing, -1, da.Rows.Count))
+                            If da IsNot Nothing AndAlso da.Rows.Count > 0 Then Console.WriteLine(String.Join("|", da.Rows(0).ItemArray))
+                            h.Close()
+                        End Sub)
+                    a.btnHistorico.PerformClick()
+                    a.Close()
+                End Sub)
+            u.sbtGROUP_Alertas.PerformClick()
+            Console.WriteLine(IO.File.ReadAllText(IO.Path.Combine(s.Carpeta, "data", "alerts.tsv")))
+            Console.WriteLine(IO.File.ReadAllText(IO.Path.Combine(s.Carpeta, "data", "alertdays.tsv")))
         End Using
+        Threading.Thread.CurrentThread.CurrentCulture = ci
     End Sub
 End Class

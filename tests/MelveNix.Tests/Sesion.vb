@@ -39,6 +39,9 @@ Public Class Sesion
         sFicheroXMLConfig = sRutaApp & "XMLConfig_BClient.xml"
         sPathLOG_DEBUG = sRutaApp & "LOG_DEBUG.txt"
         sPathLOG_DEBUG_ERROR = sRutaApp & "LOG_DEBUG_ERROR.txt"
+        ' The layouts file: its path is fixed when mdlXML is first touched, and its DataSet lives on.
+        GetType(mdlXML).GetField("XML_Disposiciones_Fichero", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, sRutaApp & "Disposiciones.xml")
+        XML_dsDisposiciones = New DataSet
         cAppConfig = New clsAppConfig With {.Host = "127.0.0.1", .Puerto = iPuerto, .ID = iCliente, .Usuario = sUsuario,
                                             .WebAPI = "http://127.0.0.1:" & PuertoWeb, .RutaCierres = sRutaApp & "EXPORT"}
         cAppConfig.Clave_Descifrada(sClave)
