@@ -57,6 +57,7 @@ Public Class frmADMIN_AGRUPACIONES
         grpModelos = New GroupControl With {.Text = "Modelos de consumo", .Location = New Point(350, 44), .Size = New Size(430, 360),
                                             .Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right}
         NuevaRejilla(grpModelos, grdModelos, grvModelos, {"Descripcion", "Descripción", "L", "L", "M", "M", "X", "X", "J", "J", "V", "V", "S", "S", "D", "D"})
+        grvModelos.Columns("Descripcion").Width = 300
         sbtMOD_Nuevo = NuevoBoton(grpModelos, 0, "Nuevo")
         sbtMOD_Editar = NuevoBoton(grpModelos, 1, "Editar")
         sbtMOD_Eliminar = NuevoBoton(grpModelos, 2, "Eliminar")
@@ -115,11 +116,11 @@ Public Class frmADMIN_AGRUPACIONES
         CargarModelos()
     End Sub
 
-    Public Sub CargarNiveles()
+    Private Sub CargarNiveles()
         grdNiveles.DataSource = COMM_GET_NivelesPorAgrupacion(iIDAgrupacion)
     End Sub
 
-    Public Sub CargarModelos()
+    Private Sub CargarModelos()
         grdModelos.DataSource = COMM_GET_ModelosPorAgrupacion(iIDAgrupacion)
     End Sub
 
@@ -133,7 +134,8 @@ Public Class frmADMIN_AGRUPACIONES
     Private Sub sbtNIV_Editar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles sbtNIV_Editar.Click, grvNiveles.DoubleClick
         Dim dr As DataRow = grvNiveles.GetFocusedDataRow()
         If dr Is Nothing Then Exit Sub
-        EditarNivel(dr("IDNivel"), dr("Nivel_Hasta"), dr("Descripcion"), Color.FromArgb(CInt(dr("Color"))))
+        ' El color llega sin alfa (seis cifras hexadecimales): se edita opaco.
+        EditarNivel(dr("IDNivel"), dr("Nivel_Hasta"), dr("Descripcion"), Color.FromArgb(255, Color.FromArgb(CInt(dr("Color")))))
     End Sub
 
     Private Sub EditarNivel(ByVal iIDNivel As Integer, ByVal dNivel As Double, ByVal sDescripcion As String, ByVal cColor As Color)

@@ -360,9 +360,8 @@ Partial Module mdlComunicacion
             strHead = "TABLE" & "=" & "MEASURES" & ";"
             strFoot = ";ENDTABLE=" & "MEASURES"
             Response = ""
-            ' The footer is passed to the send call, and the wait is OPC_EsperaComunicacion
-            ' unscaled.
-            Response = COMM_GET_Envio_SINCRONO(textoWho, OPC_EsperaComunicacion, strFoot)
+            ' The wait is OPC_EsperaComunicacion unscaled.
+            Response = COMM_GET_Envio_SINCRONO(textoWho, OPC_EsperaComunicacion)
 
             FieldsName = "FECHAHORAREAL;PACTIVA;PAPARENTE;PREACTIVA;PHI;CFA;CFB;CFC;TFA;TFB;TFC;COSTE"
             Dim strLimpio As String

@@ -216,6 +216,9 @@ Module mdlGeneral
                 COMM_Parte_Recibida = ""
                 fMainForm.tcpCliente.BeginReceive(COMM_Buffer)
                 bOK = True
+                ' Las peticiones iniciales a la WebAPI de cada login (mdlWebAPI_PeticionesIniciales): el TOKEN.
+                WebAPI_PedirTOKEN()
+                fMainForm.TOKEN_ConfigurarRibbon()
             End If
         Catch ex As Exception
             DBG_Excepcion(True, "mdlGeneral", "REALIZA_LOGIN", "1", "", ex.Message)

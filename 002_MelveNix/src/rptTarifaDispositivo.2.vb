@@ -20,8 +20,8 @@ Partial Class rptTarifaDispositivo
         With rpt
             .DataSource = ds
             .DataMember = "TARIFAS"
-            .lblMes_Caption.Text = "Fecha:"
-            .lblMes.Text = Today.ToShortDateString
+            .lblMes_Caption.Visible = False
+            .lblMes.Visible = False
             .lblAgrupacion_Caption.Visible = False
             .lblAgrupacion.Visible = False
 

@@ -114,9 +114,10 @@ Module Tables
             Calc.DevQh(q.I("ID"), q.D("FROM"), q.D("TO").AddDays(1)).GroupBy(Function(x) x.T.Date).Select(Function(g) New Object() {g.Key, g.Sum(Function(x) x.EA), g.Sum(Function(x) x.COST)}))
     End Sub
 
+    ' Day of v in [from, to): the client asks for a day as FROM=day, TO=next day.
     Function InDays(v As Object, from As Date, [to] As Date) As Boolean
         Dim d = Calc.Ymd(Db.ParseDate(v))
-        Return Calc.Ymd(from) <= d AndAlso d <= Calc.Ymd([to])
+        Return Calc.Ymd(from) <= d AndAlso d < Calc.Ymd([to])
     End Function
 
     ' ---- PUE ----

@@ -13,7 +13,9 @@ Public Class AdminTests
         Dim ci = Threading.Thread.CurrentThread.CurrentCulture
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES")
         Using s As New Sesion(20, "GESTOR", "GESTOR20")
+            Console.WriteLine("A") : Console.Out.Flush()
             s.Arrancar()
+            Console.WriteLine("B") : Console.Out.Flush()
             fMainForm.tmrConectadoAServer.Enabled = False
             Dim wd As New System.Windows.Forms.Timer With {.Interval = 500}
             AddHandler wd.Tick, Sub()
@@ -29,7 +31,9 @@ Public Class AdminTests
             fMainForm.bbtnADMIN_Dispositivos.PerformClick()
             Dim f As frmADMIN_Dispositivos = Abierto(Of frmADMIN_Dispositivos)()
             Dim u = f.uAgrYDisp
+            Console.WriteLine("C") : Console.Out.Flush()
             u.lbcAgrupaciones.SelectedValue = 105
+            Console.WriteLine("D") : Console.Out.Flush()
             AlAbrirse(Of frmADMIN_Alertas)(Sub(a)
                     Console.Out.Flush() : Console.WriteLine("alertas={0} sel={1} '{2}' val={3} seg={4} esp={5} cad={6} var={7} tipo={8} h={9}:{10}-{11}:{12} ini={13} exc={14} acc={15}", CType(a.lbcAlertas.DataSource, DataTable).Rows.Count, a.lbcAlertas.SelectedValue, a.txtDescripcion.Text, a.txtValorAlerta.Text, a.txtSegundos.Text, a.txtEsperaEntreAlertas.Text, a.txtCaducidadAlerta.Text, a.cmbVariable.Text, a.cmbTipoAlerta.Text, a.cmbHoraInicio.Text, a.cmbMinutoInicio.Text, a.cmbHoraFin.Text, a.cmbMinutoFin.Text, a.dtpFechaInicio.Text, a.lstExcepciones.Items.Count, CType(a.grdAcciones.DataSource, DataTable).Rows.Count)
                     a.sbtCLIENTE_Editar.PerformClick()

@@ -20,9 +20,47 @@ Public Class ConsultasTests
             .Sum(Function(c) Double.Parse(c(iCol), CultureInfo.InvariantCulture))
     End Function
 
+    ' kWh of each quarter-hour of a meter in [dDesde, dHasta).
+    Private Shared Function Cuartos(ByVal iDev As Integer, ByVal dDesde As Date, ByVal dHasta As Date) As List(Of KeyValuePair(Of Date, Double))
+        Suma(iDev, dDesde, dDesde)
+        Dim a As String = dDesde.ToString("yyyy-MM-dd HH:mm"), b As String = dHasta.ToString("yyyy-MM-dd HH:mm")
+        Return mLecturas.Where(Function(c) c(0) = iDev.ToString AndAlso String.CompareOrdinal(c(1), a) >= 0 AndAlso String.CompareOrdinal(c(1), b) < 0) _
+            .Select(Function(c) New KeyValuePair(Of Date, Double)(Date.ParseExact(c(1), "yyyy-MM-dd HH:mm", CultureInfo.InvariantCulture), Double.Parse(c(2), CultureInfo.InvariantCulture))).ToList
+    End Function
+
+    ' Group 105 (models.tsv, modellevels.tsv, levels.tsv), Monday to Saturday: 10:00-20:45 level 11 "Abierto" (productive,
+    ' up to 13 kWh a quarter-hour), the rest level 10 "Cerrado" (up to 2 kWh).
+    Private Shared Function Abierto105(ByVal t As Date) As Boolean
+        Return t.DayOfWeek <> DayOfWeek.Sunday AndAlso t.Hour >= 10 AndAlso t.Hour <= 20
+    End Function
+
+    ' Tariff 20 (prices.tsv), one range for every day: P3 0-10 h, P1 10-14 h, P2 14-24 h.
+    Private Shared Function Precio20(ByVal t As Date) As Double
+        Return If(t.Hour < 10, 0.098, If(t.Hour < 14, 0.192, 0.139))
+    End Function
+
     ' Cost of a day of a customer-20 meter: tariff 20 (prices.tsv) has one range for every day, P3 0-10 h, P1 10-14 h, P2 14-24 h.
     Private Shared Function Coste20(ByVal iDev As Integer, ByVal d As Date) As Double
-        Return 0.098 * Suma(iDev, d, d.AddHours(10)) + 0.192 * Suma(iDev, d.AddHours(10), d.AddHours(14)) + 0.139 * Suma(iDev, d.AddHours(14), d.AddDays(1))
+        Return Precio20(d) * Suma(iDev, d, d.AddHours(10)) + Precio20(d.AddHours(10)) * Suma(iDev, d.AddHours(10), d.AddHours(14)) +
+            Precio20(d.AddHours(14)) * Suma(iDev, d.AddHours(14), d.AddDays(1))
+    End Function
+
+    Private Shared Function Dias(ByVal d As Date, ByVal n As Integer) As IEnumerable(Of Date)
+        Return Enumerable.Range(0, n).Select(Function(k) d.AddDays(k))
+    End Function
+
+    ' The chart of a window (some keep it private).
+    Private Shared Function Grafico(ByVal c As Control) As DevExpress.XtraCharts.ChartControl
+        For Each x As Control In c.Controls
+            If TypeOf x Is DevExpress.XtraCharts.ChartControl Then Return x
+            Dim g = Grafico(x)
+            If g IsNot Nothing Then Return g
+        Next
+        Return Nothing
+    End Function
+
+    Private Shared Function Puntos(ByVal c As DevExpress.XtraCharts.ChartControl, ByVal sSerie As String) As List(Of Double)
+        Return c.Series(sSerie).Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).Select(Function(p) CDbl(p.Values(0))).ToList
     End Function
 
     ' Chooses the customer and then the meter or group named sNombre in the list, as a user does.
@@ -32,6 +70,12 @@ Public Class ConsultasTests
         Dim dt As DataTable = fMainForm.lstMedidores.DataSource
         fMainForm.lstMedidores.SelectedIndex = dt.Rows.IndexOf(dt.Select("NombreMedicion='" & sNombre & "' AND Separador=False")(0))
         Assert.Equal(sNombre, fMainForm.SELECCION("NombreMedicion"))
+    End Sub
+
+    ' The window opens on today's month: a month of the sample data is chosen as a user does.
+    Private Shared Sub Mes(ByVal speAño As DevExpress.XtraEditors.SpinEdit, ByVal cmbMes As DevExpress.XtraEditors.ComboBoxEdit, ByVal iMes As Integer)
+        speAño.Text = "2026"
+        cmbMes.SelectedIndex = iMes - 1
     End Sub
 
     Private Shared Function Ventana(Of T As Form)() As T
@@ -57,6 +101,7 @@ Public Class ConsultasTests
             Elegir(20, "Tienda Centro")
             fMainForm.bbiConsumosMensual.PerformClick()
             Dim f As sxfrConsumosMensuales = Ventana(Of sxfrConsumosMensuales)()
+            Mes(f.speAño, f.cmbMes, 12)
 
             Dim dt As DataTable = Tabla(f.grdConsumos)
             Assert.Equal(31, dt.Rows.Count)
@@ -73,6 +118,325 @@ Public Class ConsultasTests
             AlPreguntar(lista)
             f.btnVistaPrevia.PerformClick()
             Assert.Equal({"rptConsumos"}, lista)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Q9_EvolucionConsumo_PorDia_PorMes_YVistaPrevia()
+        Using s As New Sesion(20, "USUARIO", "USUARIO20")
+            s.Arrancar()
+            Elegir(20, "Tienda Centro")
+            fMainForm.bbiEvolucionConsumo.PerformClick()
+            Dim f As sxfrEvolucionConsumo = Ventana(Of sxfrEvolucionConsumo)()
+            Mes(f.speAño, f.cmbMes, 12)
+
+            Dim dt As DataTable = Tabla(f.grdConsumos)
+            Assert.Equal(31, dt.Rows.Count)
+            Assert.Equal(Coste20(5, #12/3/2026#), CDbl(dt.Select("Fecha='2026-12-03'")(0)("Consumo")), 1)
+            Assert.Equal(31, Grafico(f).Series("Valores").Points.Count)
+            f.chkMedia.Checked = True
+            Dim med = CType(Grafico(f).Diagram, DevExpress.XtraCharts.XYDiagram).AxisY.ConstantLines.Cast(Of DevExpress.XtraCharts.ConstantLine).Single(Function(l) l.Name = "MED")
+            Assert.True(med.Visible)
+            Assert.Equal(Dias(#12/1/2026#, 31).Average(Function(d) Coste20(5, d)), CDbl(med.AxisValue), 1)
+
+            f.rgpDetalle.EditValue = 1
+            dt = Tabla(f.grdConsumos)
+            Assert.Equal(12, dt.Rows.Count)
+            Assert.Equal(Dias(#11/1/2026#, 30).Sum(Function(d) Coste20(5, d)), CDbl(dt.Select("Fecha='2026-11-01'")(0)("Consumo")), 0)
+
+            Dim lista As New List(Of String)
+            AlPreguntar(lista)
+            f.btnVistaPrevia.PerformClick()
+            Assert.Equal({"rptEvolucionConsumos"}, lista)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Q10_EvolucionGND_PorNivel_YVistaPrevia()
+        Using s As New Sesion(20, "USUARIO", "USUARIO20")
+            s.Arrancar()
+            Elegir(20, "Tienda Centro")
+            fMainForm.bbiEvolucionGND.PerformClick()
+            Dim f As sxfrEvolucionGND = Ventana(Of sxfrEvolucionGND)()
+            Mes(f.speAño, f.cmbMes, 12)
+
+            Dim q = Cuartos(5, #12/3/2026#, #12/4/2026#)
+            Dim dt As DataTable = Tabla(f.grdConsumos)
+            Dim r As DataRow = dt.Select("Fecha='2026-12-03' AND Modelo='Abierto'").Single
+            Assert.Equal(q.Where(Function(x) Abierto105(x.Key)).Sum(Function(x) Precio20(x.Key) * Math.Max(0, x.Value - 13)), CDbl(r("GND")), 1)
+            r = dt.Select("Fecha='2026-12-03' AND Modelo='Cerrado'").Single
+            Assert.Equal(q.Where(Function(x) Not Abierto105(x.Key)).Sum(Function(x) Precio20(x.Key) * Math.Max(0, x.Value - 2)), CDbl(r("GND")), 1)
+            Assert.Equal({"Cerrado", "Abierto"}, Grafico(f).Series.Cast(Of DevExpress.XtraCharts.Series).Where(Function(x) x.ShowInLegend).Select(Function(x) x.LegendText))
+
+            Dim lista As New List(Of String)
+            AlPreguntar(lista)
+            f.btnVistaPrevia.PerformClick()
+            Assert.Equal({"rptEvolucionGND"}, lista)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Q11_TendenciaConsumo_ProductivoYNoProductivo_YVistaPrevia()
+        Using s As New Sesion(20, "USUARIO", "USUARIO20")
+            s.Arrancar()
+            Elegir(20, "Tienda Centro")
+            fMainForm.bbiTendenciaConsumo.PerformClick()
+            Dim f As sxfrTendenciaConsumos = Ventana(Of sxfrTendenciaConsumos)()
+            Mes(f.speAño, f.cmbMes, 12)
+
+            Dim q = Cuartos(5, #12/3/2026#, #12/4/2026#)
+            Dim r As DataRow = Tabla(f.grdConsumos).Select("Fecha='2026-12-03'").Single
+            Assert.Equal(q.Where(Function(x) Abierto105(x.Key)).Sum(Function(x) x.Value), CDbl(r("Productivo")), 1)
+            Assert.Equal(q.Where(Function(x) Not Abierto105(x.Key)).Sum(Function(x) x.Value), CDbl(r("NoProductivo")), 1)
+            Assert.Equal(q.Where(Function(x) Abierto105(x.Key)).Sum(Function(x) Precio20(x.Key) * x.Value), CDbl(r("Productivo_Euros")), 1)
+            Assert.Equal(31, Grafico(f).Series("Productivo").Points.Count)
+
+            Dim lista As New List(Of String)
+            AlPreguntar(lista)
+            f.btnVistaPrevia.PerformClick()
+            Assert.Equal({"rptTendenciaConsumo"}, lista)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Q12_ConsumoPorDispositivoPeriodoYDia()
+        Using s As New Sesion(20, "USUARIO", "USUARIO20")
+            s.Arrancar()
+            Elegir(20, "Tienda Centro")
+            fMainForm.bbiConsumosPorPeriodoYDia.PerformClick()
+            Dim f As sxfrConsumo_PorDispositivoYPeriodo = Ventana(Of sxfrConsumo_PorDispositivoYPeriodo)()
+
+            ' The first meter of the customer, from the 1st of the month on for 7 days.
+            f.dteDesde.DateTime = #12/1/2026#
+            f.sbtConsultar.PerformClick()
+            Dim dtDias As DataTable = Tabla(f.grdConsumos), dtRes As DataTable = Tabla(f.grdResumen)
+            Assert.Equal(7 * 3, dtDias.Rows.Count)
+            Dim r As DataRow = dtRes.Select("NombrePeriodo='P1 Punta'").Single
+            Dim dPunta As Double = Dias(#12/1/2026#, 7).Sum(Function(d) Suma(5, d.AddHours(10), d.AddHours(14)))
+            Assert.Equal(dPunta, CDbl(r("SUM_EnergiaQH")), 1)
+            Assert.Equal(0.192, CDbl(r("Precio")), 3)
+            Assert.Equal(dPunta * 0.192, CDbl(r("Coste")), 1)
+
+            f.cmbDispositivo.EditValue = 6
+            f.dteDesde.DateTime = #11/10/2026#
+            f.speNumDias.Value = 2
+            f.sbtConsultar.PerformClick()
+            r = Tabla(f.grdConsumos).Select("NombrePeriodo='P3 Valle' AND Fecha='2026-11-11'").Single
+            Assert.Equal(Suma(6, #11/11/2026#, #11/11/2026 10:00:00 AM#), CDbl(r("SUM_EnergiaQH")), 1)
+            Assert.Equal(2 * 3, Tabla(f.grdConsumos).Rows.Count)
+        End Using
+    End Sub
+
+    ' Value of a chart point by its date.
+    Private Shared Function Valor(ByVal c As DevExpress.XtraCharts.ChartControl, ByVal sSerie As String, ByVal t As Date) As Double
+        Return CDbl(c.Series(sSerie).Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).Single(Function(p) p.DateTimeArgument = t).Values(0))
+    End Function
+
+    <Fact>
+    Public Sub Q13_QHSemanal_EnergiaActiva_ConsumoYExceso_YDiaAnterior()
+        Using s As New Sesion(20, "USUARIO", "USUARIO20")
+            s.Arrancar()
+            Elegir(20, "Tienda Centro")
+            fMainForm.bbiQHSemanales.PerformClick()
+            Dim f As sxfrQH_QH_Semanal = Ventana(Of sxfrQH_QH_Semanal)()
+            f.dteFecha.DateTime = #12/7/2026#
+
+            Dim c = Grafico(f), q = Cuartos(5, #12/7/2026#, #12/14/2026#)
+            Assert.Equal(7 * 96, c.Series("Real").Points.Count)
+            Assert.Equal(q.Sum(Function(x) x.Value), Puntos(c, "Real").Sum, 1)
+            Assert.Equal(q.Sum(Function(x) Math.Max(0, x.Value - If(Abierto105(x.Key), 13, 2))), Puntos(c, "Exceso").Sum, 1)
+
+            ' The left button moves the week's first day one day back.
+            f.dteFecha.PerformClick(f.dteFecha.Properties.Buttons.Cast(Of DevExpress.XtraEditors.Controls.EditorButton).Single(Function(b) b.Kind = DevExpress.XtraEditors.Controls.ButtonPredefines.Left))
+            Assert.Equal(#12/6/2026#, f.dteFecha.DateTime.Date)
+            Assert.Equal(Suma(5, #12/6/2026#, #12/13/2026#), Puntos(c, "Real").Sum, 1)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Q14_QHSemanal_AparenteReactivaYCosenoPhi()
+        Using s As New Sesion(20, "USUARIO", "USUARIO20")
+            s.Arrancar()
+            Elegir(20, "Tienda Centro")
+            Dim dEA As Double = Suma(5, #12/7/2026#, #12/14/2026#), dER As Double = Suma(5, #12/7/2026#, #12/14/2026#, 3)
+            For Each b In {fMainForm.bbiQHSemanal_PRE, fMainForm.bbiQHSemanal_PHI}
+                b.PerformClick()
+                Dim f As sxfrQH_QH_RAP_Semanal = Ventana(Of sxfrQH_QH_RAP_Semanal)()
+                Assert.True(Esperar(Function() Not f.tmr1Segundo.Enabled))
+                f.dteFecha.DateTime = #12/7/2026#
+                Dim c = Grafico(f)
+                If b Is fMainForm.bbiQHSemanal_PRE Then
+                    Assert.Equal(dER, Puntos(c, "Real").Sum, 1)
+                Else
+                    ' cos phi of each quarter-hour, and its mean in the title.
+                    Dim t As Date = #12/7/2026 12:00:00 PM#, ea As Double = Suma(5, t, t.AddMinutes(15)), er As Double = Suma(5, t, t.AddMinutes(15), 3)
+                    Assert.Equal(ea / Math.Sqrt(ea * ea + er * er), Valor(c, "PHI", t), 3)
+                    Dim m = Text.RegularExpressions.Regex.Match(c.Titles(1).Text, "[0-9]+[.,][0-9]+")
+                    Assert.Equal(Puntos(c, "PHI").Average, Double.Parse(m.Value, CultureInfo.CurrentCulture), 2)
+                End If
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Q15_PrediccionSemanal_MediaDeSemanasAnteriores()
+        Using s As New Sesion(20, "USUARIO", "USUARIO20")
+            s.Arrancar()
+            Elegir(20, "Tienda Centro")
+            fMainForm.bbiPrediccionSemanal.PerformClick()
+            Dim f As sxfrQH_Prediccion = Ventana(Of sxfrQH_Prediccion)()
+            f.dteFecha.DateTime = #12/7/2026#
+            ' forecasts.tsv: formula 3 of customer 20 = mean of the same quarter-hour in the 3 weeks before.
+            f.lueFormula.EditValue = 3
+
+            Dim c = Grafico(f), t As Date = #12/7/2026 10:30:00 AM#
+            Assert.Equal(7 * 96, c.Series("Prediccion").Points.Count)
+            Assert.Equal({7, 14, 21}.Average(Function(k) Suma(5, t.AddDays(-k), t.AddDays(-k).AddMinutes(15))), Valor(c, "Prediccion", t), 2)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Q17_DesviacionesDeVariasAgrupaciones_InformeYGrafico()
+        Using s As New Sesion(20, "USUARIO", "USUARIO20")
+            s.Arrancar()
+            Elegir(20, "Tienda Centro")
+            fMainForm.bbiAE_RPT_DesviacionesSemanales.PerformClick()
+            Dim f As sxfrAE_DesviacionesPorAgrupacion = Ventana(Of sxfrAE_DesviacionesPorAgrupacion)()
+            f.dteDesde.DateTime = #12/7/2026#
+            Assert.Equal(#12/13/2026#, f.dteHasta.DateTime.Date)
+
+            ' The first group of the list, then all of them.
+            f.sbtAñadir.PerformClick()
+            Assert.Equal(1, Tabla(f.grdAConsultar).Rows.Count)
+            f.sbtAñadir_Todos.PerformClick()
+            f.sbtConsultar.PerformClick()
+
+            Dim dt As DataTable = Tabla(f.grdGastos)
+            Assert.Equal({"Tienda Centro", "Almacen", "Tiendas y almacen"}, dt.Rows.Cast(Of DataRow).Select(Function(x) CStr(x("Agrupacion"))))
+            Dim q = Cuartos(5, #12/7/2026#, #12/14/2026#), r As DataRow = dt.Rows(0)
+            Assert.Equal(q.Sum(Function(x) Precio20(x.Key) * x.Value), CDbl(r("GastoTotal")), 1)
+            Assert.Equal(q.Sum(Function(x) Precio20(x.Key) * Math.Max(0, x.Value - If(Abierto105(x.Key), 13, 2))), CDbl(r("GND")), 1)
+            Assert.Equal(3, Grafico(f).Series("GND").Points.Count)
+
+            Dim lista As New List(Of String)
+            AlPreguntar(lista)
+            f.btnVistaPrevia.PerformClick()
+            f.xtcTabs.SelectedTabPage = f.xtpVistaGrafica
+            AlPreguntar(lista)
+            f.sbtImprimirGrafico.PerformClick()
+            Assert.Equal({"rptAE_DesviacionesPorAgrupacion", ""}, lista)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Q18_ExtraccionDeDatos_CuartohorariosYHorarios()
+        Using s As New Sesion(20, "USUARIO", "USUARIO20")
+            s.Arrancar()
+            Elegir(20, "Tienda Centro")
+            fMainForm.bbiExtraccionDeDatos.PerformClick()
+            Dim f As sxfrExtraccionDeDatos = Ventana(Of sxfrExtraccionDeDatos)()
+            Mes(f.speAño, f.cmbMes, 11)
+
+            ' Active energy (the default), then every variable.
+            f.sbtConsultar.PerformClick()
+            Dim dt As DataTable = Tabla(f.grdDatos), t As Date = #11/20/2026 9:15:00 AM#
+            Assert.Equal(30 * 96, dt.Rows.Count)
+            Assert.Equal(Suma(5, t, t.AddMinutes(15)), CDbl(dt.Select("FechaYHora='" & t.ToString("yyyy-MM-dd HH:mm") & "'").Single()("ENERGIA")), 3)
+            f.chkALL.Checked = True
+            f.sbtConsultar.PerformClick()
+            dt = Tabla(f.grdDatos)
+            Assert.Equal(Suma(5, t, t.AddMinutes(15), 3), CDbl(dt.Select("FechaYHora='" & t.ToString("yyyy-MM-dd HH:mm") & "'").Single()("EREACTIVA")), 3)
+            Assert.True(dt.Columns.Contains("COSTE") AndAlso dt.Columns.Contains("MAX_TENSIONFASEC"))
+
+            ' Hourly energy only.
+            f.chkSoloEnergiaHoraria.Checked = True
+            f.sbtConsultar.PerformClick()
+            dt = Tabla(f.grdDatos)
+            Assert.Equal(30 * 24, dt.Rows.Count)
+            Assert.Equal(Suma(5, #11/20/2026 9:00:00 AM#, #11/20/2026 10:00:00 AM#), CDbl(dt.Select("FechaYHora='2026-11-20 09:00'").Single()("ENERGIA")), 3)
+            Assert.Equal({"ENERGIA", "MAX_PACTIVA", "MIN_PACTIVA", "FechaYHora", "Hasta"}, dt.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Q20_AsistenteDeModelos_CreaModelosYAbreDetalles()
+        Using s As New Sesion(20, "USUARIO", "USUARIO20")
+            s.Arrancar()
+            Elegir(20, "Tienda Centro")
+            fMainForm.bbiAsistenteModeloConsumo.PerformClick()
+            Dim f As sxfrADMIN_AsistenteModelos = Ventana(Of sxfrADMIN_AsistenteModelos)()
+
+            f.sbtIrADetalles.PerformClick()
+            Assert.Equal(105, CInt(Ventana(Of sxfrDetallesDeAgrupacion)().Tag))
+
+            f.dteDesde.DateTime = #11/2/2026#
+            f.dteHasta.DateTime = #11/29/2026#
+            f.rdgTiposDias.EditValue = 2
+            Dim lista As New List(Of String)
+            AlPreguntar(lista)
+            f.sbtCrear.PerformClick()
+            Assert.Equal({"Atención"}, lista)
+            Assert.True(f.IsDisposed)
+
+            ' The server saved two models for group 105 (Monday-Friday, Saturday-Sunday) from tomorrow on.
+            Dim sNombre As String = "Automatico " & Today.AddDays(1).ToString("yyyy-MM-dd") & " "
+            Dim modelos = File.ReadAllLines(Path.Combine(s.Carpeta, "data", "models.tsv")).Select(Function(l) l.Split(ControlChars.Tab)).Where(Function(c) c.Length > 2 AndAlso c(1) = "105")
+            Assert.Equal({sNombre & "LMXJV", sNombre & "SD"}, modelos.Skip(2).Select(Function(c) c(2)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Q8_ContadorFiscal_CierresCurvasYFicheros()
+        Using s As New Sesion()
+            s.Arrancar()
+            Elegir(10, "Contador Fiscal Nave 2")
+            Assert.Equal(DevExpress.XtraBars.BarItemVisibility.Always, fMainForm.bbiContadorFiscal.Visibility)
+            fMainForm.bbiContadorFiscal.PerformClick()
+            Dim f As sxfrCONTADOR_FISCAL = Ventana(Of sxfrCONTADOR_FISCAL)()
+
+            ' Closures dated the 1st of the month after each month with readings; the first (November's) is chosen.
+            Assert.Equal(2, f.lbcCierres.Items.Count)
+            f.rgpPeriodoHorario.EditValue = "H"
+            f.sbtConsultar_FISCAL.PerformClick()
+            Dim dtCierre As DataTable = Tabla(f.grdCFISC_Cierre), dtCurvas As DataTable = Tabla(f.grdCFISC_Curvas)
+            Assert.Equal(Suma(4, #11/1/2026#, #12/1/2026#), CDbl(dtCierre.Select("PERIODO=0").Single()("ACTIVA_INC")), 1)
+            Assert.Equal(30 * 24, dtCurvas.Rows.Count)
+            Assert.Equal(Math.Round(Suma(4, #11/20/2026 9:00:00 AM#, #11/20/2026 10:00:00 AM#)), CDbl(dtCurvas.Select("FECHAHORA='2026-11-20 09:00'").Single()("ACTIVA_IMP")))
+
+            ' P1 file (hourly), then XML files of closures and curves, into the export folder; the folder is not opened.
+            Dim sRuta As String = f.txtGuardarRutaExportacion.Text, lista As New List(Of String)
+            f.rgpFormatoFichero.EditValue = "P1"
+            AlPreguntar(lista, DialogResult.No)
+            f.sbtExportar.PerformClick()
+            Dim sP1 As String = Path.Combine(sRuta, "P1_1234_20261201_" & Today.ToString("yyyyMMdd") & ".1")
+            Assert.Equal(30 * 24, File.ReadAllLines(sP1).Length)
+            f.rgpFormatoFichero.EditValue = "XML"
+            f.chkXML_ExportarCurvas.Checked = True
+            AlPreguntar(lista, DialogResult.No)
+            f.sbtExportar.PerformClick()
+            Dim x = XDocument.Load(Path.Combine(sRuta, "Cierres_ES0021000012345678AB_2026-11-01_2026-12-01.xml"))
+            Assert.Equal(dtCierre.Rows.Count, x.Root.Elements("CIERRE").Count)
+            Assert.True(File.Exists(Path.Combine(sRuta, "Curvas_ES0021000012345678AB_2026-11-01_2026-12-01.xml")))
+
+            ' Temporal closure of 7 days.
+            f.xtcTabs.SelectedTabPage = f.xtpCierreTemporal
+            f.dteDesde.DateTime = #12/1/2026#
+            f.speNumDias.Value = 7
+            f.sbtConsultar_Temporal.PerformClick()
+            Dim r As DataRow = Tabla(f.grdTEMPORAL_Cierre).Select("PERIODO=0").Single
+            Assert.Equal(Suma(4, #12/1/2026#, #12/8/2026#), CDbl(r("ACTIVA_INC")), 1)
+            Assert.Equal(Suma(4, #11/1/2026#, #12/8/2026#), CDbl(r("ACTIVA_ABS")), 1)
+
+            ' Every fiscal meter of the customers chosen in the selector (customer 10 comes checked), into a new folder.
+            AlAbrirse(Of sxfrSelectorDeClientes)(Sub(d)
+                                                     AlPreguntar(lista, DialogResult.No)
+                                                     d.sbtAceptar.PerformClick()
+                                                 End Sub)
+            f.sbtExportarTodos.PerformClick()
+            Assert.Equal({"Atención", "Atención", "Atención"}, lista)
+            Dim sCarpeta As String = Directory.GetDirectories(sRuta).Single
+            Assert.Equal({"TEMP-Cierres_ES0021000012345678AB_2026-12-01_2026-12-07.xml", "TEMP-Curvas_ES0021000012345678AB_2026-12-01_2026-12-07.xml"},
+                         Directory.GetFiles(sCarpeta).Select(Function(n) Path.GetFileName(n)).OrderBy(Function(n) n))
         End Using
     End Sub
 End Class

@@ -16,6 +16,9 @@ Public Class FormulariosTests
     Public Sub L_VentanaEnVivo_AbreTrasConfirmarseLaVinculacion()
         Using s As New Sesion()
             s.Arrancar()
+            ' No device asked for yet in this process (the program keeps them in modules).
+            cllPidiendo_Medidores.Clear()
+            cllPidiendo_Medidas_Vinculaciones.Clear()
             Dim sKey As String = "10:1;PAC"
             Dim frmX As DevExpress.XtraEditors.XtraForm = GRA_PAC(sKey, 1, "Potencia activa", fMainForm)
 

@@ -31,6 +31,13 @@ Public Class GraficosEnVivoTests
             f.chkModelo.Checked = True
             Esperar(Function() False, 1000)
             Console.WriteLine("INITCOUNT " & GetType(DevExpress.XtraCharts.ChartControl).GetField("_initCount", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(ch).ToString)
+            f.lueRelacionarCon.EditValue = 1
+            Esperar(Function() False, 1000)
+            Dim cnt As Integer = 0
+            AddHandler ch.CustomDrawSeriesPoint, Sub(o, ev)
+                                                     cnt += 1
+                                                     If cnt Mod 40 = 1 Then Console.WriteLine("CD " & ev.Series.Name & " " & ev.SeriesPoint.Argument.ToString & " " & ev.SeriesDrawOptions.Color.ToString)
+                                                 End Sub
             Using bmp As New Bitmap(ch.Width, ch.Height)
                 Using g = Graphics.FromImage(bmp)
                     GetType(DevExpress.XtraCharts.ChartControl).Assembly.GetType("DevExpress.XtraCharts.ChartPainter").GetMethod("Draw").Invoke(Nothing, New Object() {ch, g, New Rectangle(0, 0, ch.Width, ch.Height)})

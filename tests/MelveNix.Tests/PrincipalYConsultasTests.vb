@@ -98,4 +98,154 @@ Public Class PrincipalYConsultasTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub M2_ContadorFiscal_SoloCUPSYPotenciasDeLaWebAPI()
+        Using s As New Sesion()
+            s.Arrancar()
+            Elegir("Contador Fiscal Nave 2")
+
+            Assert.Equal(DevExpress.XtraBars.BarItemVisibility.Always, fMainForm.bbiContadorFiscal.Visibility)
+            Assert.Equal(DevExpress.XtraBars.BarItemVisibility.Never, fMainForm.bbiAlertas.Visibility)
+            Dim sTextos As String() = fMainForm.scrMED_Mediciones.Controls.Cast(Of Control).Select(Function(c) c.Text).ToArray
+            Assert.Contains("CUPS: ES0021000012345678AB", sTextos)
+            Assert.Contains("Pot. Contratada P6: 120", sTextos)
+            Assert.Equal(1, fMainForm.scrMED_Mediciones.Controls.OfType(Of DevExpress.XtraEditors.HyperLinkEdit).Count)
+        End Using
+    End Sub
+
+    ' ---- Q1-Q3 ----
+
+    <Fact>
+    Public Sub Q1_ConsumoEntreDosFechas()
+        Using s As New Sesion(20, "USUARIO", "USUARIO20")
+            s.Arrancar()
+            Elegir("Tiendas y almacen")
+            fMainForm.bbiConsumoEntreFechas_Agrupacion.PerformClick()
+            Dim f As sxfrConsumosEntreFechas = Ventana(Of sxfrConsumosEntreFechas)()
+            ' The dates the wrong way round are swapped.
+            f.dteFechaInicio.DateTime = #11/9/2026#
+            f.dteFechaFin.DateTime = #11/3/2026#
+
+            Assert.Equal(#11/3/2026#, f.dteFechaInicio.DateTime)
+            Dim dKWh As Double = Energia({5, 6}, #11/3/2026#, #11/10/2026#), dEur As Double = Coste20({5, 6}, #11/3/2026#, #11/10/2026#)
+            Assert.Equal(Math.Round(dKWh, 2).ToString("#,##0.00", es) & " kWh", f.lblConsumo_KW.Text)
+            Assert.Equal(Math.Round(dEur, 2), Cifra(f.lblConsumo_Importe.Text))
+            Assert.Equal(Math.Round(dKWh / 7, 2), Cifra(f.lblConsumo_KWMedio.Text))
+            Assert.Equal(Math.Round(dEur / 7, 2), Cifra(f.lblConsumo_ImporteMedio.Text))
+        End Using
+    End Sub
+
+    ' Alert 3 of meter 5 (data/alerts.tsv): mean power 4 x kWh above 4.8 kW between 22:00 and 07:59, one per run.
+    Private Shared Function Avisos(ByVal dDesde As Date, ByVal dHasta As Date) As List(Of Tuple(Of Date, Integer))
+        Dim l As New List(Of Tuple(Of Date, Integer))
+        For Each q In QH({5}, dDesde, dHasta)
+            Dim hm As Integer = q.Item2.Hour * 100 + q.Item2.Minute
+            If (hm >= 2200 OrElse hm <= 759) AndAlso 4 * q.Item3 > 4.8 Then
+                If l.Count > 0 AndAlso l.Last.Item1.AddMinutes(l.Last.Item2) = q.Item2 Then
+                    l(l.Count - 1) = Tuple.Create(l.Last.Item1, l.Last.Item2 + 15)
+                Else
+                    l.Add(Tuple.Create(q.Item2, 15))
+                End If
+            End If
+        Next
+        Return l
+    End Function
+
+    Private Shared Function TextoDelMensaje(ByVal m As Form) As String
+        Return CStr(m.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(m))
+    End Function
+
+    <Fact>
+    Public Sub Q2_RegistroDeAlertas_VistaPreviaYVerAlerta()
+        Using s As New Sesion(20, "USUARIO", "USUARIO20")
+            s.Arrancar()
+            Elegir("Tienda Centro")
+            fMainForm.bbiAlertas.PerformClick()
+            Dim f As sxfrAlertas = Ventana(Of sxfrAlertas)()
+            f.dteDesde.DateTime = #11/2/2026#
+            f.dteHasta.DateTime = #11/3/2026#
+
+            Dim dt As DataTable = f.grdAlertas.DataSource
+            Dim l = Avisos(#11/2/2026#, #11/4/2026#)
+            Assert.Equal(l.Select(Function(x) x.Item1).ToArray, dt.Rows.Cast(Of DataRow).Select(Function(r) CDate(r("FechaHora"))).ToArray)
+            Assert.Equal(l.Select(Function(x) x.Item2).ToArray, dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("Minutos"))).ToArray)
+            Assert.All(dt.Rows.Cast(Of DataRow), Sub(r) Assert.Equal(1, r("Exceso")))
+
+            Dim iPaginas As Integer = 0
+            AlAbrirse(Of Form)(Sub(w)
+                                   iPaginas = w.Controls.OfType(Of FlowLayoutPanel).Single.Controls.Count
+                                   w.Close()
+                               End Sub, Function(w) w.GetType.Name = "PreviewWindow")
+            f.btnVistaPrevia.PerformClick()
+            Assert.True(iPaginas >= 1)
+
+            ' "Ver alerta": the meter's measurements from 4 minutes before the alert, 5 minutes at its 5 s interval.
+            Dim sMensaje As String = ""
+            AlAbrirse(Of Form)(Sub(m)
+                                   sMensaje = TextoDelMensaje(m)
+                                   m.Close()
+                               End Sub, Function(m) m.GetType.Name = "MessageBoxForm")
+            f.btnVerAlerta.PerformClick()
+            Assert.Equal(String.Format(Global.MelveNix.My.Resources.UserMessages.MSG_ALERTAS_NumeroDeMedidasObtenidas, 60), sMensaje)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Q3_AlertasQHDelCliente_WebAPI()
+        Using s As New Sesion(20, "USUARIO", "USUARIO20")
+            s.Arrancar()
+            Assert.True(fMainForm.bbiAlertas_QH.Enabled)
+            Elegir("Tienda Centro")
+            fMainForm.bbiAlertas_QH.PerformClick()
+            Dim f As sxfrAlertasQH = Ventana(Of sxfrAlertasQH)()
+            f.dteDesde.DateTime = #12/1/2026#
+            f.dteHasta.DateTime = #12/7/2026#
+
+            ' Alert 3 of data/qhalertdefs.tsv: meter 5 above 46 kW for at least two quarter-hours in a row.
+            Dim l As New List(Of Date), n As Integer = 0
+            For Each q In QH({5}, #12/1/2026#, #12/8/2026#)
+                If 4 * q.Item3 > 46 Then n += 1 Else n = 0
+                If n = 2 Then l.Add(q.Item2.AddMinutes(-15))
+            Next
+            Dim dt As DataTable = f.grdAlertas.DataSource
+            Assert.NotEmpty(l)
+            Assert.Equal(l.ToArray, dt.Rows.Cast(Of DataRow).Select(Function(r) CDate(r("From"))).ToArray)
+        End Using
+    End Sub
+
+    ' ---- Q4, Q5 ----
+
+    ' A private control of a window, by its name, as a user sees it.
+    Private Shared Function Control(Of T As Control)(ByVal c As Control, ByVal sNombre As String) As T
+        If c.Name = sNombre AndAlso TypeOf c Is T Then Return CType(c, T)
+        Return c.Controls.Cast(Of Control).Select(Function(h) Control(Of T)(h, sNombre)).FirstOrDefault(Function(h) h IsNot Nothing)
+    End Function
+
+    ' The last value of a series' non-empty points.
+    Private Shared Function Ultimo(ByVal sr As DevExpress.XtraCharts.Series) As Double
+        Return sr.Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).Last(Function(p) Not p.IsEmpty).Values(0)
+    End Function
+
+    <Fact>
+    Public Sub Q4_AcumuladoDelMesFrenteAOtroMes()
+        Using s As New Sesion(20, "USUARIO", "USUARIO20")
+            s.Arrancar()
+            Elegir("Tiendas y almacen")
+            fMainForm.bbiAcumulado.PerformClick()
+            Dim f As sxfrAcumulado = Ventana(Of sxfrAcumulado)()
+            f.speAño.Text = "2026"
+            f.cmbMes.SelectedIndex = 11
+            f.cbtMesAnterior.Checked = True
+
+            ' December accumulated day by day against the month before it, November.
+            Dim ch As DevExpress.XtraCharts.ChartControl = Control(Of DevExpress.XtraCharts.ChartControl)(f, "ChartControl")
+            Dim act As DevExpress.XtraCharts.Series = ch.Series("Actual"), ant As DevExpress.XtraCharts.Series = ch.Series("Anterior")
+            Assert.Equal(#11/1/2026#, f.DameFechaComparacion)
+            Assert.Equal(Energia({5, 6}, #12/1/2026#, #12/11/2026#), act.Points(10).Values(0), 6)
+            Assert.Equal(Energia({5, 6}, #12/1/2026#, #1/1/2027#), Ultimo(act), 6)
+            Assert.Equal(Energia({5, 6}, #11/1/2026#, #12/1/2026#), Ultimo(ant), 6)
+            Assert.True(ant.Visible)
+        End Using
+    End Sub
+
 End Class
