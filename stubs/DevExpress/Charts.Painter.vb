@@ -316,7 +316,7 @@ Namespace DevExpress.XtraCharts
         Private Function ArgOf(L As ChartLayout, p As SeriesPoint) As Double
             Select Case L.XMode
                 Case ScaleType.Qualitative : Return L.Args.Index(p.Argument)
-                Case ScaleType.DateTime : Return If(TypeOf p.ArgumentValue Is DateTime, CDate(p.ArgumentValue), p.DateTimeArgument).ToOADate()
+                Case ScaleType.DateTime : Return If(TypeOf p.ArgumentValue Is DateTime, CDate(p.ArgumentValue), p.DateTimeArgument).Ticks / TimeSpan.TicksPerDay
                 Case Else : Return p.NumericalArgument
             End Select
         End Function
@@ -326,7 +326,7 @@ Namespace DevExpress.XtraCharts
             If L.XMode = ScaleType.Qualitative AndAlso Not IsNumeric(v) Then Return L.Args.IndexOf(Convert.ToString(v))
             If L.XMode = ScaleType.DateTime AndAlso TypeOf v Is String Then
                 Dim d As DateTime
-                If DateTime.TryParse(CStr(v), d) Then Return d.ToOADate()
+                If DateTime.TryParse(CStr(v), d) Then Return d.Ticks / TimeSpan.TicksPerDay
                 Return Double.NaN
             End If
             Dim ok As Boolean

@@ -826,7 +826,7 @@ Namespace DevExpress.XtraCharts
             If mode = ScaleType.DateTime AndAlso TypeOf o Is String Then
                 Dim d As DateTime
                 If Not DateTime.TryParse(CStr(o), d) Then Return False
-                v = d.ToOADate()
+                v = d.Ticks / TimeSpan.TicksPerDay
                 Return True
             End If
             v = ListRows.ToNumber(o, ok)
@@ -1180,12 +1180,12 @@ Namespace DevExpress.XtraCharts
         Public Function ToNumber(v As Object, ByRef ok As Boolean) As Double
             ok = True
             If v Is Nothing OrElse IsDBNull(v) Then ok = False : Return 0
-            If TypeOf v Is DateTime Then Return CDate(v).ToOADate()
+            If TypeOf v Is DateTime Then Return CDate(v).Ticks / TimeSpan.TicksPerDay
             If TypeOf v Is String Then
                 Dim d As Double
                 If Double.TryParse(CStr(v), d) Then Return d
                 Dim dt As DateTime
-                If DateTime.TryParse(CStr(v), dt) Then Return dt.ToOADate()
+                If DateTime.TryParse(CStr(v), dt) Then Return dt.Ticks / TimeSpan.TicksPerDay
                 ok = False
                 Return 0
             End If
@@ -1199,7 +1199,7 @@ Namespace DevExpress.XtraCharts
 
         Public Function ToDate(v As Double) As DateTime
             If v < -657434 OrElse v > 2958465 Then Return DateTime.MinValue
-            Return DateTime.FromOADate(v)
+            Return New DateTime(CLng(v * TimeSpan.TicksPerDay))
         End Function
     End Module
 
