@@ -114,7 +114,7 @@ Partial Public Class frmMain
 #End Region
 
 #Region "CONTROL SOBRE COMO CARGAR LA INFO EN EL TREEVIEW LATERAL"
-    Dim RECARGAR_AGRUPACION As Boolean
+    Dim RECARGAR_AGRUPACION As Boolean = True
     Dim bPintadoPorPrimeraVez As Boolean
 #End Region
 

@@ -24,7 +24,7 @@ Public Class sxfrAcumulado
     ''' While True, the month and year change handlers do nothing. They also set it during their own
     ''' updates to block re-entry.
     ''' </summary>
-    Private bINICIANDO As Boolean                           'Se esta cargando el formulario
+    Private bINICIANDO As Boolean = True                    'Se esta cargando el formulario
     Private m_IDCliente As Integer
     Private _IDAgrupacion As Integer
     Private m_Key As String

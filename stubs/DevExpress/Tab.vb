@@ -76,6 +76,8 @@ Namespace DevExpress.XtraTab
             If p Is Nothing OrElse _hiding Then Return
             If Not _all.Contains(p) Then _all.Add(p)
             p.Owner = Me
+            ' Sized at once (Mono waits for the next layout), so the anchors of the controls added next hold.
+            p.Bounds = DisplayRectangle
             If _prev Is Nothing Then _prev = SelectedTabPage
             If Not p.PageVisible Then ShowPage(p)
         End Sub

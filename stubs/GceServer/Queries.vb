@@ -225,8 +225,9 @@ Module Queries
                                                                                                 Dim mx = d.OrderByDescending(Function(x) x.PMAX).First
                                                                                                 Return New Object() {d.Sum(Function(x) x.EA), d.Sum(Function(x) x.COST), d.Sum(Function(x) x.CO2), d.Key,
                                                                                                     mx.PMAX, mx.T, d.Sum(Function(x) x.COST) / 24, d.Sum(Function(x) x.EA) / 24}
-                                                                                            End Function)
-        Return Tbl("CONSMES", "ENERGIA;COSTE;CO2;FH;MAX_PACTIVA;MAX_HORA;AVCOST;AVKWH", rows)
+                                                                                            End Function).ToList
+        ' An empty month goes with the short header, the only one the client's empty-reply check knows.
+        Return Tbl("CONSMES", If(rows.Count > 0, "ENERGIA;COSTE;CO2;FH;MAX_PACTIVA;MAX_HORA;AVCOST;AVKWH", "ENERGIA;COSTE;CO2;FH;AVCOST;AVKWH"), rows)
     End Function
 
     Function EntreFechas(q As Req) As String

@@ -1,67 +1,425 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Threading
 Imports MelveNix
 
-' Issue 20, admin jobs A1, A4, A6-A14, A16, A17: as the admin of customer 10, against the stand-in server.
+' Issue 20, the admin jobs (A1, A4, A6-A14, A16, A17) from the program's start, against the stand-in server. The admin
+' of customer 10 is tier ADV, and the group selector leaves its add, remove, alerts and actions buttons to PRO users:
+' A7 and A9 run as GESTOR, the admin of customer 20 (tier PRO).
 <Collection("MelveNix")>
 Public Class AdminTests
 
+    Private Shared ReadOnly es As New CultureInfo("es-ES")
+
+    ' The visible MDI window of type T.
     Private Shared Function Abierto(Of T As Form)() As T
         Return fMainForm.MdiChildren.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
     End Function
 
+    ' Answers the next message box; its text goes to the returned list.
+    Private Shared Function Responder(ByVal r As DialogResult) As List(Of String)
+        Dim l As New List(Of String)
+        AlAbrirse(Of Form)(Sub(f)
+                               l.AddRange(f.Controls.Cast(Of Control).Select(Function(c) c.Text))
+                               f.DialogResult = r
+                           End Sub, Function(f) f.GetType.Name = "MessageBoxForm")
+        Return l
+    End Function
+
+    ' Types sText in the next InputBox titled sTitulo and accepts it.
+    Private Shared Sub Teclear(ByVal sTitulo As String, ByVal sText As String)
+        AlAbrirse(Of Form)(Sub(f)
+                               f.Controls.OfType(Of TextBox).First.Text = sText
+                               f.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                           End Sub, Function(f) f.Text = sTitulo)
+    End Sub
+
+    ' The rows of a data file of the server (as it saved them), as column -> value.
+    Private Shared Function Filas(ByVal s As Sesion, ByVal sTabla As String) As List(Of Dictionary(Of String, String))
+        Dim l = File.ReadAllLines(Path.Combine(s.Carpeta, "data", sTabla & ".tsv")).Where(Function(x) Not x.StartsWith("#")).ToList
+        Dim cab = l(0).Split(ControlChars.Tab)
+        Return l.Skip(1).Select(Function(x) cab.Zip(x.Split(ControlChars.Tab), Function(k, v) New KeyValuePair(Of String, String)(k, v)).
+                                    ToDictionary(Function(p) p.Key, Function(p) p.Value)).ToList
+    End Function
+
+    Private Shared Function Fila(ByVal s As Sesion, ByVal sTabla As String, ByVal sCol As String, ByVal sValor As String) As Dictionary(Of String, String)
+        Return Filas(s, sTabla).FirstOrDefault(Function(r) r(sCol) = sValor)
+    End Function
+
+    Private Shared Function Textos(ByVal dt As DataTable, ByVal sCol As String) As String()
+        Return dt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(sCol))).ToArray
+    End Function
+
+    Private Shared Sub EnCultura(ByVal ci As CultureInfo, ByVal prueba As Action)
+        Dim ciAntes As CultureInfo = Thread.CurrentThread.CurrentCulture
+        Thread.CurrentThread.CurrentCulture = ci
+        Try
+            prueba()
+        Finally
+            Thread.CurrentThread.CurrentCulture = ciAntes
+        End Try
+    End Sub
+
+    ' A1: description and password changed and saved; they come back on reopening and after a server restart.
     <Fact>
-    Public Sub Sonda()
-        Dim ci = Threading.Thread.CurrentThread.CurrentCulture
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES")
-        Using s As New Sesion(20, "GESTOR", "GESTOR20")
-            Console.WriteLine("A") : Console.Out.Flush()
+    Public Sub A1_PropiedadesDelAdministrador_SeGuardanYSobrevivenAlReinicio()
+        Using s As New Sesion()
             s.Arrancar()
-            Console.WriteLine("B") : Console.Out.Flush()
-            fMainForm.tmrConectadoAServer.Enabled = False
-            Dim wd As New System.Windows.Forms.Timer With {.Interval = 500}
-            AddHandler wd.Tick, Sub()
-                                    For Each x As Form In Application.OpenForms.Cast(Of Form).ToList
-                                        If x.GetType.Name = "MessageBoxForm" Then
-                                            Console.WriteLine("MSGBOX: " & String.Join(" / ", x.Controls.Cast(Of Control).Select(Function(c) c.Text)))
-                                            Console.Out.Flush()
-                                            x.Close()
-                                        End If
-                                    Next
-                                End Sub
-            wd.Start()
+            fMainForm.bbtnADMIN_PropiedadesAdministrador.PerformClick()
+            Dim f As frmADMIN_Admin = Abierto(Of frmADMIN_Admin)()
+            Assert.Equal("ADMIN", f.txtAdministrador.Text)
+            Assert.Equal(Fila(s, "users", "USER", "ADMIN")("DESCRIPTION"), f.txtDescripción.Text)
+
+            f.btnEditar.PerformClick()
+            f.txtDescripción.Text = "Administración de Industrias Norte"
+            f.txtClaveAnterior.Text = "ADMIN10"
+            f.txtClaveNueva.Text = "NORTE22"
+            f.txtClaveRepetida.Text = "NORTE22"
+            Dim msg = Responder(DialogResult.OK)
+            f.btnGuardar.PerformClick()
+            Assert.Contains("Los datos del Usuario han sido modificados", msg)
+            Assert.False(f.Visible)
+            ' Saved locally too, so the next login uses the new password.
+            Assert.Equal("NORTE22", cAppConfig.Clave_Descifrada)
+            Assert.Contains(cAppConfig.Clave, File.ReadAllText(sFicheroXMLConfig))
+
+            s.ReiniciarServidor()
+            Assert.True(REALIZA_LOGIN(False))
+            fMainForm.bbtnADMIN_PropiedadesAdministrador.PerformClick()
+            Assert.Equal("Administración de Industrias Norte", Abierto(Of frmADMIN_Admin)().txtDescripción.Text)
+        End Using
+    End Sub
+
+    ' A1 error paths: a wrong old password, or mismatched new ones, save nothing; the test users can't even edit.
+    <Fact>
+    Public Sub A1_ClaveAnteriorErronea_NoCoincidente_YUsuarioDePruebas_NoGuardan()
+        Using s As New Sesion()
+            s.Arrancar()
+            fMainForm.bbtnADMIN_PropiedadesAdministrador.PerformClick()
+            Dim f As frmADMIN_Admin = Abierto(Of frmADMIN_Admin)()
+            f.btnEditar.PerformClick()
+            f.txtDescripción.Text = "Otra"
+            f.txtClaveAnterior.Text = "MALA"
+            Dim msg = Responder(DialogResult.OK)
+            f.btnGuardar.PerformClick()
+            Assert.Contains("La 'Clave anterior' no es correcta", msg)
+            f.txtClaveAnterior.Text = "ADMIN10"
+            f.txtClaveNueva.Text = "UNA"
+            f.txtClaveRepetida.Text = "OTRA"
+            msg = Responder(DialogResult.OK)
+            f.btnGuardar.PerformClick()
+            Assert.Contains("La 'Nueva clave' y la 'Clave repetida' no coinciden", msg)
+            Assert.Equal("ADMIN10", Fila(s, "users", "USER", "ADMIN")("PASS"))
+            Assert.NotEqual("Otra", Fila(s, "users", "USER", "ADMIN")("DESCRIPTION"))
+
+            f.btnCancelar.PerformClick()
+            mdlADMIN_Comunicaciones.USUARIO_DE_PRUEBAS = True
+            Try
+                msg = Responder(DialogResult.OK)
+                f.btnEditar.PerformClick()
+                Assert.Contains("Su usuario no permite realizar los cambios solicitados", msg)
+                Assert.False(f.txtDescripción.Enabled)
+            Finally
+                mdlADMIN_Comunicaciones.USUARIO_DE_PRUEBAS = False
+            End Try
+        End Using
+    End Sub
+
+    ' A4: a new default PUE index saved, the days for the mean PUE changed, both back on reopening; then deleted.
+    <Fact>
+    Public Sub A4_IndicesPUE_NuevoPorDefecto_DiasYEliminar()
+        Using s As New Sesion()
+            s.Arrancar()
+            fMainForm.bbtnADMIN_PUE.PerformClick()
+            Dim f As frmADMIN_IndicesPUE = Abierto(Of frmADMIN_IndicesPUE)()
+            Assert.Equal({"PUE planta completa"}, Textos(f.grdIndices.DataSource, "NombrePUE"))
+            Assert.Equal("30", f.txtDiasParaPUE.Text)
+
+            f.sbtPUE_Nuevo.PerformClick()
+            f.txtFLD_NombrePUE.Text = "PUE sala de sistemas"
+            f.lueFLD_IDAgrupacion_General.EditValue = 110
+            f.lueFLD_IDAgrupacion_Subconsumo.EditValue = 130
+            f.chkFLD_PorDefecto.Checked = True
+            f.sbtPUE_Guardar.PerformClick()
+            Dim nuevo = Fila(s, "pue", "NAME", "PUE sala de sistemas")
+            Assert.Equal({"10", "110", "130", "1"}, {nuevo("IDCUST"), nuevo("GEN"), nuevo("SUB"), nuevo("DEF")})
+            ' Only one default: the grid clears the other row's flag.
+            Assert.Equal({False, True}, CType(f.grdIndices.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CBool(r("PorDefecto"))).ToArray)
+
+            Teclear("Índice P.U.E.", "45")
+            f.sbtEditarDiasParaPUE.PerformClick()
+            Assert.Equal("45", f.txtDiasParaPUE.Text)
+            Assert.Equal("45", Fila(s, "customers", "IDCUST", "10")("DAYSFORPUE"))
+
+            f.Close()
+            fMainForm.bbtnADMIN_PUE.PerformClick()
+            f = Abierto(Of frmADMIN_IndicesPUE)()
+            Assert.Equal({"PUE planta completa", "PUE sala de sistemas"}, Textos(f.grdIndices.DataSource, "NombrePUE"))
+            Assert.Equal("45", f.txtDiasParaPUE.Text)
+
+            f.grvIndices.FocusedRowHandle = 1
+            Responder(DialogResult.Yes)
+            f.sbtPUE_Eliminar.PerformClick()
+            Assert.Equal({"PUE planta completa"}, Textos(f.grdIndices.DataSource, "NombrePUE"))
+            Assert.Null(Fila(s, "pue", "NAME", "PUE sala de sistemas"))
+        End Using
+    End Sub
+
+    ' A6: the fiscal meter's details and REE fiscal data, edited and saved (Spanish decimals), back on reopening.
+    <Fact>
+    Public Sub A6_Dispositivo_DatosYDatosFiscales_SeGuardan()
+        EnCultura(es, Sub()
+            Using s As New Sesion()
+                s.Arrancar()
+                fMainForm.bbtnADMIN_Dispositivos.PerformClick()
+                Dim f As frmADMIN_Dispositivos = Abierto(Of frmADMIN_Dispositivos)()
+                Assert.Equal("gce-norte-1.local", f.txtDispositivo_HostName.Text)
+                Assert.False(f.xtpDatos_ESP_REE_Fiscal.PageVisible)
+
+                f.uAgrYDisp.lbcAgrupaciones.SelectedValue = 104
+                Dim fiscal = Fila(s, "fiscal", "IDDEV", "4")
+                Assert.Equal("4", f.lblID.Text)
+                Assert.Equal({"fiscal-norte.local", "4001", "NACIONAL"}, {f.txtDispositivo_HostName.Text, f.txtDispositivo_Puerto.Text, f.txtDispositivo_Zona.Text})
+                Assert.True(f.xtpDatos_ESP_REE_Fiscal.PageVisible)
+                Assert.Equal({fiscal("CUPS"), fiscal("REE_CODPARTICIPANTE"), fiscal("P6")}, {f.txtCFISC_CUPS.Text, f.txtCFISC_CodParticipante.Text, f.txtCFISC_P6.Text})
+                Assert.Equal("31/12/2027", f.txtCFISC_LicenciaHasta.Text)
+
+                f.sbtEditar.PerformClick()
+                f.txtDispositivo_HostName.Text = "fiscal-nave2.local"
+                f.txtCFISC_P6.Text = "125,5"
+                f.sbtGuardar.PerformClick()
+                Assert.True(f.sbtEditar.Visible)
+                Assert.Equal("fiscal-nave2.local", Fila(s, "devices", "IDDEV", "4")("HOST"))
+                Assert.Equal("125.5", Fila(s, "fiscal", "IDDEV", "4")("P6"))
+
+                f.Close()
+                fMainForm.bbtnADMIN_Dispositivos.PerformClick()
+                f = Abierto(Of frmADMIN_Dispositivos)()
+                f.uAgrYDisp.lbcAgrupaciones.SelectedValue = 104
+                Assert.Equal({"fiscal-nave2.local", "125,5"}, {f.txtDispositivo_HostName.Text, f.txtCFISC_P6.Text})
+            End Using
+        End Sub)
+    End Sub
+
+    ' A7: a group created, a meter linked to it (saved, back on reopening), unlinked, and the group removed.
+    <Fact>
+    Public Sub A7_Agrupaciones_CrearVincularDesvincularYEliminar()
+        Using s As New Sesion(20, "GESTOR", "GESTOR20")
+            s.Arrancar()
             fMainForm.bbtnADMIN_Dispositivos.PerformClick()
-            Dim f As frmADMIN_Dispositivos = Abierto(Of frmADMIN_Dispositivos)()
-            Dim u = f.uAgrYDisp
-            Console.WriteLine("C") : Console.Out.Flush()
-            u.lbcAgrupaciones.SelectedValue = 105
-            Console.WriteLine("D") : Console.Out.Flush()
-            AlAbrirse(Of frmADMIN_Alertas)(Sub(a)
-                    Console.Out.Flush() : Console.WriteLine("alertas={0} sel={1} '{2}' val={3} seg={4} esp={5} cad={6} var={7} tipo={8} h={9}:{10}-{11}:{12} ini={13} exc={14} acc={15}", CType(a.lbcAlertas.DataSource, DataTable).Rows.Count, a.lbcAlertas.SelectedValue, a.txtDescripcion.Text, a.txtValorAlerta.Text, a.txtSegundos.Text, a.txtEsperaEntreAlertas.Text, a.txtCaducidadAlerta.Text, a.cmbVariable.Text, a.cmbTipoAlerta.Text, a.cmbHoraInicio.Text, a.cmbMinutoInicio.Text, a.cmbHoraFin.Text, a.cmbMinutoFin.Text, a.dtpFechaInicio.Text, a.lstExcepciones.Items.Count, CType(a.grdAcciones.DataSource, DataTable).Rows.Count)
+            Dim u = Abierto(Of frmADMIN_Dispositivos)().uAgrYDisp
+            Assert.Equal(Filas(s, "groups").Where(Function(r) r("IDCUST") = "20").Select(Function(r) r("NAME")), Textos(u.lbcAgrupaciones.DataSource, "Agrupacion"))
+
+            Teclear("Nueva Agrupación", "Escaparates")
+            u.sbtGROUP_Agregar.PerformClick()
+            Dim id As Integer = CInt(Fila(s, "groups", "NAME", "Escaparates")("IDGROUP"))
+            u.lbcAgrupaciones.SelectedValue = id
+            AlAbrirse(Of frmADMIN_VincularDispositivo)(Sub(v)
+                                                            v.lbcDispositivos.SelectedValue = 6.0
+                                                            v.sbtVincular.PerformClick()
+                                                        End Sub)
+            u.sbtDISP_Agregar.PerformClick()
+            Assert.Equal({"Almacen"}, Textos(u.lbcDispositivos.DataSource, "Descripcion"))
+
+            Abierto(Of frmADMIN_Dispositivos)().Close()
+            fMainForm.bbtnADMIN_Dispositivos.PerformClick()
+            u = Abierto(Of frmADMIN_Dispositivos)().uAgrYDisp
+            u.lbcAgrupaciones.SelectedValue = id
+            Assert.Equal({"Almacen"}, Textos(u.lbcDispositivos.DataSource, "Descripcion"))
+
+            Responder(DialogResult.Yes)
+            u.sbtDISP_Eliminar.PerformClick()
+            Assert.Empty(Textos(u.lbcDispositivos.DataSource, "Descripcion"))
+            Responder(DialogResult.Yes)
+            u.sbtGROUP_Eliminar.PerformClick()
+            Assert.DoesNotContain("Escaparates", Textos(u.lbcAgrupaciones.DataSource, "Agrupacion"))
+            Assert.Null(Fila(s, "groups", "NAME", "Escaparates"))
+        End Using
+    End Sub
+
+    ' A8 (and the selector's rule for an ADV admin): the group's data edited in its dialog, saved, back on reopening.
+    <Fact>
+    Public Sub A8_DatosDeAgrupacion_SeGuardan_YElAdminADVNoAñadeNiQuita()
+        Using s As New Sesion()
+            s.Arrancar()
+            fMainForm.bbtnADMIN_Dispositivos.PerformClick()
+            Dim u = Abierto(Of frmADMIN_Dispositivos)().uAgrYDisp
+            Assert.Equal({True, False, False, False, False}, {u.sbtGROUP_Editar.Enabled, u.sbtGROUP_Agregar.Enabled, u.sbtGROUP_Alertas.Enabled, u.sbtDISP_Agregar.Enabled, u.sbtCLIENTE_Acciones.Enabled})
+
+            u.lbcAgrupaciones.SelectedValue = 110
+            Dim sLeido As String = Nothing
+            AlAbrirse(Of frmADMIN_DatosAgrupacion)(Sub(d)
+                                                       sLeido = d.txtAgrupacion_Descripcion.Text & "|" & d.txtAgrupacion_Observaciones.Text
+                                                       d.txtAgrupacion_Observaciones.Text = "Naves 1 y 2 con oficinas"
+                                                       d.sbtGROUP_Guardar.PerformClick()
+                                                   End Sub, Function(d) d.txtAgrupacion_Descripcion.Text <> "")
+            u.sbtGROUP_Editar.PerformClick()
+            Assert.Equal("Planta completa|Nave 1 y nave 2", sLeido)
+            Assert.Equal("Naves 1 y 2 con oficinas", Fila(s, "groups", "IDGROUP", "110")("OBS"))
+            Assert.Equal(110, u.lbcAgrupaciones.SelectedValue)
+
+            AlAbrirse(Of frmADMIN_DatosAgrupacion)(Sub(d)
+                                                       sLeido = d.txtAgrupacion_Observaciones.Text
+                                                       d.btnCancelar.PerformClick()
+                                                   End Sub, Function(d) d.txtAgrupacion_Descripcion.Text <> "")
+            u.sbtGROUP_Editar.PerformClick()
+            Assert.Equal("Naves 1 y 2 con oficinas", sLeido)
+        End Using
+    End Sub
+
+    ' Alert events of alert 3 (group 105 = meter 5, 22:00-07:59 every day, mean power above 4.8 kW) between two days:
+    ' runs of consecutive quarter-hours over the limit.
+    Private Shared Function EventosAlerta3(ByVal s As Sesion, ByVal dDesde As Date, ByVal dHasta As Date) As Integer
+        Dim n As Integer = 0, dAnterior As Date = Date.MinValue
+        For Each r In Filas(s, "readings").Where(Function(x) x("IDDEV") = "5")
+            Dim t As Date = Date.ParseExact(r("FH"), "yyyy-MM-dd HH:mm", CultureInfo.InvariantCulture)
+            Dim hm As Integer = t.Hour * 100 + t.Minute
+            If t.Date < dDesde OrElse t.Date > dHasta OrElse (hm < 2200 AndAlso hm > 759) Then Continue For
+            If 4 * Double.Parse(r("EA"), CultureInfo.InvariantCulture) > 4.8 Then
+                If dAnterior.AddMinutes(15) <> t Then n += 1
+                dAnterior = t
+            End If
+        Next
+        Return n
+    End Function
+
+    ' A9: an alert of a group read, edited (Spanish decimals) and saved with an exception day and a linked action;
+    ' its history counts the events the readings give.
+    <Fact>
+    Public Sub A9_AlertasDeAgrupacion_EditarExcepcionAccionEHistorico()
+        EnCultura(es, Sub()
+            Using s As New Sesion(20, "GESTOR", "GESTOR20")
+                s.Arrancar()
+                Dim iEventos As Integer = EventosAlerta3(s, New Date(2026, 12, 1), New Date(2026, 12, 7))
+                Assert.True(iEventos > 0)
+                fMainForm.bbtnADMIN_Dispositivos.PerformClick()
+                Dim u = Abierto(Of frmADMIN_Dispositivos)().uAgrYDisp
+                u.lbcAgrupaciones.SelectedValue = 105
+                Dim sLeido As String = Nothing, iHistorico As Integer = -1
+                AlAbrirse(Of frmADMIN_Alertas)(Sub(a)
+                    sLeido = String.Join("|", a.txtDescripcion.Text, a.txtValorAlerta.Text, a.txtSegundos.Text, a.cmbHoraInicio.Text & ":" & a.cmbMinutoInicio.Text,
+                                         a.cmbHoraFin.Text & ":" & a.cmbMinutoFin.Text, a.cmbTipoAlerta.SelectedIndex, Textos(a.grdAcciones.DataSource, "Descripcion").Single)
+                    AlAbrirse(Of frmADMIN_Alertas_Historico)(Sub(h)
+                                                                  h.dtpFechaInicio.DateTime = New Date(2026, 12, 1)
+                                                                  h.dtpFechaFin.DateTime = New Date(2026, 12, 7)
+                                                                  h.btnAplicarFiltro.PerformClick()
+                                                                  iHistorico = CType(h.grdAlertas.DataSource, DataTable).Rows.Count
+                                                                  h.Close()
+                                                              End Sub)
+                    a.btnHistorico.PerformClick()
+
                     a.sbtCLIENTE_Editar.PerformClick()
                     a.txtValorAlerta.Text = "5,2"
-                    a.txtSegundos.Text = "20"
+                    a.txtSegundos.Text = "30"
                     a.dtpExcepcion.Text = "24/12/2026"
                     a.btnExcepcion_Añadir.PerformClick()
+                    AlAbrirse(Of frmADMIN_Alertas_Acciones)(Sub(x)
+                                                                 x.grvAcciones.FocusedRowHandle = 0
+                                                                 x.btnAñadir.PerformClick()
+                                                             End Sub)
+                    a.btnAccion_Añadir.PerformClick()
                     a.btnGuardar.PerformClick()
-                    Console.WriteLine("exc={0}", String.Join(",", a.lstExcepciones.Items.Cast(Of Object)))
-                    AlAbrirse(Of frmADMIN_Alertas_Historico)(Sub(h)
-                            h.dtpFechaInicio.DateTime = New Date(2026, 12, 1)
-                            h.dtpFechaFin.DateTime = New Date(2026, 12, 10)
-                            h.btnAplicarFiltro.PerformClick()
-                            Dim dt As DataTable = h.grdAlertas.DataSource
-                            Console.WriteLine("hist={0}", If(dt Is Nothing, -1, dt.Rows.Count))
-                            If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then Console.WriteLine(String.Join("|", dt.Rows(0).ItemArray))
-                            Dim da As DataTable = h.grdAcciones.DataSource
-                            Console.WriteLine("hacc={0}", If(da Is Nothing, -1, da.Rows.Count))
-                            If da IsNot Nothing AndAlso da.Rows.Count > 0 Then Console.WriteLine(String.Join("|", da.Rows(0).ItemArray))
-                            h.Close()
-                        End Sub)
-                    a.btnHistorico.PerformClick()
                     a.Close()
-                End Sub)
-            u.sbtGROUP_Alertas.PerformClick()
-            Console.WriteLine(IO.File.ReadAllText(IO.Path.Combine(s.Carpeta, "data", "alerts.tsv")))
-            Console.WriteLine(IO.File.ReadAllText(IO.Path.Combine(s.Carpeta, "data", "alertdays.tsv")))
+                End Sub, Function(a) a.grdAcciones.DataSource IsNot Nothing)
+                u.sbtGROUP_Alertas.PerformClick()
+
+                Assert.Equal("Tienda encendida de noche|4,8|15|22:00|07:59|1|Aviso al encargado", sLeido)
+                Assert.Equal(iEventos, iHistorico)
+                Dim alerta = Fila(s, "alerts", "IDALERT", "3")
+                Assert.Equal({"5.2", "1800"}, {alerta("VALUE"), alerta("SECONDS")})
+                Assert.Contains(Filas(s, "alertdays"), Function(r) r("IDALERT") = "3" AndAlso r("DAY") = "2026-12-24")
+                Assert.Equal(2, Filas(s, "alertactions").Where(Function(r) r("IDALERT") = "3").Count)
+
+                AlAbrirse(Of frmADMIN_Alertas)(Sub(a)
+                                                   sLeido = a.txtValorAlerta.Text & "|" & a.txtSegundos.Text & "|" & String.Join(",", a.lstExcepciones.Items.Cast(Of Object))
+                                                   a.Close()
+                                               End Sub, Function(a) a.grdAcciones.DataSource IsNot Nothing)
+                u.sbtGROUP_Alertas.PerformClick()
+                Assert.Equal("5,2|30|24/12/2026", sLeido)
+            End Using
+        End Sub)
+    End Sub
+
+    ' A10: the customer's alert actions (here from A14): one added with a phone and an e-mail, back on reopening,
+    ' then removed; without any recipient nothing is saved.
+    <Fact>
+    Public Sub A10_AccionesDelCliente_NuevaYEliminada()
+        Using s As New Sesion()
+            s.Arrancar()
+            fMainForm.bbtnADMIN_Tarifas.PerformClick()
+            Dim t As frmADMIN_TARIFAS = Abierto(Of frmADMIN_TARIFAS)()
+            Dim msg As List(Of String) = Nothing
+            AlAbrirse(Of frmADMIN_Acciones)(Sub(a)
+                                                a.btnNuevo.PerformClick()
+                                                a.txtDescripcion.Text = "Aviso a calidad"
+                                                msg = Responder(DialogResult.OK)
+                                                a.btnGuardar.PerformClick()
+                                                a.txtSMS_Telefono.Text = "600 777 888"
+                                                a.btnSMS_Telefono_Añadir.PerformClick()
+                                                a.txtEMAIL_EMail.Text = "calidad@norte.example"
+                                                a.btnEMAIL_Correo_Añadir.PerformClick()
+                                                a.txtEMAIL_Asunto.Text = "Consumo"
+                                                a.btnGuardar.PerformClick()
+                                                a.Close()
+                                            End Sub)
+            t.sbtCLIENTE_Acciones.PerformClick()
+            Assert.Contains(msg, Function(m) m.StartsWith("No existe ninguna acción relacionada"))
+            Dim nueva = Fila(s, "actions", "DESCRIPTION", "Aviso a calidad")
+            Assert.Equal({"10", "600777888", "calidad@norte.example", "Consumo"}, {nueva("IDCUST"), nueva("SMS_TO"), nueva("EMAIL_TO"), nueva("EMAIL_SUBJECT")})
+
+            Dim sLeido As String = Nothing
+            AlAbrirse(Of frmADMIN_Acciones)(Sub(a)
+                                                a.lbcAcciones.SelectedValue = CInt(nueva("IDACTION"))
+                                                sLeido = String.Join("|", a.txtDescripcion.Text, a.lstSMS_Telefonos.Items(0), a.lstEMAIL_Correos.Items(0))
+                                                Responder(DialogResult.Yes)
+                                                a.btnEliminar.PerformClick()
+                                                a.Close()
+                                            End Sub, Function(a) a.lbcAcciones.DataSource IsNot Nothing)
+            t.sbtCLIENTE_Acciones.PerformClick()
+            Assert.Equal("Aviso a calidad|600777888|calidad@norte.example", sLeido)
+            Assert.Null(Fila(s, "actions", "DESCRIPTION", "Aviso a calidad"))
         End Using
-        Threading.Thread.CurrentThread.CurrentCulture = ci
+    End Sub
+
+    ' A11 and A13 from A6: a meter's tariffs, ranges, tariff group, the read-only periods, holidays and zone variables.
+    <Fact>
+    Public Sub A11_TarifasDelDispositivo_RangosPeriodosFestivosYVariables()
+        Using s As New Sesion()
+            s.Arrancar()
+            fMainForm.bbtnADMIN_Dispositivos.PerformClick()
+            Dim f As frmADMIN_Dispositivos = Abierto(Of frmADMIN_Dispositivos)()
+            Assert.Equal({"Norte 3.0TD"}, Textos(f.grdTarifas.DataSource, "NombreTarifa"))
+            Assert.Equal({"Laborables", "Fin de semana y festivos"}.Length, CType(f.grdTAR_Rangos.DataSource, DataTable).Rows.Count)
+            Assert.Equal("---", f.lblGrupoTarificacion.Text)
+
+            Dim iPeriodos As Integer = -1, bEditable As Boolean = True
+            AlAbrirse(Of frmADMIN_PeriodosDeRango)(Sub(p)
+                                                       iPeriodos = CType(p.grdTAR_Periodos.DataSource, DataTable).Rows.Count
+                                                       bEditable = p.sbtPrecios_Editar.Enabled
+                                                       p.Close()
+                                                   End Sub)
+            f.sbtTAR_RNG_Periodos.PerformClick()
+            Assert.Equal(Filas(s, "periods").Where(Function(r) r("IDRANGE") = "10").Count, iPeriodos)
+            Assert.False(bEditable)
+
+            Dim iFestivos As Integer = -1
+            AlAbrirse(Of frmADMIN_Festivos)(Sub(x)
+                                                iFestivos = CType(x.lbcTAR_Festivos.DataSource, DataTable).Rows.Count
+                                                x.Close()
+                                            End Sub)
+            f.sbtTAR_Festivos.PerformClick()
+            Assert.Equal(Filas(s, "holidays").Where(Function(r) r("ZONE") = "NACIONAL").Count, iFestivos)
+
+            Dim sVariables As String() = Nothing
+            AlAbrirse(Of frmADMIN_ZonasTarifarias_Variables)(Sub(z)
+                                                                 sVariables = Textos(z.grdVariables.DataSource, "Variable")
+                                                                 z.Close()
+                                                             End Sub, Function(z) z.grdVariables.DataSource IsNot Nothing)
+            f.sbtZONE_Ver.PerformClick()
+            Assert.Equal(Filas(s, "zonevars").Where(Function(r) r("ZONE") = "NACIONAL").Select(Function(r) r("VARIABLE")), sVariables)
+
+            f.uAgrYDisp.lbcAgrupaciones.SelectedValue = 104
+            Assert.Equal("Naves industriales", f.lblGrupoTarificacion.Text)
+        End Using
     End Sub
 End Class

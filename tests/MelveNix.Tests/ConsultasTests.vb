@@ -439,4 +439,71 @@ Public Class ConsultasTests
                          Directory.GetFiles(sCarpeta).Select(Function(n) Path.GetFileName(n)).OrderBy(Function(n) n))
         End Using
     End Sub
+
+    ' A window per key is brought back on a second click; the weekly charts open a new one each time. The fiscal
+    ' meter button is there only while a fiscal meter is chosen.
+    <Fact>
+    Public Sub Ventanas_UnaPorClave_SemanalesCadaVez_YBotonFiscalSoloConContadorFiscal()
+        Using s As New Sesion()
+            s.Arrancar()
+            Elegir(10, "Contador General")
+            Assert.Equal(DevExpress.XtraBars.BarItemVisibility.Never, fMainForm.bbiContadorFiscal.Visibility)
+            fMainForm.bbiConsumosMensual.PerformClick()
+            fMainForm.bbiConsumosMensual.PerformClick()
+            fMainForm.bbiQHSemanales.PerformClick()
+            fMainForm.bbiQHSemanales.PerformClick()
+            Assert.Single(fMainForm.MdiChildren.OfType(Of sxfrConsumosMensuales))
+            Assert.Equal(2, fMainForm.MdiChildren.OfType(Of sxfrQH_QH_Semanal).Count)
+            Assert.True(cllFormsAbiertos_OtrosNoVinculados.Contains("10:101;CONSMES"))
+
+            ' Another meter of the same customer gets its own window.
+            Elegir(10, "Climatizacion")
+            fMainForm.bbiConsumosMensual.PerformClick()
+            Assert.Equal(2, fMainForm.MdiChildren.OfType(Of sxfrConsumosMensuales).Count)
+            Elegir(10, "Contador Fiscal Nave 2")
+            Assert.Equal(DevExpress.XtraBars.BarItemVisibility.Always, fMainForm.bbiContadorFiscal.Visibility)
+        End Using
+    End Sub
+
+    ' Without data or a choice the windows warn and show nothing: a preview of an empty month, deviations with no group
+    ' or a group added twice, a fiscal export before a query, and a model applied before tomorrow.
+    <Fact>
+    Public Sub Avisos_SinDatos_SinAgrupaciones_ExportarSinConsultar_YAplicarAntesDeManana()
+        Using s As New Sesion()
+            s.Arrancar()
+            Elegir(20, "Tienda Centro")
+            Dim lista As New List(Of String)
+
+            fMainForm.bbiConsumosMensual.PerformClick()
+            Dim f7 As sxfrConsumosMensuales = Ventana(Of sxfrConsumosMensuales)()
+            Mes(f7.speAño, f7.cmbMes, 3)
+            Assert.Equal(0, Tabla(f7.grdConsumos).Rows.Count)
+            AlPreguntar(lista)
+            f7.btnVistaPrevia.PerformClick()
+
+            fMainForm.bbiAE_RPT_DesviacionesSemanales.PerformClick()
+            Dim f17 As sxfrAE_DesviacionesPorAgrupacion = Ventana(Of sxfrAE_DesviacionesPorAgrupacion)()
+            AlPreguntar(lista)
+            f17.sbtConsultar.PerformClick()
+            Assert.Null(f17.grdGastos.DataSource)
+            f17.sbtAñadir.PerformClick()
+            AlPreguntar(lista)
+            f17.sbtAñadir.PerformClick()
+            Assert.Equal(1, Tabla(f17.grdAConsultar).Rows.Count)
+            Assert.Equal(Enumerable.Repeat(MSG_Caption, 3), lista)
+
+            fMainForm.bbiAsistenteModeloConsumo.PerformClick()
+            Dim f20 As sxfrADMIN_AsistenteModelos = Ventana(Of sxfrADMIN_AsistenteModelos)()
+            AlPreguntar(lista)
+            f20.dteAplicarDesde.DateTime = Today
+            Assert.Equal(Today.AddDays(1), f20.dteAplicarDesde.DateTime)
+
+            Elegir(10, "Contador Fiscal Nave 2")
+            fMainForm.bbiContadorFiscal.PerformClick()
+            AlPreguntar(lista)
+            Ventana(Of sxfrCONTADOR_FISCAL)().sbtExportar.PerformClick()
+            Assert.Equal({MSG_Caption, MSG_Caption, MSG_Caption, "Atención", MSG_Caption}, lista)
+            Assert.Empty(Directory.GetFiles(cAppConfig.RutaCierres))
+        End Using
+    End Sub
 End Class

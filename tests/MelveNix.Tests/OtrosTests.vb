@@ -111,12 +111,7 @@ Public Class OtrosTests
             ' The live cost window (its designer Name is the active power one's) exports its readings.
             AbrirEnlace("GI")
             Dim frmGI As sxfrGastoInstantaneo_Linea = Ventana(Of sxfrGastoInstantaneo_Linea)()
-            If Not Esperar(Function() CType(frmGI.ObtenerDatatableDeDatos, DataTable).Rows.Count > 0, 8000) Then
-                Console.WriteLine("DIAG medidores=" & String.Join(",", cllPidiendo_Medidores.Cast(Of Object).Select(Function(x) x.ToString)) & " medidas=" & cllPidiendo_Medidas.Count & " vinc=" & cllPidiendo_Medidas_Vinculaciones.Count & " conn=" & fMainForm.tcpCliente.Connected & " forms=" & cllFormsAbiertos.Count)
-                Console.WriteLine(File.ReadAllText(sPathLOG_DEBUG))
-                Console.WriteLine(File.ReadAllText(sPathLOG_DEBUG_ERROR))
-                Assert.True(False)
-            End If
+            Assert.True(Esperar(Function() CType(frmGI.ObtenerDatatableDeDatos, DataTable).Rows.Count > 0, 8000))
             Dim sFichero As String = Path.Combine(s.Carpeta, "gi.txt")
             Exportar(fMainForm.bbiExportarATXT, sFichero)
             Dim sLineas() As String = File.ReadAllLines(sFichero)

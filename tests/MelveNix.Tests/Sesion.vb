@@ -8,7 +8,8 @@ Imports MelveNix
 Public Class Sesion
     Implements IDisposable
 
-    Private ReadOnly pServidor As Process
+    Private pServidor As Process
+    Private ReadOnly psiServidor As ProcessStartInfo
     Public ReadOnly Carpeta As String = Path.Combine(Path.GetTempPath(), "MelveNixTests_" & Guid.NewGuid.ToString("N"))
     Public ReadOnly PuertoWeb As Integer
 
@@ -30,8 +31,9 @@ Public Class Sesion
         Dim sExe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "GceServer.exe")
         Dim sArgs As String = String.Format("{0} {1} ""{2}""", iPuerto, PuertoWeb, sDatos)
         Dim bMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
-        pServidor = Process.Start(New ProcessStartInfo(If(bMono, "mono", sExe), If(bMono, """" & sExe & """ ", "") & sArgs) With {
-            .UseShellExecute = False, .RedirectStandardOutput = True})
+        psiServidor = New ProcessStartInfo(If(bMono, "mono", sExe), If(bMono, """" & sExe & """ ", "") & sArgs) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True}
+        pServidor = Process.Start(psiServidor)
         pServidor.StandardOutput.ReadLine()
 
         UsarBucleDeMensajes()
@@ -56,12 +58,23 @@ Public Class Sesion
         Assert.True(Esperar(Function() Not PROCESO_MAIN AndAlso fMainForm.lueClientes.Properties.DataSource IsNot Nothing, 20000))
     End Sub
 
+    ' Stops the server and starts it again on the same ports and data: only what it saved to its files survives.
+    Public Sub ReiniciarServidor()
+        pServidor.Kill()
+        pServidor.WaitForExit(5000)
+        pServidor = Process.Start(psiServidor)
+        pServidor.StandardOutput.ReadLine()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Try
             For Each f As Form In fMainForm.MdiChildren
                 f.Close()
             Next
             fMainForm.tcpCliente.Close()
+            ' frmMain has no Dispose of its components: its timers (the reconnecting watchdog among them) would
+            ' go on ticking against the next session's globals.
+            CType(GetType(frmMain).GetField("components", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(fMainForm), IDisposable).Dispose()
             fMainForm.Dispose()
         Catch ex As Exception
         End Try
