@@ -621,7 +621,7 @@ Public Class frmADMIN_TARIFAS
                 If Not fMainForm.tcpCliente.Connected Then ERROR_ShowMSG_NoConexionAServer()
             End If
             If fMainForm.tcpCliente.Connected Then
-                Dim ofrmADMIN_Festivos As New frmADMIN_Festivos(sZONA, sDescrip)
+                Dim ofrmADMIN_Festivos As New frmADMIN_Festivos(sZONA, sDescrip, Me.PROP_Festivos)
                 ofrmADMIN_Festivos.ShowDialog()
             End If
         End If

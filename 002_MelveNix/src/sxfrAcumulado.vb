@@ -33,7 +33,7 @@ Public Class sxfrAcumulado
     Private bCombinada As Boolean                           'Existe una vista combinada de mes actual y mes de comparación
     Private cColorAumento As Color
     Private cColorDisminucion As Color
-    Private toolTipController As DevExpress.Utils.ToolTipController 'ToolTip que informará sobre el punto sobre el que se hace MouseOver
+    Private toolTipController As DevExpress.Utils.ToolTipController = New DevExpress.Utils.ToolTipController() 'ToolTip que informará sobre el punto sobre el que se hace MouseOver
     Private sTip_Caption As String                          'Texto del caption con el que mostraremos el tip (superToolTip)
     Private sTip As String                                  'Texto principal del tip (superToolTip)
     ''' <summary>

@@ -307,7 +307,7 @@ Namespace DevExpress.XtraCharts
             If View IsNot Nothing Then c.View = View.Copy()
             c._Points = New SeriesPointCollection(c)
             For Each p As SeriesPoint In Points
-                c._Points.Add(New SeriesPoint(p.ArgumentValue, p.Values.ToArray()))
+                c._Points.Add(If(p.IsEmpty, New SeriesPoint(p.ArgumentValue), New SeriesPoint(p.ArgumentValue, p.Values.ToArray())))
             Next
             c._ValueDataMembers = New ValueDataMemberCollection()
             c._ValueDataMembers.AddRange(ValueDataMembers)
@@ -422,6 +422,8 @@ Namespace DevExpress.XtraCharts
         Public Sub New(argument As Object, ParamArray values As Double())
             _argument = argument
             If values IsNot Nothing Then _values.AddRange(values)
+            ' With no value the point is empty and reads as 0 (callers read Values(0) of every point).
+            If _values.Count = 0 Then _empty = True : _values.Add(0)
         End Sub
         Public Sub New(argument As Object, values As Object())
             _argument = argument

@@ -546,6 +546,14 @@ Namespace DevExpress.XtraEditors
 
         Private _drawItem As ListBoxDrawItemEventHandler
 
+        ' Mono raises Click before it selects the clicked item; here, as in .NET, Click comes after the selection.
+        Protected Overrides Sub OnClick(e As EventArgs)
+            If IsHandleCreated Then BeginInvoke(New Action(Of EventArgs)(AddressOf ClickAfterSelection), e) Else MyBase.OnClick(e)
+        End Sub
+        Private Sub ClickAfterSelection(e As EventArgs)
+            MyBase.OnClick(e)
+        End Sub
+
         Public ReadOnly Property Appearance As New AppearanceObject
         Public Property HotTrackItems As Boolean
         Public Property IncrementalSearch As Boolean
@@ -587,6 +595,19 @@ Namespace DevExpress.XtraEditors
                 e.DrawFocusRectangle()
             End If
         End Sub
+
+        ' Mono selects the first item of a bound source, which a list without selection refuses.
+        Public Shadows Property DataSource As Object
+            Get
+                Return MyBase.DataSource
+            End Get
+            Set(value As Object)
+                Dim m As SelectionMode = SelectionMode
+                If m = SelectionMode.None Then SelectionMode = SelectionMode.One
+                MyBase.DataSource = value
+                SelectionMode = m
+            End Set
+        End Property
 
         Public Function GetItem(index As Integer) As Object
             Return If(index >= 0 AndAlso index < Items.Count, Items(index), Nothing)

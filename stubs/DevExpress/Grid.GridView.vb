@@ -487,7 +487,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If OptionsSelection.MultiSelect AndAlso _grid IsNot Nothing Then
                 Return _grid.SelectedRows.Cast(Of DataGridViewRow)().Select(Function(r) _display(r.Index)).Where(AddressOf IsDataRow).OrderBy(Function(h) h).ToArray()
             End If
-            Return If(IsDataRow(_focused) OrElse (_focused = NewItem AndAlso _newItem IsNot Nothing), {_focused}, New Integer() {})
+            ' The new-item row, not yet a data row, is not among the selected rows.
+            Return If(IsDataRow(_focused), {_focused}, New Integer() {})
         End Function
 
         Public ReadOnly Property SelectedRowsCount As Integer

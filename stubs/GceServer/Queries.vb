@@ -171,8 +171,9 @@ Module Queries
         Return l.GroupBy(Function(x) x.T.Date).Select(Function(g) New Object() {g.Key, g.Sum(Function(x) x.EA), g.Sum(Function(x) x.COST), g.Sum(Function(x) x.CO2)})
     End Function
 
+    ''' <summary>GETACCUM: the days of DAY's month (the client sends its first day), after them those of COMPARE_WITH_DAY's.</summary>
     Function Accum(q As Req) As String
-        Dim d = q.D("DAY"), g = Gid(q), rows = Daily(Calc.Days(g, New Date(d.Year, d.Month, 1), d)).ToList
+        Dim d = q.D("DAY"), g = Gid(q), rows = Daily(Calc.Days(g, New Date(d.Year, d.Month, 1), New Date(d.Year, d.Month, 1).AddMonths(1).AddDays(-1))).ToList
         If q.Has("COMPARE_WITH_DAY") Then
             Dim c = q.D("COMPARE_WITH_DAY"), m0 = New Date(c.Year, c.Month, 1)
             If m0 <> New Date(d.Year, d.Month, 1) Then rows.InsertRange(0, Daily(Calc.Days(g, m0, m0.AddMonths(1).AddDays(-1))))

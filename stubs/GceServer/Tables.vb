@@ -132,7 +132,7 @@ Module Tables
         If p IsNot Nothing Then
             Dim annual = q.S("ANUAL").ToUpper = "TRUE", d = q.D("FROM").Date
             If annual Then d = New Date(d.Year, d.Month, 1)
-            Do While d <= q.D("TO").Date
+            Do While d < q.D("TO").Date  ' TO is the day after the span (sxfrPUE: March is 1 Mar to 1 Apr)
                 Dim e = If(annual, d.AddMonths(1), d.AddDays(1))
                 If Calc.GrpQh(p!SUB, d, e).Count > 0 Then rows.Add({d, Pue(p, d, e)})
                 d = e

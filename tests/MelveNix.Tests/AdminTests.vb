@@ -16,11 +16,11 @@ Public Class AdminTests
         Return fMainForm.MdiChildren.OfType(Of T).FirstOrDefault(Function(f) f.Visible)
     End Function
 
-    ' Answers the next message box; its text goes to the returned list.
+    ' Answers the next message box (Mono's); its text goes to the returned list.
     Private Shared Function Responder(ByVal r As DialogResult) As List(Of String)
         Dim l As New List(Of String)
         AlAbrirse(Of Form)(Sub(f)
-                               l.AddRange(f.Controls.Cast(Of Control).Select(Function(c) c.Text))
+                               l.Add(CStr(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
                                f.DialogResult = r
                            End Sub, Function(f) f.GetType.Name = "MessageBoxForm")
         Return l
@@ -39,7 +39,7 @@ Public Class AdminTests
         Dim l = File.ReadAllLines(Path.Combine(s.Carpeta, "data", sTabla & ".tsv")).Where(Function(x) Not x.StartsWith("#")).ToList
         Dim cab = l(0).Split(ControlChars.Tab)
         Return l.Skip(1).Select(Function(x) cab.Zip(x.Split(ControlChars.Tab), Function(k, v) New KeyValuePair(Of String, String)(k, v)).
-                                    ToDictionary(Function(p) p.Key, Function(p) p.Value)).ToList
+                                    ToDictionary(Function(p) p.Key, Function(p) p.Value, StringComparer.OrdinalIgnoreCase)).ToList
     End Function
 
     Private Shared Function Fila(ByVal s As Sesion, ByVal sTabla As String, ByVal sCol As String, ByVal sValor As String) As Dictionary(Of String, String)
@@ -144,7 +144,7 @@ Public Class AdminTests
             Dim nuevo = Fila(s, "pue", "NAME", "PUE sala de sistemas")
             Assert.Equal({"10", "110", "130", "1"}, {nuevo("IDCUST"), nuevo("GEN"), nuevo("SUB"), nuevo("DEF")})
             ' Only one default: the grid clears the other row's flag.
-            Assert.Equal({False, True}, CType(f.grdIndices.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CBool(r("PorDefecto"))).ToArray)
+            Assert.False(CBool(f.grvIndices.GetRowCellValue(0, "PorDefecto")))
 
             Teclear("Índice P.U.E.", "45")
             f.sbtEditarDiasParaPUE.PerformClick()
@@ -340,8 +340,8 @@ Public Class AdminTests
         End Sub)
     End Sub
 
-    ' A10: the customer's alert actions (here from A14): one added with a phone and an e-mail, back on reopening,
-    ' then removed; without any recipient nothing is saved.
+    ' A10: the customer's alert actions (here from A14): one added with an e-mail recipient (the SMS part is disabled
+    ' in the form), back on reopening, then removed; without any recipient nothing is saved.
     <Fact>
     Public Sub A10_AccionesDelCliente_NuevaYEliminada()
         Using s As New Sesion()
@@ -354,8 +354,6 @@ Public Class AdminTests
                                                 a.txtDescripcion.Text = "Aviso a calidad"
                                                 msg = Responder(DialogResult.OK)
                                                 a.btnGuardar.PerformClick()
-                                                a.txtSMS_Telefono.Text = "600 777 888"
-                                                a.btnSMS_Telefono_Añadir.PerformClick()
                                                 a.txtEMAIL_EMail.Text = "calidad@norte.example"
                                                 a.btnEMAIL_Correo_Añadir.PerformClick()
                                                 a.txtEMAIL_Asunto.Text = "Consumo"
@@ -365,18 +363,18 @@ Public Class AdminTests
             t.sbtCLIENTE_Acciones.PerformClick()
             Assert.Contains(msg, Function(m) m.StartsWith("No existe ninguna acción relacionada"))
             Dim nueva = Fila(s, "actions", "DESCRIPTION", "Aviso a calidad")
-            Assert.Equal({"10", "600777888", "calidad@norte.example", "Consumo"}, {nueva("IDCUST"), nueva("SMS_TO"), nueva("EMAIL_TO"), nueva("EMAIL_SUBJECT")})
+            Assert.Equal({"10", "calidad@norte.example", "Consumo"}, {nueva("IDCUST"), nueva("EMAIL_TO"), nueva("EMAIL_SUBJECT")})
 
             Dim sLeido As String = Nothing
             AlAbrirse(Of frmADMIN_Acciones)(Sub(a)
                                                 a.lbcAcciones.SelectedValue = CInt(nueva("IDACTION"))
-                                                sLeido = String.Join("|", a.txtDescripcion.Text, a.lstSMS_Telefonos.Items(0), a.lstEMAIL_Correos.Items(0))
+                                                sLeido = String.Join("|", a.txtDescripcion.Text, a.lstEMAIL_Correos.Items(0), a.txtEMAIL_Asunto.Text)
                                                 Responder(DialogResult.Yes)
                                                 a.btnEliminar.PerformClick()
                                                 a.Close()
                                             End Sub, Function(a) a.lbcAcciones.DataSource IsNot Nothing)
             t.sbtCLIENTE_Acciones.PerformClick()
-            Assert.Equal("Aviso a calidad|600777888|calidad@norte.example", sLeido)
+            Assert.Equal("Aviso a calidad|calidad@norte.example|Consumo", sLeido)
             Assert.Null(Fila(s, "actions", "DESCRIPTION", "Aviso a calidad"))
         End Using
     End Sub
@@ -420,6 +418,231 @@ Public Class AdminTests
 
             f.uAgrYDisp.lbcAgrupaciones.SelectedValue = 104
             Assert.Equal("Naves industriales", f.lblGrupoTarificacion.Text)
+        End Using
+    End Sub
+    ' A12: a period price of a customer tariff (from A14) edited with Spanish decimals and saved; back on reopening.
+    <Fact>
+    Public Sub A12_PrecioDePeriodo_SeGuarda()
+        EnCultura(es, Sub()
+            Using s As New Sesion()
+                s.Arrancar()
+                fMainForm.bbtnADMIN_Tarifas.PerformClick()
+                Dim t As frmADMIN_TARIFAS = Abierto(Of frmADMIN_TARIFAS)()
+                t.CargaTarifa(10, 10)
+                Assert.Equal("Norte 3.0TD", t.txtNombre.Text)
+                Dim sLeido As String = Nothing, sID As String = Nothing
+                AlAbrirse(Of frmADMIN_PeriodosDeRango)(Sub(p)
+                                                           Dim dt As DataTable = p.grdTAR_Precios.DataSource
+                                                           Dim i As Integer = Array.IndexOf(Textos(dt, "NombrePeriodo"), "P1 Punta")
+                                                           sLeido = CDbl(dt.Rows(i)("Precio")).ToString(es)
+                                                           sID = CStr(dt.Rows(i)("IDPeriodo_Precio"))
+                                                           p.grvTAR_Precios.FocusedRowHandle = i
+                                                           p.sbtPrecios_Editar.PerformClick()
+                                                           p.txtPrecio.Text = "0,175"
+                                                           p.sbtPrecios_Guardar.PerformClick()
+                                                           p.Close()
+                                                       End Sub)
+                t.sbtTAR_RNG_Periodos.PerformClick()
+                ' The price in force is the latest one (from 2026-12-01).
+                Assert.Equal("0,171", sLeido)
+                Assert.Equal({"2026-12-01", "0.175"}, {Fila(s, "prices", "IDPERIOD_PRICE", sID)("FROM"), Fila(s, "prices", "IDPERIOD_PRICE", sID)("PRICE")})
+
+                AlAbrirse(Of frmADMIN_PeriodosDeRango)(Sub(p)
+                                                           Dim dt As DataTable = p.grdTAR_Precios.DataSource
+                                                           sLeido = CDbl(dt.Rows(Array.IndexOf(Textos(dt, "NombrePeriodo"), "P1 Punta"))("Precio")).ToString(es)
+                                                           p.Close()
+                                                       End Sub)
+                t.sbtTAR_RNG_Periodos.PerformClick()
+                Assert.Equal("0,175", sLeido)
+            End Using
+        End Sub)
+    End Sub
+
+    ' A13 from A14: the holidays and the zone variables of the focused tariff's zone.
+    <Fact>
+    Public Sub A13_FestivosYVariablesDeZona_DesdeTarifas()
+        Using s As New Sesion()
+            s.Arrancar()
+            fMainForm.bbtnADMIN_Tarifas.PerformClick()
+            Dim t As frmADMIN_TARIFAS = Abierto(Of frmADMIN_TARIFAS)()
+            t.CargaTarifa(10, 10)
+            Dim sFestivos As String() = Nothing
+            AlAbrirse(Of frmADMIN_Festivos)(Sub(x)
+                                                sFestivos = Textos(x.lbcTAR_Festivos.DataSource, "FechaAMostrar")
+                                                x.Close()
+                                            End Sub)
+            t.sbtTAR_Festivos.PerformClick()
+            Assert.Equal(Filas(s, "holidays").Where(Function(r) r("ZONE") = "NACIONAL").Select(Function(r) Date.Parse(r("DATE"), CultureInfo.InvariantCulture).ToString(FMT_FECHA)).Reverse, sFestivos)
+
+            Dim iVariables As Integer = -1
+            AlAbrirse(Of frmADMIN_ZonasTarifarias_Variables)(Sub(z)
+                                                                 iVariables = CType(z.grdVariables.DataSource, DataTable).Rows.Count
+                                                                 z.Close()
+                                                             End Sub, Function(z) z.grdVariables.DataSource IsNot Nothing)
+            t.sbtZONE_Ver.PerformClick()
+            Assert.Equal(Filas(s, "zonevars").Where(Function(r) r("ZONE") = "NACIONAL").Count, iVariables)
+        End Using
+    End Sub
+
+    ' A14: a tariff created from a template, a meter linked to it from a date (saved, back on reopening), unlinked,
+    ' and the tariff removed; a template can't be removed.
+    <Fact>
+    Public Sub A14_TarifasDelCliente_DePlantillaVincularYEliminar()
+        Using s As New Sesion()
+            s.Arrancar()
+            fMainForm.bbtnADMIN_Tarifas.PerformClick()
+            Dim t As frmADMIN_TARIFAS = Abierto(Of frmADMIN_TARIFAS)()
+            Dim dt As DataTable = t.grdTarifas.DataSource
+            Assert.Equal(Filas(s, "rates").Where(Function(r) r("IDCUST") = "0" OrElse r("IDCUST") = "10").Select(Function(r) r("NAME")), Textos(dt, "NAME"))
+            Assert.Equal({True, True, True, False}, dt.Rows.Cast(Of DataRow).Select(Function(r) CBool(r("TEMPLATE"))).ToArray)
+
+            t.grvTarifas.FocusedRowHandle = 0
+            t.sbtTARIFA_Eliminar.PerformClick()
+            Assert.Equal(4, CType(t.grdTarifas.DataSource, DataTable).Rows.Count)
+
+            AlAbrirse(Of frmADMIN_SeleccionarPlantillaTarifas)(Sub(p)
+                                                                   p.lbcTAR_Plantillas.SelectedValue = 2
+                                                                   p.txtNombre.Text = "Norte 2.0TD"
+                                                                   p.sbtAceptar.PerformClick()
+                                                               End Sub, Function(p) p.lbcTAR_Plantillas.DataSource IsNot Nothing)
+            t.sbtTARIFA_Agregar.PerformClick()
+            Dim nueva = Fila(s, "rates", "NAME", "Norte 2.0TD")
+            Assert.Equal({"10", "NACIONAL", "0"}, {nueva("IDCUST"), nueva("ZONE"), nueva("TEMPLATE")})
+            Assert.Equal(Filas(s, "ranges").Where(Function(r) r("IDRATE") = "2").Count, Filas(s, "ranges").Where(Function(r) r("IDRATE") = nueva("IDRATE")).Count)
+
+            t.CargaTarifa(10, CInt(nueva("IDRATE")))
+            AlAbrirse(Of frmADMIN_VincularDispositivo)(Sub(v)
+                                                            v.lbcDispositivos.SelectedValue = 3.0
+                                                            v.dteFechaDeVinculo.DateTime = New Date(2026, 12, 1)
+                                                            v.sbtVincular.PerformClick()
+                                                        End Sub)
+            t.sbtDIS_Agregar.PerformClick()
+            Assert.Equal({"Climatizacion"}, Textos(t.grdDispositivos.DataSource, "NAME"))
+            Assert.Contains(Filas(s, "devrates"), Function(r) r("IDRATE") = nueva("IDRATE") AndAlso r("IDDEV") = "3" AndAlso r("FROM") = "2026-12-01")
+
+            t.Close()
+            fMainForm.bbtnADMIN_Tarifas.PerformClick()
+            t = Abierto(Of frmADMIN_TARIFAS)()
+            t.CargaTarifa(10, CInt(nueva("IDRATE")))
+            Assert.Equal({"Climatizacion"}, Textos(t.grdDispositivos.DataSource, "NAME"))
+
+            t.grvDispositivos.FocusedRowHandle = 0
+            Responder(DialogResult.Yes)
+            t.sbtDIS_Eliminar.PerformClick()
+            Assert.Empty(Textos(t.grdDispositivos.DataSource, "NAME"))
+            t.CargaTarifa(10, CInt(nueva("IDRATE")))
+            Responder(DialogResult.Yes)
+            t.sbtTARIFA_Eliminar.PerformClick()
+            Assert.DoesNotContain("Norte 2.0TD", Textos(t.grdTarifas.DataSource, "NAME"))
+            Assert.Null(Fila(s, "rates", "NAME", "Norte 2.0TD"))
+        End Using
+    End Sub
+
+    ' A16: a tariff group created, a meter and a tariff linked to it (saved, back on reopening), unlinked, removed.
+    <Fact>
+    Public Sub A16_GruposDeTarificacion_CrearVincularYEliminar()
+        Using s As New Sesion()
+            s.Arrancar()
+            fMainForm.bbtnADMIN_GrupoTarificacion.PerformClick()
+            Dim g As frmADMIN_GruposDeTarificacion = Abierto(Of frmADMIN_GruposDeTarificacion)()
+            Assert.Equal({"Naves industriales"}, Textos(g.grdGruposTarificacion.DataSource, "NAME"))
+            Assert.Equal({"Norte 3.0TD"}, Textos(g.grdTarifas.DataSource, "NAME"))
+            Assert.Equal({"Contador Fiscal Nave 2"}, Textos(g.grdDispositivos.DataSource, "NAME"))
+
+            Teclear("Nuevo elemento", "Naves de servicios")
+            g.sbtGRUPO_Agregar.PerformClick()
+            Dim id As String = Fila(s, "ratesgroups", "NAME", "Naves de servicios")("IDGT")
+            g.CargaGrupoDeTarificacion(10, CInt(id))
+            Assert.Equal(id, g.lblID.Text)
+            AlAbrirse(Of frmADMIN_VincularDispositivo)(Sub(v)
+                                                            v.lbcDispositivos.SelectedValue = 2.0
+                                                            v.sbtVincular.PerformClick()
+                                                        End Sub)
+            g.sbtDIS_Agregar.PerformClick()
+            Assert.Equal({"Linea de Produccion"}, Textos(g.grdDispositivos.DataSource, "NAME"))
+            AlAbrirse(Of frmADMIN_VincularTarifa)(Sub(v)
+                                                       CType(v.grdTarifas.MainView, DevExpress.XtraGrid.Views.Grid.GridView).FocusedRowHandle = Array.IndexOf(Textos(v.grdTarifas.DataSource, "NAME"), "Norte 3.0TD")
+                                                       v.sbtVincular.PerformClick()
+                                                   End Sub)
+            g.sbtTAR_Agregar.PerformClick()
+            Assert.Equal({"Norte 3.0TD"}, Textos(g.grdTarifas.DataSource, "NAME"))
+            Assert.Contains(Filas(s, "gtrates"), Function(r) r("IDGT") = id AndAlso r("IDRATE") = "10")
+
+            g.Close()
+            fMainForm.bbtnADMIN_GrupoTarificacion.PerformClick()
+            g = Abierto(Of frmADMIN_GruposDeTarificacion)()
+            g.CargaGrupoDeTarificacion(10, CInt(id))
+            Assert.Equal({"Norte 3.0TD"}, Textos(g.grdTarifas.DataSource, "NAME"))
+            Assert.Equal({"Linea de Produccion"}, Textos(g.grdDispositivos.DataSource, "NAME"))
+
+            Responder(DialogResult.Yes)
+            g.sbtTAR_Eliminar.PerformClick()
+            Assert.Empty(Textos(g.grdTarifas.DataSource, "NAME"))
+            Responder(DialogResult.Yes)
+            g.sbtDIS_Eliminar.PerformClick()
+            Assert.Empty(Textos(g.grdDispositivos.DataSource, "NAME"))
+            Responder(DialogResult.Yes)
+            g.sbtGRUPO_Eliminar.PerformClick()
+            Assert.Equal({"Naves industriales"}, Textos(g.grdGruposTarificacion.DataSource, "NAME"))
+            Assert.Null(Fila(s, "ratesgroups", "NAME", "Naves de servicios"))
+        End Using
+    End Sub
+
+    ' Moves the wizard forward n pages and then finishes it, through its own buttons.
+    Private Shared Sub Avanzar(ByVal w As frmADMIN_AlertasQH_Wizard, ByVal n As Integer)
+        Dim botones = w.Controls.OfType(Of DevExpress.XtraWizard.WizardControl).Single.Controls.OfType(Of FlowLayoutPanel).Single.Controls.OfType(Of Button).ToList
+        For i As Integer = 1 To n
+            botones.First(Function(b) b.Text = "Next >").PerformClick()
+        Next
+        botones.First(Function(b) b.Text = "Finish").PerformClick()
+    End Sub
+
+    ' A17: a QH energy alert added with the wizard, edited, and deleted on the WebAPI; the grid follows each step.
+    <Fact>
+    Public Sub A17_AlertasQH_AltaEdicionYBorrado()
+        Using s As New Sesion()
+            s.Arrancar()
+            Assert.True(fMainForm.bbiADMIN_AlertasQH.Enabled)
+            fMainForm.bbiADMIN_AlertasQH.PerformClick()
+            Dim q As sxfrADMIN_AlertasQH = Abierto(Of sxfrADMIN_AlertasQH)()
+            Assert.Equal(Filas(s, "qhalertdefs").Where(Function(r) r("CustomerID") = "10").Select(Function(r) r("AlertName")), Textos(q.grdDefinicionAlertas.DataSource, "AlertName"))
+
+            AlAbrirse(Of frmADMIN_AlertasQH_Wizard)(Sub(w)
+                                                         w.txtNombre.Text = "Climatizacion alta"
+                                                         w.txtDescripcion.Text = "Climatizacion por encima de 40 kW"
+                                                         w.lueTipoAlerta.EditValue = 1
+                                                         w.lueAgrupaciones.EditValue = 103
+                                                         w.lueVariable.EditValue = "PAC"
+                                                         w.txtValor.Text = "40"
+                                                         w.speRegistrosContinuos.Text = "3"
+                                                         Avanzar(w, 4)
+                                                     End Sub)
+            q.sbtDefinicion_Añadir.PerformClick()
+            Dim nueva = Fila(s, "qhalertdefs", "AlertName", "Climatizacion alta")
+            Assert.Equal({"10", "1", "103", "PAC", "40", "3"}, {nueva("CustomerID"), nueva("AlertType"), nueva("GroupID"), nueva("Variable"), nueva("AlertValue"), nueva("MinimumContinuousQH")})
+            Dim dt As DataTable = q.grdDefinicionAlertas.DataSource
+            Dim i As Integer = Array.IndexOf(Textos(dt, "AlertName"), "Climatizacion alta")
+            Assert.Equal("40", dt.Rows(i)("m_Nivel"))
+
+            q.grvDefinicionAlertas.FocusedRowHandle = i
+            Dim sLeido As String = Nothing
+            AlAbrirse(Of frmADMIN_AlertasQH_Wizard)(Sub(w)
+                                                         sLeido = w.txtNombre.Text & "|" & CStr(w.lueAgrupaciones.EditValue) & "|" & w.txtValor.Text
+                                                         w.txtValor.Text = "45"
+                                                         Avanzar(w, 4)
+                                                     End Sub)
+            q.sbtDefinicion_Editar.PerformClick()
+            Assert.Equal("Climatizacion alta|103|40", sLeido)
+            Assert.Equal("45", Fila(s, "qhalertdefs", "AlertName", "Climatizacion alta")("AlertValue"))
+            dt = q.grdDefinicionAlertas.DataSource
+            i = Array.IndexOf(Textos(dt, "AlertName"), "Climatizacion alta")
+            Assert.Equal("45", dt.Rows(i)("m_Nivel"))
+
+            q.grvDefinicionAlertas.FocusedRowHandle = i
+            Responder(DialogResult.Yes)
+            q.sbtDefinicion_Eliminar.PerformClick()
+            Assert.DoesNotContain("Climatizacion alta", Textos(q.grdDefinicionAlertas.DataSource, "AlertName"))
+            Assert.Null(Fila(s, "qhalertdefs", "AlertName", "Climatizacion alta"))
         End Using
     End Sub
 End Class

@@ -21,6 +21,13 @@ Friend Module Comun
     ' Events of the program's sockets come back through the WinForms message loop of this thread.
     Friend Sub UsarBucleDeMensajes()
         SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        ' An exception left unhandled in a window's event is written out, not shown as a dialog nobody answers.
+        RemoveHandler Application.ThreadException, AddressOf ErrorDeLaInterfaz
+        AddHandler Application.ThreadException, AddressOf ErrorDeLaInterfaz
+    End Sub
+
+    Private Sub ErrorDeLaInterfaz(ByVal sender As Object, ByVal e As ThreadExceptionEventArgs)
+        Console.Error.WriteLine(e.Exception.ToString())
     End Sub
 
     ' The main window, its socket events coming back through this thread's message loop. Its connection
@@ -32,9 +39,12 @@ Friend Module Comun
     End Sub
 
     ' Runs accion on the message loop once a visible form of type T (meeting cond) is up, e.g. a modal dialog.
+    ' It gives up when the main window is replaced (a later test), so it never answers another test's dialog.
     Friend Sub AlAbrirse(Of T As Form)(ByVal accion As Action(Of T), Optional ByVal cond As Func(Of T, Boolean) = Nothing)
         Dim tmr As New System.Windows.Forms.Timer With {.Interval = 100}
+        Dim fPrincipal As frmMain = fMainForm
         AddHandler tmr.Tick, Sub()
+                                 If fMainForm IsNot fPrincipal Then tmr.Stop() : Return
                                  Dim f As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible AndAlso (cond Is Nothing OrElse cond(x)))
                                  If f Is Nothing Then Return
                                  tmr.Stop()

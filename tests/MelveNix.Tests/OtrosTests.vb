@@ -6,8 +6,9 @@ Imports System.Threading
 Imports DevExpress.XtraEditors
 Imports MelveNix
 
-' Issue 20, jobs O1-O8, O12, O13, O15 and O16 from the program's start: export, report preview, copy, layouts,
-' chart panel, monitor panels, language, reconnection, exit and the debug logs. Plain user 20 unless a job needs more.
+' Issue 20, jobs O1-O8, O12, O13, O15 and O16 from the program's start, as the plain user of customer 20: export,
+' report preview, copy, layouts, chart panel, monitor panels, language, reconnection, exit and the debug logs.
+' O14 (the web links) ends in Process.Start of the URL, which the code gives no way to catch: checked by hand.
 <Collection("MelveNix")>
 Public Class OtrosTests
 
@@ -128,7 +129,6 @@ Public Class OtrosTests
             ' Without the EXCEL module, activating a window leaves every export disabled.
             MODULOS_PARA_EL_CLIENTE.Clear()
             frmGI.Activate()
-            fMainForm.ActivadoMDI(20)
             Assert.False(fMainForm.bbiExportarAExcel.Enabled OrElse fMainForm.bbiExportarATXT.Enabled OrElse fMainForm.bbiExportarAHTML.Enabled)
         End Using
     End Sub

@@ -23,13 +23,14 @@ Public Class PrincipalYConsultasTests
         Thread.CurrentThread.CurrentUICulture = cCulturaUI
     End Sub
 
-    ' ---- the sample data: quarter-hours of the meters; customer 20's tariff (all days): 0.098 / 0.192 from 10:00 / 0.139 from 14:00 ----
-    Private Shared ReadOnly Lecturas As List(Of Tuple(Of Integer, Date, Double)) =
+    ' ---- the sample data: quarter-hours of the meters (meter, start, kWh, highest kW); customer 20's tariff (all days):
+    ' 0.098 / 0.192 from 10:00 / 0.139 from 14:00 ----
+    Private Shared ReadOnly Lecturas As List(Of Tuple(Of Integer, Date, Double, Double)) =
         File.ReadLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "readings.tsv")).Where(Function(l) Char.IsDigit(l(0))).
             Select(Function(l) l.Split(ControlChars.Tab)).
-            Select(Function(c) Tuple.Create(CInt(c(0)), Date.ParseExact(c(1), "yyyy-MM-dd HH:mm", CultureInfo.InvariantCulture), Double.Parse(c(2), CultureInfo.InvariantCulture))).ToList
+            Select(Function(c) Tuple.Create(CInt(c(0)), Date.ParseExact(c(1), "yyyy-MM-dd HH:mm", CultureInfo.InvariantCulture), Double.Parse(c(2), CultureInfo.InvariantCulture), Double.Parse(c(4), CultureInfo.InvariantCulture))).ToList
 
-    Private Shared Function QH(ByVal iDisp As Integer(), ByVal dDesde As Date, ByVal dHasta As Date) As List(Of Tuple(Of Integer, Date, Double))
+    Private Shared Function QH(ByVal iDisp As Integer(), ByVal dDesde As Date, ByVal dHasta As Date) As List(Of Tuple(Of Integer, Date, Double, Double))
         Return Lecturas.Where(Function(x) iDisp.Contains(x.Item1) AndAlso x.Item2 >= dDesde AndAlso x.Item2 < dHasta).ToList
     End Function
 
@@ -110,6 +111,76 @@ Public Class PrincipalYConsultasTests
             Assert.Contains("CUPS: ES0021000012345678AB", sTextos)
             Assert.Contains("Pot. Contratada P6: 120", sTextos)
             Assert.Equal(1, fMainForm.scrMED_Mediciones.Controls.OfType(Of DevExpress.XtraEditors.HyperLinkEdit).Count)
+        End Using
+    End Sub
+
+    ' Clicks the button cell of a grid row, as the grid passes it to the column's ButtonEdit.
+    Private Shared Sub PulsarCelda(ByVal grd As DevExpress.XtraGrid.GridControl, ByVal col As DevExpress.XtraGrid.Columns.GridColumn, ByVal iFila As Integer)
+        Dim dgv As DataGridView = grd.Controls.OfType(Of DataGridView).Single
+        Dim iCol As Integer = dgv.Columns.Cast(Of DataGridViewColumn).Single(Function(c) c.Name = col.Name OrElse c.DataPropertyName = col.FieldName AndAlso TypeOf c Is DataGridViewButtonColumn).Index
+        CType(grd.MainView, DevExpress.XtraGrid.Views.Grid.GridView).FocusedRowHandle = iFila
+        GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgv, {New DataGridViewCellEventArgs(iCol, iFila)})
+    End Sub
+
+    <Fact>
+    Public Sub M3_DetallesDeLaAgrupacion()
+        Using s As New Sesion(20, "USUARIO", "USUARIO20")
+            s.Arrancar()
+            Elegir("Tienda Centro")
+            fMainForm.pcePopup.PerformClick(fMainForm.pcePopup.Properties.Buttons.Cast(Of DevExpress.XtraEditors.Controls.EditorButton).First(Function(b) CStr(b.Tag) = "DETALLES"))
+            Dim f As sxfrDetallesDeAgrupacion = Ventana(Of sxfrDetallesDeAgrupacion)()
+            Assert.Equal({"5|Tienda Centro|True"}, Filas(f.grdDispositivos))
+            Assert.Equal({"Apertura", "Cerrado"}, CType(f.grdModelos.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Descripcion"))).ToArray)
+
+            ' The meter's tariff (data/rates.tsv: Sur 2.0TD), its range and the prices of its periods.
+            PulsarCelda(f.grdDispositivos, f.colTarifas, 0)
+            Assert.True(f.grpTarifas.Visible)
+            Assert.Equal("Sur 2.0TD", CType(f.grdTarifas.DataSource, DataTable).Rows(0)("NombreTarifa"))
+            Assert.Equal({0.098, 0.192, 0.139}, CType(f.grdTAR_Periodos.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CDbl(r("Precio"))).ToArray)
+
+            ' The model "Apertura": level Abierto (13 kWh) from 10:00 to 20:45, its default level Cerrado (2 kWh) elsewhere.
+            PulsarCelda(f.grdModelos, f.colMOD_VerModelo, 0)
+            Assert.True(f.grpModelo.Visible)
+            Dim pts = Control(Of DevExpress.XtraCharts.ChartControl)(f, "ChartControl").Series("Modelo").Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).ToList
+            Assert.Equal(96, pts.Count)
+            Assert.Equal({2.0, 13.0, 13.0, 2.0}, {pts(39).Values(1), pts(40).Values(1), pts(83).Values(1), pts(84).Values(1)})
+        End Using
+    End Sub
+
+    Private Shared Function Filas(ByVal grd As DevExpress.XtraGrid.GridControl) As String()
+        Return CType(grd.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)).ToArray
+    End Function
+
+    <Fact>
+    Public Sub M4_GraficoPUE_PorDiasYPorMeses()
+        Using s As New Sesion(20, "USUARIO", "USUARIO20")
+            s.Arrancar()
+            fMainForm.bbiPUE.PerformClick()
+            Dim f As sxfrPUE = Ventana(Of sxfrPUE)()
+            f.speAño.Text = "2026"
+            f.cmbMes.SelectedIndex = 10
+
+            ' PUE of customer 20 (data/pue.tsv): group 120 (meters 5 and 6) over group 105 (meter 5), day by day.
+            Dim Pue As Func(Of Date, Date, Double) = Function(d, e) Energia({5, 6}, d, e) / Energia({5}, d, e)
+            Dim dt As DataTable = f.grdConsumos.DataSource
+            Assert.Equal(30, dt.Rows.Count)
+            Assert.All(dt.Rows.Cast(Of DataRow), Sub(r) Assert.Equal(Pue(r("DATE"), CDate(r("DATE")).AddDays(1)), CDbl(r("PUE")), 4))
+            Dim sr As DevExpress.XtraCharts.Series = Control(Of DevExpress.XtraCharts.ChartControl)(f, "ChartControl").Series("Valores")
+            Assert.Equal(30, sr.Points.Count)
+
+            ' By months: November and December.
+            f.rgpDetalle.EditValue = 1
+            dt = f.grdConsumos.DataSource
+            Assert.Equal({Math.Round(Pue(#11/1/2026#, #12/1/2026#), 4), Math.Round(Pue(#12/1/2026#, #1/1/2027#), 4)}, dt.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r("PUE"))).ToArray)
+
+            ' The report preview (rptPUE).
+            Dim iPaginas As Integer = 0
+            AlAbrirse(Of Form)(Sub(w)
+                                   iPaginas = w.Controls.OfType(Of FlowLayoutPanel).Single.Controls.Count
+                                   w.Close()
+                               End Sub, Function(w) w.GetType.Name = "PreviewWindow")
+            f.btnVistaPrevia.PerformClick()
+            Assert.Equal(1, iPaginas)
         End Using
     End Sub
 
@@ -213,6 +284,47 @@ Public Class PrincipalYConsultasTests
         End Using
     End Sub
 
+    ' The rules the two windows rest on: energy above 15000 kWh shown in MWh, no cost without the currency, "-" without
+    ' data; alerts asked for one month at most, and the preview and "Ver alerta" with nothing to show.
+    <Fact>
+    Public Sub Q1_Q2_Reglas_MWh_SinDatos_YUnMesComoMaximo()
+        Using s As New Sesion(20, "USUARIO", "USUARIO20")
+            s.Arrancar()
+            OPC_INI_MostrarEuros = False
+            Elegir("Tiendas y almacen")
+            fMainForm.bbiConsumoEntreFechas_Agrupacion.PerformClick()
+            Dim f As sxfrConsumosEntreFechas = Ventana(Of sxfrConsumosEntreFechas)()
+            f.dteFechaInicio.DateTime = #11/1/2026#
+            f.dteFechaFin.DateTime = #12/31/2026#
+            Dim dKWh As Double = Energia({5, 6}, #11/1/2026#, #1/1/2027#)
+            Assert.True(dKWh > 15000)
+            Assert.Equal((dKWh / 1000).ToString("#,##0.00", es) & " MWh", f.lblConsumo_KW.Text)
+            Assert.Equal((dKWh / 61).ToString("#,##0.00", es) & " kWh", f.lblConsumo_KWMedio.Text)
+            Assert.False(f.lblConsumo_Importe.Visible)
+            f.dteFechaInicio.DateTime = #10/1/2026#
+            f.dteFechaFin.DateTime = #10/31/2026#
+            Assert.Equal({"-", "-"}, {f.lblConsumo_KW.Text, f.lblConsumo_KWMedio.Text})
+
+            Elegir("Almacen")
+            fMainForm.bbiAlertas.PerformClick()
+            Dim a As sxfrAlertas = Ventana(Of sxfrAlertas)()
+            a.dteDesde.DateTime = #11/1/2026#
+            a.dteHasta.DateTime = #12/31/2026#
+            Assert.Equal({#11/1/2026#, #11/30/2026#}, {a.dteDesde.DateTime, a.dteHasta.DateTime})
+            Assert.Equal(0, CType(a.grdAlertas.DataSource, DataTable).Rows.Count)
+            Dim sMensajes As New List(Of String)
+            For Each b In {a.btnVistaPrevia, a.btnVerAlerta}
+                AlAbrirse(Of Form)(Sub(m)
+                                       sMensajes.Add(TextoDelMensaje(m))
+                                       m.Close()
+                                   End Sub, Function(m) m.GetType.Name = "MessageBoxForm")
+                b.PerformClick()
+            Next
+            Assert.Equal("No existen datos a mostrar", sMensajes(0))
+            Assert.StartsWith(Global.MelveNix.My.Resources.UserMessages.MSG_ERROR_ALERTAS_GraficoNoCargado, sMensajes(1))
+        End Using
+    End Sub
+
     ' ---- Q4, Q5 ----
 
     ' A private control of a window, by its name, as a user sees it.
@@ -245,6 +357,37 @@ Public Class PrincipalYConsultasTests
             Assert.Equal(Energia({5, 6}, #12/1/2026#, #1/1/2027#), Ultimo(act), 6)
             Assert.Equal(Energia({5, 6}, #11/1/2026#, #12/1/2026#), Ultimo(ant), 6)
             Assert.True(ant.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Q5_MinimosYMaximosDelMes_YDeUnDia()
+        Using s As New Sesion(20, "USUARIO", "USUARIO20")
+            s.Arrancar()
+            Elegir("Tienda Centro")
+            fMainForm.bbiMinYMax.PerformClick()
+            Dim f As sxfrMinimosYMaximos = Ventana(Of sxfrMinimosYMaximos)()
+            f.speAño.Text = "2026"
+            f.cmbMes.SelectedIndex = 10
+
+            ' Active power (4 x kWh of a quarter-hour): its highest is the meter's PMAX, its lowest 2 x mean - PMAX.
+            Dim ch As DevExpress.XtraCharts.ChartControl = Control(Of DevExpress.XtraCharts.ChartControl)(f, "ChartControl")
+            Dim mx As DevExpress.XtraCharts.Series = ch.Series("Maximos"), mn As DevExpress.XtraCharts.Series = ch.Series("Minimos")
+            Assert.Equal(30, mx.Points.Count)
+            Dim l = QH({5}, #11/5/2026#, #11/6/2026#)
+            Assert.Equal(l.Max(Function(x) x.Item4), mx.Points(4).Values(0), 6)
+            Assert.Equal(l.Min(Function(x) Math.Max(0, 8 * x.Item3 - x.Item4)), mn.Points(4).Values(0), 6)
+
+            ' Drill-down to 5 November, and back to the month.
+            f.dtpCargarDia.DateTime = #11/5/2026#
+            f.dtpCargarDia.PerformClick(f.dtpCargarDia.Properties.Buttons.Cast(Of DevExpress.XtraEditors.Controls.EditorButton).First(Function(b) CStr(b.Tag) = "VER DIA"))
+            Dim chDia As DevExpress.XtraCharts.ChartControl = Control(Of DevExpress.XtraCharts.ChartControl)(f, "ChartControl_Dia")
+            Assert.True(chDia.Visible AndAlso Not ch.Visible)
+            Assert.Equal(#11/5/2026#, f.dtpDia.DateTime)
+            Assert.Equal(l.Select(Function(x) x.Item4).ToArray, chDia.Series("Maximos").Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).Select(Function(p) p.Values(0)).ToArray)
+            f.cmdVerMes.PerformClick()
+            Assert.True(ch.Visible)
+            Assert.Equal(30, mx.Points.Count)
         End Using
     End Sub
 
