@@ -59,7 +59,35 @@ Public Class PrincipalYConsultasTests
         Return fMainForm.MdiChildren.OfType(Of T).Single
     End Function
 
-    ' ---- M1, M2 ----
+    ' A private control of a window, by its name, as a user sees it.
+    Private Shared Function Control(Of T As Control)(ByVal c As Control, ByVal sNombre As String) As T
+        If c.Name = sNombre AndAlso TypeOf c Is T Then Return CType(c, T)
+        Return c.Controls.Cast(Of Control).Select(Function(h) Control(Of T)(h, sNombre)).FirstOrDefault(Function(h) h IsNot Nothing)
+    End Function
+
+    ' The last value of a series' non-empty points.
+    Private Shared Function Ultimo(ByVal sr As DevExpress.XtraCharts.Series) As Double
+        Return sr.Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).Last(Function(p) Not p.IsEmpty).Values(0)
+    End Function
+
+    Private Shared Function Filas(ByVal grd As DevExpress.XtraGrid.GridControl) As String()
+        Return CType(grd.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)).ToArray
+    End Function
+
+    ' Clicks the button cell of a grid row, as the grid passes it to the column's ButtonEdit.
+    Private Shared Sub PulsarCelda(ByVal grd As DevExpress.XtraGrid.GridControl, ByVal col As DevExpress.XtraGrid.Columns.GridColumn, ByVal iFila As Integer)
+        Dim dgv As DataGridView = grd.Controls.OfType(Of DataGridView).Single
+        Dim iCol As Integer = dgv.Columns.Cast(Of DataGridViewColumn).Single(Function(c) c.Name = col.Name OrElse c.DataPropertyName = col.FieldName AndAlso TypeOf c Is DataGridViewButtonColumn).Index
+        CType(grd.MainView, DevExpress.XtraGrid.Views.Grid.GridView).FocusedRowHandle = iFila
+        GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgv, {New DataGridViewCellEventArgs(iCol, iFila)})
+    End Sub
+
+    ' The text of a message box (Mono's MessageBoxForm).
+    Private Shared Function TextoDelMensaje(ByVal m As Form) As String
+        Return CStr(m.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(m))
+    End Function
+
+    ' ---- M1-M4 ----
 
     <Fact>
     Public Sub M1_ElegirCliente_ListaDeMedidoresYGrupos_PUE()
@@ -73,7 +101,7 @@ Public Class PrincipalYConsultasTests
                          dt.Rows.Cast(Of DataRow).Select(Function(r) If(r("Separador"), "", CStr(r("NombreMedicion")))).ToArray)
             Assert.Equal("EUR", FMT_Moneda_Simbolo)
             ' PUE of customer 20: group 120 (meters 5 and 6) over group 105 (meter 5), the 30 days up to the last one stored.
-            Dim dFin As Date = Lecturas.Where(Function(x) x.Item1 = 5 AndAlso x.Item2 < Today.AddDays(1)).Max(Function(x) x.Item2).Date.AddDays(1)
+            Dim dFin As Date = Lecturas.Where(Function(x) x.Item1 = 5 AndAlso x.Item2 < Today.AddDays(1)).Select(Function(x) x.Item2.Date).DefaultIfEmpty(Today).Max.AddDays(1)
             Dim dPUE As Double = Math.Round(Energia({5, 6}, dFin.AddDays(-30), dFin) / Energia({5}, dFin.AddDays(-30), dFin), 2)
             Assert.True(fMainForm.grpPUE_DCIE.Visible)
             Assert.Equal(dPUE, Cifra(fMainForm.lblPUE.Text))
@@ -114,14 +142,6 @@ Public Class PrincipalYConsultasTests
         End Using
     End Sub
 
-    ' Clicks the button cell of a grid row, as the grid passes it to the column's ButtonEdit.
-    Private Shared Sub PulsarCelda(ByVal grd As DevExpress.XtraGrid.GridControl, ByVal col As DevExpress.XtraGrid.Columns.GridColumn, ByVal iFila As Integer)
-        Dim dgv As DataGridView = grd.Controls.OfType(Of DataGridView).Single
-        Dim iCol As Integer = dgv.Columns.Cast(Of DataGridViewColumn).Single(Function(c) c.Name = col.Name OrElse c.DataPropertyName = col.FieldName AndAlso TypeOf c Is DataGridViewButtonColumn).Index
-        CType(grd.MainView, DevExpress.XtraGrid.Views.Grid.GridView).FocusedRowHandle = iFila
-        GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgv, {New DataGridViewCellEventArgs(iCol, iFila)})
-    End Sub
-
     <Fact>
     Public Sub M3_DetallesDeLaAgrupacion()
         Using s As New Sesion(20, "USUARIO", "USUARIO20")
@@ -146,10 +166,6 @@ Public Class PrincipalYConsultasTests
             Assert.Equal({2.0, 13.0, 13.0, 2.0}, {pts(39).Values(1), pts(40).Values(1), pts(83).Values(1), pts(84).Values(1)})
         End Using
     End Sub
-
-    Private Shared Function Filas(ByVal grd As DevExpress.XtraGrid.GridControl) As String()
-        Return CType(grd.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)).ToArray
-    End Function
 
     <Fact>
     Public Sub M4_GraficoPUE_PorDiasYPorMeses()
@@ -190,7 +206,8 @@ Public Class PrincipalYConsultasTests
     Public Sub Q1_ConsumoEntreDosFechas()
         Using s As New Sesion(20, "USUARIO", "USUARIO20")
             s.Arrancar()
-            Elegir("Tiendas y almacen")
+            Elegir("Tienda Centro")
+            Assert.True(fMainForm.rpggConsultaPorAgrupacion.Visible)
             fMainForm.bbiConsumoEntreFechas_Agrupacion.PerformClick()
             Dim f As sxfrConsumosEntreFechas = Ventana(Of sxfrConsumosEntreFechas)()
             ' The dates the wrong way round are swapped.
@@ -198,7 +215,7 @@ Public Class PrincipalYConsultasTests
             f.dteFechaFin.DateTime = #11/3/2026#
 
             Assert.Equal(#11/3/2026#, f.dteFechaInicio.DateTime)
-            Dim dKWh As Double = Energia({5, 6}, #11/3/2026#, #11/10/2026#), dEur As Double = Coste20({5, 6}, #11/3/2026#, #11/10/2026#)
+            Dim dKWh As Double = Energia({5}, #11/3/2026#, #11/10/2026#), dEur As Double = Coste20({5}, #11/3/2026#, #11/10/2026#)
             Assert.Equal(Math.Round(dKWh, 2).ToString("#,##0.00", es) & " kWh", f.lblConsumo_KW.Text)
             Assert.Equal(Math.Round(dEur, 2), Cifra(f.lblConsumo_Importe.Text))
             Assert.Equal(Math.Round(dKWh / 7, 2), Cifra(f.lblConsumo_KWMedio.Text))
@@ -220,10 +237,6 @@ Public Class PrincipalYConsultasTests
             End If
         Next
         Return l
-    End Function
-
-    Private Shared Function TextoDelMensaje(ByVal m As Form) As String
-        Return CStr(m.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(m))
     End Function
 
     <Fact>
@@ -291,12 +304,12 @@ Public Class PrincipalYConsultasTests
         Using s As New Sesion(20, "USUARIO", "USUARIO20")
             s.Arrancar()
             OPC_INI_MostrarEuros = False
-            Elegir("Tiendas y almacen")
+            Elegir("Tienda Centro")
             fMainForm.bbiConsumoEntreFechas_Agrupacion.PerformClick()
             Dim f As sxfrConsumosEntreFechas = Ventana(Of sxfrConsumosEntreFechas)()
             f.dteFechaInicio.DateTime = #11/1/2026#
             f.dteFechaFin.DateTime = #12/31/2026#
-            Dim dKWh As Double = Energia({5, 6}, #11/1/2026#, #1/1/2027#)
+            Dim dKWh As Double = Energia({5}, #11/1/2026#, #1/1/2027#)
             Assert.True(dKWh > 15000)
             Assert.Equal((dKWh / 1000).ToString("#,##0.00", es) & " MWh", f.lblConsumo_KW.Text)
             Assert.Equal((dKWh / 61).ToString("#,##0.00", es) & " kWh", f.lblConsumo_KWMedio.Text)
@@ -327,22 +340,11 @@ Public Class PrincipalYConsultasTests
 
     ' ---- Q4, Q5 ----
 
-    ' A private control of a window, by its name, as a user sees it.
-    Private Shared Function Control(Of T As Control)(ByVal c As Control, ByVal sNombre As String) As T
-        If c.Name = sNombre AndAlso TypeOf c Is T Then Return CType(c, T)
-        Return c.Controls.Cast(Of Control).Select(Function(h) Control(Of T)(h, sNombre)).FirstOrDefault(Function(h) h IsNot Nothing)
-    End Function
-
-    ' The last value of a series' non-empty points.
-    Private Shared Function Ultimo(ByVal sr As DevExpress.XtraCharts.Series) As Double
-        Return sr.Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).Last(Function(p) Not p.IsEmpty).Values(0)
-    End Function
-
     <Fact>
     Public Sub Q4_AcumuladoDelMesFrenteAOtroMes()
         Using s As New Sesion(20, "USUARIO", "USUARIO20")
             s.Arrancar()
-            Elegir("Tiendas y almacen")
+            Elegir("Tienda Centro")
             fMainForm.bbiAcumulado.PerformClick()
             Dim f As sxfrAcumulado = Ventana(Of sxfrAcumulado)()
             f.speAño.Text = "2026"
@@ -353,9 +355,9 @@ Public Class PrincipalYConsultasTests
             Dim ch As DevExpress.XtraCharts.ChartControl = Control(Of DevExpress.XtraCharts.ChartControl)(f, "ChartControl")
             Dim act As DevExpress.XtraCharts.Series = ch.Series("Actual"), ant As DevExpress.XtraCharts.Series = ch.Series("Anterior")
             Assert.Equal(#11/1/2026#, f.DameFechaComparacion)
-            Assert.Equal(Energia({5, 6}, #12/1/2026#, #12/11/2026#), act.Points(10).Values(0), 6)
-            Assert.Equal(Energia({5, 6}, #12/1/2026#, #1/1/2027#), Ultimo(act), 6)
-            Assert.Equal(Energia({5, 6}, #11/1/2026#, #12/1/2026#), Ultimo(ant), 6)
+            Assert.Equal(Energia({5}, #12/1/2026#, #12/11/2026#), act.Points(10).Values(0), 6)
+            Assert.Equal(Energia({5}, #12/1/2026#, #1/1/2027#), Ultimo(act), 6)
+            Assert.Equal(Energia({5}, #11/1/2026#, #12/1/2026#), Ultimo(ant), 6)
             Assert.True(ant.Visible)
         End Using
     End Sub
