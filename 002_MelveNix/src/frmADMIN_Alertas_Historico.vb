@@ -242,7 +242,7 @@ Public Class frmADMIN_Alertas_Historico
 
                                     ' Kept as text, so the grid sorts values as strings, and "9.5"
                                     ' sorts after "32.00".
-                                    drwFila("ValorAlerta") = strValorAlerta
+                                    drwFila("ValorAlerta") = N2Local(strValorAlerta)
 
                                     dtDatos.Rows.Add(drwFila)
                                 Next

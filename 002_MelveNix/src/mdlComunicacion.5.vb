@@ -577,7 +577,7 @@ Partial Module mdlComunicacion
                                         ' day 1 of year 1, so its Ticks hold just the time of day.
                                         ' Adding them to dDia at midnight gives that same day at
                                         ' 14:00.
-                                        dFechaHora = dDia.AddTicks(dFechaHora.Ticks)
+                                        dFechaHora = dDia.Date.AddTicks(dFechaHora.Ticks)
                                     End If
                                 End If
                                 If Not IsNothing(dFechaHora) Then

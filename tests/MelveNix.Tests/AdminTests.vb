@@ -268,34 +268,35 @@ Public Class AdminTests
     End Sub
 
     ' Alert events of alert 3 (group 105 = meter 5, 22:00-07:59 every day, mean power above 4.8 kW) between two days:
-    ' runs of consecutive quarter-hours over the limit.
-    Private Shared Function EventosAlerta3(ByVal s As Sesion, ByVal dDesde As Date, ByVal dHasta As Date) As Integer
-        Dim n As Integer = 0, dAnterior As Date = Date.MinValue
+    ' runs of consecutive quarter-hours over the limit, each with its highest mean power.
+    Private Shared Function EventosAlerta3(ByVal s As Sesion, ByVal dDesde As Date, ByVal dHasta As Date) As List(Of Double)
+        Dim l As New List(Of Double), dAnterior As Date = Date.MinValue
         For Each r In Filas(s, "readings").Where(Function(x) x("IDDEV") = "5")
             Dim t As Date = Date.ParseExact(r("FH"), "yyyy-MM-dd HH:mm", CultureInfo.InvariantCulture)
             Dim hm As Integer = t.Hour * 100 + t.Minute
             If t.Date < dDesde OrElse t.Date > dHasta OrElse (hm < 2200 AndAlso hm > 759) Then Continue For
-            If 4 * Double.Parse(r("EA"), CultureInfo.InvariantCulture) > 4.8 Then
-                If dAnterior.AddMinutes(15) <> t Then n += 1
+            Dim p As Double = 4 * Double.Parse(r("EA"), CultureInfo.InvariantCulture)
+            If p > 4.8 Then
+                If dAnterior.AddMinutes(15) <> t Then l.Add(p) Else l(l.Count - 1) = Math.Max(p, l.Last)
                 dAnterior = t
             End If
         Next
-        Return n
+        Return l
     End Function
 
     ' A9: an alert of a group read, edited (Spanish decimals) and saved with an exception day and a linked action;
-    ' its history counts the events the readings give.
+    ' its history lists the events the readings give, with their values in Spanish decimals.
     <Fact>
     Public Sub A9_AlertasDeAgrupacion_EditarExcepcionAccionEHistorico()
         EnCultura(es, Sub()
             Using s As New Sesion(20, "GESTOR", "GESTOR20")
                 s.Arrancar()
-                Dim iEventos As Integer = EventosAlerta3(s, New Date(2026, 12, 1), New Date(2026, 12, 7))
-                Assert.True(iEventos > 0)
+                Dim sEventos As String() = EventosAlerta3(s, New Date(2026, 12, 1), New Date(2026, 12, 7)).Select(Function(v) Math.Round(v, 4).ToString("0.####", es)).ToArray
+                Assert.NotEmpty(sEventos)
                 fMainForm.bbtnADMIN_Dispositivos.PerformClick()
                 Dim u = Abierto(Of frmADMIN_Dispositivos)().uAgrYDisp
                 u.lbcAgrupaciones.SelectedValue = 105
-                Dim sLeido As String = Nothing, iHistorico As Integer = -1
+                Dim sLeido As String = Nothing, sHistorico As String() = Nothing
                 AlAbrirse(Of frmADMIN_Alertas)(Sub(a)
                     sLeido = String.Join("|", a.txtDescripcion.Text, a.txtValorAlerta.Text, a.txtSegundos.Text, a.cmbHoraInicio.Text & ":" & a.cmbMinutoInicio.Text,
                                          a.cmbHoraFin.Text & ":" & a.cmbMinutoFin.Text, a.cmbTipoAlerta.SelectedIndex, Textos(a.grdAcciones.DataSource, "Descripcion").Single)
@@ -303,7 +304,7 @@ Public Class AdminTests
                                                                   h.dtpFechaInicio.DateTime = New Date(2026, 12, 1)
                                                                   h.dtpFechaFin.DateTime = New Date(2026, 12, 7)
                                                                   h.btnAplicarFiltro.PerformClick()
-                                                                  iHistorico = CType(h.grdAlertas.DataSource, DataTable).Rows.Count
+                                                                  sHistorico = Textos(h.grdAlertas.DataSource, "ValorAlerta")
                                                                   h.Close()
                                                               End Sub)
                     a.btnHistorico.PerformClick()
@@ -324,7 +325,7 @@ Public Class AdminTests
                 u.sbtGROUP_Alertas.PerformClick()
 
                 Assert.Equal("Tienda encendida de noche|4,8|15|22:00|07:59|1|Aviso al encargado", sLeido)
-                Assert.Equal(iEventos, iHistorico)
+                Assert.Equal(sEventos, sHistorico)
                 Dim alerta = Fila(s, "alerts", "IDALERT", "3")
                 Assert.Equal({"5.2", "1800"}, {alerta("VALUE"), alerta("SECONDS")})
                 Assert.Contains(Filas(s, "alertdays"), Function(r) r("IDALERT") = "3" AndAlso r("DAY") = "2026-12-24")
@@ -519,6 +520,10 @@ Public Class AdminTests
             t.sbtDIS_Agregar.PerformClick()
             Assert.Equal({"Climatizacion"}, Textos(t.grdDispositivos.DataSource, "NAME"))
             Assert.Contains(Filas(s, "devrates"), Function(r) r("IDRATE") = nueva("IDRATE") AndAlso r("IDDEV") = "3" AndAlso r("FROM") = "2026-12-01")
+            ' "Go to device" opens the device window on it.
+            t.grvDispositivos.FocusedRowHandle = 0
+            t.sbtTAR_Tarifa.PerformClick()
+            Assert.Equal("3", Abierto(Of frmADMIN_Dispositivos)().lblID.Text)
 
             t.Close()
             fMainForm.bbtnADMIN_Tarifas.PerformClick()
@@ -567,6 +572,9 @@ Public Class AdminTests
             g.sbtTAR_Agregar.PerformClick()
             Assert.Equal({"Norte 3.0TD"}, Textos(g.grdTarifas.DataSource, "NAME"))
             Assert.Contains(Filas(s, "gtrates"), Function(r) r("IDGT") = id AndAlso r("IDRATE") = "10")
+            ' "Go to tariff" opens the tariffs window on it.
+            g.sbtTAR_IrATarifa.PerformClick()
+            Assert.Equal("Norte 3.0TD", Abierto(Of frmADMIN_TARIFAS)().txtNombre.Text)
 
             g.Close()
             fMainForm.bbtnADMIN_GrupoTarificacion.PerformClick()

@@ -369,6 +369,13 @@ Public Class PrincipalYConsultasTests
             Elegir("Tienda Centro")
             fMainForm.bbiMinYMax.PerformClick()
             Dim f As sxfrMinimosYMaximos = Ventana(Of sxfrMinimosYMaximos)()
+            Dim btnVerDia As DevExpress.XtraEditors.Controls.EditorButton = f.dtpCargarDia.Properties.Buttons.Cast(Of DevExpress.XtraEditors.Controls.EditorButton).First(Function(b) CStr(b.Tag) = "VER DIA")
+            Dim chDia As DevExpress.XtraCharts.ChartControl = Control(Of DevExpress.XtraCharts.ChartControl)(f, "ChartControl_Dia")
+            ' "Ver día" on the day the window opened on (now): its quarter-hours from midnight on.
+            f.dtpCargarDia.PerformClick(btnVerDia)
+            Dim lHoy = QH({5}, Today, Today.AddDays(1))
+            If lHoy.Count > 0 Then Assert.Equal(lHoy.Select(Function(x) x.Item2).ToArray, chDia.Series("Maximos").Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).Select(Function(p) CDate(p.Argument)).ToArray)
+            f.cmdVerMes.PerformClick()
             f.speAño.Text = "2026"
             f.cmbMes.SelectedIndex = 10
 
@@ -382,8 +389,7 @@ Public Class PrincipalYConsultasTests
 
             ' Drill-down to 5 November, and back to the month.
             f.dtpCargarDia.DateTime = #11/5/2026#
-            f.dtpCargarDia.PerformClick(f.dtpCargarDia.Properties.Buttons.Cast(Of DevExpress.XtraEditors.Controls.EditorButton).First(Function(b) CStr(b.Tag) = "VER DIA"))
-            Dim chDia As DevExpress.XtraCharts.ChartControl = Control(Of DevExpress.XtraCharts.ChartControl)(f, "ChartControl_Dia")
+            f.dtpCargarDia.PerformClick(btnVerDia)
             Assert.True(chDia.Visible AndAlso Not ch.Visible)
             Assert.Equal(#11/5/2026#, f.dtpDia.DateTime)
             Assert.Equal(l.Select(Function(x) x.Item4).ToArray, chDia.Series("Maximos").Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).Select(Function(p) p.Values(0)).ToArray)
