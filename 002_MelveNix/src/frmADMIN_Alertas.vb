@@ -454,17 +454,18 @@ Public Class frmADMIN_Alertas
         Call Bloquear(True)
 
         '031.   Guarda los detalles de una alerta
-        If SET_Alert_Detalles() Then
-            Call GET_Alertas()
-        End If
+        Dim bGuardada As Boolean = SET_Alert_Detalles()
 
-        ' For a new alert the exception days exist only in the list. They are sent here, one
-        ' request per day, and the results are not checked.
+        ' For a new alert the exception days exist only in the list. They are sent here, before
+        ' the list is reloaded (which loads another alert), one request per day, and the results
+        ' are not checked.
         If iIDAlerta = 0 Then
             For Each Item As String In lstExcepciones.Items
                 Call SET_Alertas_Dias_Añadir(Item)
             Next
         End If
+
+        If bGuardada Then Call GET_Alertas()
 
 
     End Sub
@@ -649,6 +650,8 @@ Public Class frmADMIN_Alertas
         If ES_AGRUPACION_DE_PRUEBAS() Then Exit Sub
 
         Call ValoresPorDefecto()
+        ' A new alert: Guardar then creates one instead of overwriting the one loaded from the list.
+        iIDAlerta = 0
 
         Call Bloquear(False)
         ' Bloquear(False) enables the actions group. It is switched off again so no action is

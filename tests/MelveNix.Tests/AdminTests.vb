@@ -341,6 +341,36 @@ Public Class AdminTests
         End Sub)
     End Sub
 
+    ' A9, a new alert: it is created beside the one loaded (not over it), and its exception days go with it.
+    <Fact>
+    Public Sub A9_AlertaNueva_NoPisaLaCargada_YLlevaSusDiasDeExcepcion()
+        EnCultura(es, Sub()
+            Using s As New Sesion(20, "GESTOR", "GESTOR20")
+                s.Arrancar()
+                fMainForm.bbtnADMIN_Dispositivos.PerformClick()
+                Dim u = Abierto(Of frmADMIN_Dispositivos)().uAgrYDisp
+                u.lbcAgrupaciones.SelectedValue = 105
+                Dim sAlertas As String() = Nothing
+                AlAbrirse(Of frmADMIN_Alertas)(Sub(a)
+                                                   a.btnNuevo.PerformClick()
+                                                   a.txtDescripcion.Text = "Tienda sin consumo"
+                                                   a.chkLunes.Checked = True
+                                                   a.txtValorAlerta.Text = "0,5"
+                                                   a.dtpExcepcion.Text = "25/12/2026"
+                                                   a.btnExcepcion_Añadir.PerformClick()
+                                                   a.btnGuardar.PerformClick()
+                                                   sAlertas = Textos(a.lbcAlertas.DataSource, "Descripcion")
+                                                   a.Close()
+                                               End Sub, Function(a) a.grdAcciones.DataSource IsNot Nothing)
+                u.sbtGROUP_Alertas.PerformClick()
+                Assert.Equal({"Tienda encendida de noche", "Tienda sin consumo"}, sAlertas)
+                Dim nueva = Fila(s, "alerts", "DESCRIPTION", "Tienda sin consumo")
+                Assert.Equal({"105", "L", "0.5"}, {nueva("IDGROUP"), nueva("DAYS"), nueva("VALUE")})
+                Assert.Equal({nueva("IDALERT")}, Filas(s, "alertdays").Where(Function(r) r("DAY") = "2026-12-25").Select(Function(r) r("IDALERT")).Where(Function(x) x <> "1"))
+            End Using
+        End Sub)
+    End Sub
+
     ' A10: the customer's alert actions (here from A14): one added with an e-mail recipient (the SMS part is disabled
     ' in the form), back on reopening, then removed; without any recipient nothing is saved.
     <Fact>
