@@ -7,8 +7,7 @@ Imports DevExpress.XtraEditors
 Imports MelveNix
 
 ' Issue 20, jobs O1-O8, O12, O13, O15 and O16 from the program's start, as the plain user of customer 20: export,
-' report preview, copy, layouts, chart panel, monitor panels, language, reconnection, exit and the debug logs.
-' O14 (the web links) ends in Process.Start of the URL, which the code gives no way to catch: checked by hand.
+' report preview, copy, layouts, chart panel, monitor panels, language, reconnection, exit, the web links and the debug logs.
 <Collection("MelveNix")>
 Public Class OtrosTests
 
@@ -427,6 +426,21 @@ Public Class OtrosTests
             Assert.Equal({MSG_Caption}, avisos)
             Assert.True(fMainForm.Visible)
             Assert.True(fMainForm.tcpCliente.Connected)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub O14_EnlacesWeb_LlamanAlNavegador()
+        Using s As New Sesion(20, "USUARIO", "USUARIO20")
+            s.Arrancar()
+            ' The distributor's line from the login reply is the link (customers.tsv LINE2).
+            Assert.Equal("http://www.distribuidor.example", fMainForm.bsiDISTRIB_Linea1.Caption)
+            ' Mono here has no browser to hand a URL to, so the call to Process.Start is seen by its failure.
+            For Each item As DevExpress.XtraBars.BarItem In {fMainForm.bbiVisitarAsMonitor, fMainForm.bsiDISTRIB_Linea1}
+                Dim ex As Exception = Record.Exception(Sub() item.PerformClick())
+                Assert.IsType(Of ComponentModel.Win32Exception)(ex)
+                Assert.Contains("System.Diagnostics.Process.Start", ex.StackTrace)
+            Next
         End Using
     End Sub
 
