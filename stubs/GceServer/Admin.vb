@@ -391,7 +391,7 @@ Module Admin
             Dim id = Db.NewId("models", "IDMODEL"), flags = Enumerable.Range(0, 7).Select(Function(i) If(days.Contains((i + 1) Mod 7), 1, 0)).ToArray
             Dim levelOf = Function(qh As Integer)
                               Dim mean = sel.Where(Function(x) x.T.Hour * 4 + x.T.Minute \ 15 = qh).Average(Function(x) x.EA)
-                              Return If(lv.FirstOrDefault(Function(r) Db.Num(r!TO) >= mean), lv.Last)
+                              Return If(lv.FirstOrDefault(Function(r) Calc.LevelTo(r) >= mean), lv.Last)
                           End Function
             Dim qls = Enumerable.Range(0, 96).Select(levelOf).ToList
             Dim letters = String.Concat(Enumerable.Range(0, 7).Where(Function(i) flags(i) = 1).Select(Function(i) "LMXJVSD"(i)))

@@ -4,7 +4,8 @@
 '   weekday/holiday and FROM dd/MM; period by FROM HH:mm; price by FROM date). CO2 = energy x the meter's CO2 factor.
 ' - Model of a group on a day: exception day (modelexcep) else the model whose dates and weekday flags hold the day.
 '   Level of a quarter-hour: the model's band holding it, else its DEFAULTLEVEL (not productive).
-'   Excess (GND, unwanted) = energy above the level's TO; saved = TO minus energy when below.
+'   A level's TO is a mean power (kW), as the client reads it; LevelTo gives it as energy per quarter-hour (TO / 4).
+'   Excess (GND, unwanted) = energy above LevelTo; saved = LevelTo minus energy when below.
 Module Calc
     Public Class Q
         Public T As Date, EA, ER, PMAX, COST, CO2 As Double, PER As Integer
@@ -155,7 +156,7 @@ Module Calc
     End Function
 
     Function LevelTo(lv As DataRow) As Double
-        Return If(lv Is Nothing, Double.MaxValue, Db.Num(lv!TO))
+        Return If(lv Is Nothing, Double.MaxValue, Db.Num(lv!TO) / 4)
     End Function
 
     Function Excess(group As Integer, q As Q) As Double

@@ -2,6 +2,7 @@
 ' Fiscal closures are derived from the fiscal meter's quarter-hours: a closure per calendar month (dated the 1st of the
 ' next month), one row per tariff period (PERIODO from the period name "P<n>", 0 = total); ABS = counter reading
 ' summed from the first stored quarter-hour; POTEXC = POTMAX above the contracted power of that period.
+' RES_QH_BYIDGROUP (L3): ENERGIA and EXTRA are mean powers (4 x energy, kW) as the client reads them; COSTE, CO2 per QH.
 ' QH_DETAILED: power of a quarter-hour = 4 x energy; MAX_ = PMAX; MIN_ = 2 x mean - max (not below 0); phases as live.
 Module Tables
     Private ReadOnly Defs As New Dictionary(Of String, Func(Of Req, String))(StringComparer.OrdinalIgnoreCase)
@@ -47,7 +48,7 @@ Module Tables
             Db.Rows("devices", "IDCUST", q.I("IDCUST")).Select(Function(r) New Object() {B(r!FISCAL), r!IDDEV, r!NAME, r!ZONE, r!DEVTYPE, r!READTYPE, r!HOST, r!PORT,
                 r!VERSION, B(r!ENABLED), r!READSECONDS, r!CO2, r!BEGIN, "", r!IDCUST, Db.Find("customers", "IDCUST", r!IDCUST)!NAME, Db.Find("customers", "IDCUST", r!IDCUST)!IDCURRENCY}))
         Defs("RES_QH_BYIDGROUP") = Function(q) PA("RES_QH_BYIDGROUP", "FECHAHORA/DateTime;ENERGIA/Double;COSTE/Double;CO2/Double;EXTRA/Double",
-            Calc.GrpQh(q.I("IDGROUP"), q.D("FROM"), q.D("TO").Date.AddDays(1)).Select(Function(x) New Object() {x.T, x.EA, x.COST, x.CO2, Calc.Excess(q.I("IDGROUP"), x)}))
+            Calc.GrpQh(q.I("IDGROUP"), q.D("FROM"), q.D("TO").Date.AddDays(1)).Select(Function(x) New Object() {x.T, 4 * x.EA, x.COST, x.CO2, 4 * Calc.Excess(q.I("IDGROUP"), x)}))
         Defs("MEASURES_BY_DEVICE") = Function(q) PA("MEASURES_BY_DEVICE", "Periodo_Inicio/DateTime;Periodo_Fin/DateTime;Cantidad/Double",
             Db.Rows("relatedmeasures", "IDREL", q.I("ID")).Where(Function(r) InDays(r!FROM, q.D("FROM"), q.D("TO"))).
                 Select(Function(r) New Object() {Db.ParseDate(r!FROM), Db.ParseDate(r!TO), Db.Num(r!QTY)}))

@@ -4,7 +4,8 @@
 ' - QH: runs of at least MinimumContinuousQH quarter-hours whose value (PAC/PRE/PAP mean kW, PHI) is above (Upper)
 '   or below AlertValue; one alert per run.
 ' - ACCUM_MONTH: the day the energy accumulated since MonthStartDay first passes AlertValue (kWh).
-' - DAILY_ / MONTHLY_COMPARATIVE: the days / months whose energy is above (below) AlertValue % of the compared groups'.
+' - DAILY_ / MONTHLY_COMPARATIVE: the days / months whose energy is above (below) AlertValue % of the other groups' of
+'   its compared set (Groups).
 Imports System.Net
 Imports Newtonsoft.Json
 Imports Newtonsoft.Json.Linq
@@ -214,7 +215,7 @@ Module WebApi
                     d = d.AddDays(1)
                 Loop
             Case Else
-                Dim monthly = kind.StartsWith("MONTHLY"), others = Compared(a)
+                Dim monthly = kind.StartsWith("MONTHLY"), others = Compared(a).Where(Function(o) o <> g)
                 Dim d = If(monthly, New Date(from.Year, from.Month, 1), from.Date)
                 Do While d <= [to].Date
                     Dim e = If(monthly, d.AddMonths(1), d.AddDays(1))

@@ -525,11 +525,11 @@ Public Class AdminTests
             Dim t As frmADMIN_TARIFAS = Abierto(Of frmADMIN_TARIFAS)()
             Dim dt As DataTable = t.grdTarifas.DataSource
             Assert.Equal(Filas(s, "rates").Where(Function(r) r("IDCUST") = "0" OrElse r("IDCUST") = "10").Select(Function(r) r("NAME")), Textos(dt, "NAME"))
-            Assert.Equal({True, True, True, False}, dt.Rows.Cast(Of DataRow).Select(Function(r) CBool(r("TEMPLATE"))).ToArray)
+            Assert.Equal({True, True, True, False, False}, dt.Rows.Cast(Of DataRow).Select(Function(r) CBool(r("TEMPLATE"))).ToArray)
 
             t.grvTarifas.FocusedRowHandle = 0
             t.sbtTARIFA_Eliminar.PerformClick()
-            Assert.Equal(4, CType(t.grdTarifas.DataSource, DataTable).Rows.Count)
+            Assert.Equal(5, CType(t.grdTarifas.DataSource, DataTable).Rows.Count)
 
             AlAbrirse(Of frmADMIN_SeleccionarPlantillaTarifas)(Sub(p)
                                                                    p.lbcTAR_Plantillas.SelectedValue = 2
@@ -681,6 +681,18 @@ Public Class AdminTests
             q.sbtDefinicion_Eliminar.PerformClick()
             Assert.DoesNotContain("Climatizacion alta", Textos(q.grdDefinicionAlertas.DataSource, "AlertName"))
             Assert.Null(Fila(s, "qhalertdefs", "AlertName", "Climatizacion alta"))
+
+            ' The sample comparative alert: the wizard lists its two compared groups and saves them with the new value.
+            q.grvDefinicionAlertas.FocusedRowHandle = Array.IndexOf(Textos(q.grdDefinicionAlertas.DataSource, "AlertID"), "4")
+            Dim iGrupos As Integer = 0
+            AlAbrirse(Of frmADMIN_AlertasQH_Wizard)(Sub(w)
+                                                         iGrupos = CType(w.grdAgrupacionesEnComparativa.DataSource, DataTable).Rows.Count
+                                                         w.txtValor.Text = "250"
+                                                         Avanzar(w, 4)
+                                                     End Sub)
+            q.sbtDefinicion_Editar.PerformClick()
+            Dim comp = Fila(s, "qhalertdefs", "AlertID", "4")
+            Assert.Equal({"2", "3", "102", "250", "102,103"}, {CStr(iGrupos), comp("AlertType"), comp("GroupID"), comp("AlertValue"), comp("Groups")})
         End Using
     End Sub
 End Class

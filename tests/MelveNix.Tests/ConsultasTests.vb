@@ -29,7 +29,7 @@ Public Class ConsultasTests
     End Function
 
     ' Group 105 (models.tsv, modellevels.tsv, levels.tsv), Monday to Saturday: 10:00-20:45 level 11 "Abierto" (productive,
-    ' up to 13 kWh a quarter-hour), the rest level 10 "Cerrado" (up to 2 kWh).
+    ' up to 52 kW, 13 kWh a quarter-hour), the rest level 10 "Cerrado" (up to 8 kW, 2 kWh).
     Private Shared Function Abierto105(ByVal t As Date) As Boolean
         Return t.DayOfWeek <> DayOfWeek.Sunday AndAlso t.Hour >= 10 AndAlso t.Hour <= 20
     End Function
@@ -224,6 +224,28 @@ Public Class ConsultasTests
             r = Tabla(f.grdConsumos).Select("NombrePeriodo='P3 Valle' AND Fecha='2026-11-11'").Single
             Assert.Equal(Suma(6, #11/11/2026#, #11/11/2026 10:00:00 AM#), CDbl(r("SUM_EnergiaQH")), 1)
             Assert.Equal(2 * 3, Tabla(f.grdConsumos).Rows.Count)
+        End Using
+    End Sub
+
+    ' Q12 in zone BAJACALIFORNIASUR (meter 7, tariff 30: Base 0-6 h at 1.35, Intermedia 6-18 h at 1.62, Punta 18-24 h at
+    ' 2.6): the embedded control charges each period's energy and shows the preview of the "HM" invoice.
+    <Fact>
+    Public Sub Q12_ZonaBajaCaliforniaSur_ConceptosYFactura()
+        Using s As New Sesion()
+            s.Arrancar()
+            Elegir(10, "Planta La Paz")
+            fMainForm.bbiConsumosPorPeriodoYDia.PerformClick()
+            Dim f As sxfrConsumo_PorDispositivoYPeriodo = Ventana(Of sxfrConsumo_PorDispositivoYPeriodo)()
+            f.cmbDispositivo.EditValue = 7
+            f.dteDesde.DateTime = #12/1/2026#
+            f.sbtConsultar.PerformClick()
+            Dim c = f.pnlOtrosConceptos.Controls.OfType(Of ctlOtrosConcepto_BCS).Single
+            Dim dEnergia As Double = Dias(#12/1/2026#, 7).Sum(Function(d) 1.35 * Suma(7, d, d.AddHours(6)) + 1.62 * Suma(7, d.AddHours(6), d.AddHours(18)) + 2.6 * Suma(7, d.AddHours(18), d.AddDays(1)))
+            Assert.Equal(String.Format(FMT_FormatString_Moneda, Math.Round(dEnergia, 2)), c.lblFRA_Energia.Text)
+            Dim lista As New List(Of String)
+            AlPreguntar(lista)
+            c.sbtVerFactura.PerformClick()
+            Assert.Equal({"rptFactura_MX_HM"}, lista)
         End Using
     End Sub
 

@@ -325,8 +325,9 @@ Public Class EnergiaDiariaTests
         Return v
     End Function
 
+    ' The bars are the quarter-hours' mean power (kW), 4 x their energy.
     Private Shared Function Reales(ByVal f As sxfrQH_RES) As Double()
-        Return Grafico(f).Series("Real").Points.Cast(Of SeriesPoint).Select(Function(p) Math.Round(p.Values(1), 4)).ToArray
+        Return Grafico(f).Series("Real").Points.Cast(Of SeriesPoint).Select(Function(p) Math.Round(p.Values(1) / 4, 4)).ToArray
     End Function
 
     ' The first number of a title line ("...: 557.5 kWh (...)").
@@ -340,19 +341,19 @@ Public Class EnergiaDiariaTests
         Try
             Dim esperado = DiaDe(DIA, 1)
             Assert.Equal(esperado.Select(Function(x) Math.Round(x, 4)).ToArray, Reales(f))
-            ' Quarter-hours are average power: the day's energy is their sum / 4.
-            Assert.Equal(esperado.Sum / 4, Kwh(Grafico(f).Titles(1).Text), 1)
+            ' The day's kWh is the sum of its readings, as in Q1/Q7 (shown without decimals from 1000 kWh).
+            Assert.Equal(esperado.Sum, Kwh(Grafico(f).Titles(1).Text), 0)
             ' Every quarter-hour above the model gets an excess bar from the model up to the reading.
             Dim modelo = Grafico(f).Series("Modelo").Points.Cast(Of SeriesPoint).Select(Function(p) p.Values(1)).ToArray
             Dim exceso = Grafico(f).Series("Exceso").Points.Cast(Of SeriesPoint).ToList
-            Assert.Equal(Enumerable.Range(0, 96).Count(Function(i) esperado(i) > modelo(i)), exceso.Count)
+            Assert.Equal(Enumerable.Range(0, 96).Count(Function(i) 4 * esperado(i) > modelo(i)), exceso.Count)
             Assert.All(exceso, Sub(p) Assert.Equal(modelo(CInt((p.DateTimeArgument - DIA).TotalMinutes / 15)), p.Values(0)))
 
             ' The hour-range track bar: 08:00 to 18:00 (quarter-hours 32..71).
             f.rtcHoras.EditValue = New DevExpress.XtraEditors.Repository.TrackBarRange(32, 71)
             Assert.Equal("08:00", f.txtGND_Desde.Text)
             Assert.Equal("18:00", f.txtGND_Hasta.Text)
-            Assert.Equal(esperado.Skip(32).Take(40).Sum / 4, Kwh(Grafico(f).Titles(1).Text), 1)
+            Assert.Equal(esperado.Skip(32).Take(40).Sum, Kwh(Grafico(f).Titles(1).Text), 0)
 
             ' The day before, through the date editor's button.
             f.dteFecha.DateTime = DIA.AddDays(1)

@@ -158,12 +158,12 @@ Public Class PrincipalYConsultasTests
             Assert.Equal("Sur 2.0TD", CType(f.grdTarifas.DataSource, DataTable).Rows(0)("NombreTarifa"))
             Assert.Equal({0.098, 0.192, 0.139}, CType(f.grdTAR_Periodos.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CDbl(r("Precio"))).ToArray)
 
-            ' The model "Apertura": level Abierto (13 kWh) from 10:00 to 20:45, its default level Cerrado (2 kWh) elsewhere.
+            ' The model "Apertura": level Abierto (52 kW) from 10:00 to 20:45, its default level Cerrado (8 kW) elsewhere.
             PulsarCelda(f.grdModelos, f.colMOD_VerModelo, 0)
             Assert.True(f.grpModelo.Visible)
             Dim pts = Control(Of DevExpress.XtraCharts.ChartControl)(f, "ChartControl").Series("Modelo").Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).ToList
             Assert.Equal(96, pts.Count)
-            Assert.Equal({2.0, 13.0, 13.0, 2.0}, {pts(39).Values(1), pts(40).Values(1), pts(83).Values(1), pts(84).Values(1)})
+            Assert.Equal({8.0, 52.0, 52.0, 8.0}, {pts(39).Values(1), pts(40).Values(1), pts(83).Values(1), pts(84).Values(1)})
         End Using
     End Sub
 
