@@ -592,7 +592,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Public Function GetRow(rowHandle As Integer) As Object
             If rowHandle = NewItem Then Return _newItem
-            Return If(IsDataRow(rowHandle), _list(_rows(rowHandle)), Nothing)
+            Return If(IsDataRow(rowHandle) AndAlso _rows(rowHandle) < _list.Count, _list(_rows(rowHandle)), Nothing)
         End Function
 
         Public Function GetDataRow(rowHandle As Integer) As DataRow
