@@ -421,7 +421,7 @@ Partial Class rptConsumos
         Me.cellPicoMaximo_SUM.StylePriority.UsePadding = False
         Me.cellPicoMaximo_SUM.StylePriority.UseTextAlignment = False
         resources.ApplyResources(XrSummary5, "XrSummary5")
-        XrSummary5.Func = DevExpress.XtraReports.UI.SummaryFunc.Percentage
+        XrSummary5.Func = DevExpress.XtraReports.UI.SummaryFunc.Max
         XrSummary5.Running = DevExpress.XtraReports.UI.SummaryRunning.Group
         Me.cellPicoMaximo_SUM.Summary = XrSummary5
         Me.cellPicoMaximo_SUM.Weight = 0.56389201820768518
