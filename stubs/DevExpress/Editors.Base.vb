@@ -20,6 +20,23 @@ Namespace DevExpress.XtraEditors
             If Appearance.ForeColor <> Color.Empty Then ForeColor = Appearance.ForeColor
             MyBase.OnLoad(e)
         End Sub
+
+        ' Mono scales a user control's contents (font mode) when it is made, then the form's designer sets its unscaled
+        ' size and the form's scaling moves it without resizing it: its size follows the form's factor here, as in .NET.
+        Protected Overrides Sub ScaleControl(factor As SizeF, specified As BoundsSpecified)
+            MyBase.ScaleControl(factor, specified)
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then ScaleUserControls(Me, factor)
+        End Sub
+
+        Private Shared Sub ScaleUserControls(c As Control, factor As SizeF)
+            For Each h As Control In c.Controls
+                If TypeOf h Is UserControl AndAlso DirectCast(h, UserControl).AutoScaleMode = AutoScaleMode.Font Then
+                    h.Size = New Size(CInt(h.Width * factor.Width), CInt(h.Height * factor.Height))
+                Else
+                    ScaleUserControls(h, factor)
+                End If
+            Next
+        End Sub
     End Class
 
     Public Class XtraUserControl
