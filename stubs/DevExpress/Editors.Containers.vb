@@ -196,8 +196,13 @@ Namespace DevExpress.XtraEditors
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             MyBase.OnPaint(e)
             If Image Is Nothing AndAlso Text = "" AndAlso Not String.IsNullOrEmpty(ToolTip) Then
-                Using f As New Font(Font.FontFamily, 7)
-                    TextRenderer.DrawText(e.Graphics, ToolTip, f, ClientRectangle, If(Enabled, ForeColor, SystemColors.GrayText))
+                Dim size As Single = 7
+                Do While size > 5 AndAlso TextRenderer.MeasureText(ToolTip, New Font(Font.FontFamily, size)).Width > Width - 2
+                    size -= 0.5F
+                Loop
+                Using f As New Font(Font.FontFamily, size)
+                    TextRenderer.DrawText(e.Graphics, ToolTip, f, ClientRectangle, If(Enabled, ForeColor, SystemColors.GrayText),
+                                          TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter Or TextFormatFlags.SingleLine)
                 End Using
             End If
         End Sub
