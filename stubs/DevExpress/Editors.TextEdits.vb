@@ -177,7 +177,7 @@ Namespace DevExpress.XtraEditors
                 ' Mono draws no text on a button under 22 px high, so the caption (AccessibleName) is painted here.
                 Dim b As New Button With {.AccessibleName = ButtonText(eb), .Image = If(eb.Kind = ButtonPredefines.Glyph, eb.Image, Nothing), .Enabled = eb.Enabled, .Tag = eb,
                     .Margin = Padding.Empty, .FlatStyle = FlatStyle.Flat, .TabStop = False,
-                    .Width = If(eb.Width > 0, eb.Width, If(eb.Caption <> "" AndAlso eb.Kind = ButtonPredefines.Glyph, TextRenderer.MeasureText(eb.Caption, Font).Width + 10, 20)),
+                    .Width = If(eb.Width > 0, eb.Width, If(eb.Caption <> "" AndAlso eb.Kind = ButtonPredefines.Glyph AndAlso eb.Image Is Nothing, TextRenderer.MeasureText(eb.Caption, Font).Width + 10, 20)),
                     .Height = Math.Max(Height - 2, 16)}
                 AddHandler b.Click, Sub(s, e) PerformClick(DirectCast(DirectCast(s, Button).Tag, EditorButton))
                 AddHandler b.Paint, Sub(s, e) TextRenderer.DrawText(e.Graphics, b.AccessibleName, b.Font, b.ClientRectangle, If(b.Enabled, b.ForeColor, SystemColors.GrayText), TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
