@@ -72,7 +72,7 @@ Partial Class sxfrGastoInstantaneo_Linea
         XyDiagram1.AxisY.Label.EndText = resources.GetString("resource.EndText")
         XyDiagram1.AxisY.Label.Font = CType(resources.GetObject("resource.Font1"), System.Drawing.Font)
         XyDiagram1.AxisY.Label.TextColor = System.Drawing.Color.Goldenrod
-        XyDiagram1.AxisY.NumericOptions.Format = DevExpress.XtraCharts.NumericFormat.Percent
+        XyDiagram1.AxisY.NumericOptions.Format = DevExpress.XtraCharts.NumericFormat.Number
         XyDiagram1.AxisY.Range.AlwaysShowZeroLevel = False
         XyDiagram1.AxisY.Range.ScrollingRange.SideMarginsEnabled = True
         XyDiagram1.AxisY.Range.SideMarginsEnabled = True
@@ -90,7 +90,7 @@ Partial Class sxfrGastoInstantaneo_Linea
         Series1.ArgumentScaleType = DevExpress.XtraCharts.ScaleType.DateTime
         PointOptions1.ArgumentDateTimeOptions.Format = DevExpress.XtraCharts.DateTimeFormat.Custom
         PointOptions1.ArgumentDateTimeOptions.FormatString = resources.GetString("resource.FormatString")
-        PointOptions1.ValueNumericOptions.Format = DevExpress.XtraCharts.NumericFormat.Percent
+        PointOptions1.ValueNumericOptions.Format = DevExpress.XtraCharts.NumericFormat.Number
         PointOptions1.ValueNumericOptions.Precision = 3
         Series1.LegendPointOptions = PointOptions1
         resources.ApplyResources(Series1, "Series1")

@@ -93,7 +93,7 @@ Partial Class sxfrPotencias3Fases
         SwiftPlotDiagram1.AxisY.Label.EndText = resources.GetString("resource.EndText")
         SwiftPlotDiagram1.AxisY.Label.Font = CType(resources.GetObject("resource.Font1"), System.Drawing.Font)
         SwiftPlotDiagram1.AxisY.Label.TextColor = System.Drawing.Color.Goldenrod
-        SwiftPlotDiagram1.AxisY.NumericOptions.Format = DevExpress.XtraCharts.NumericFormat.Percent
+        SwiftPlotDiagram1.AxisY.NumericOptions.Format = DevExpress.XtraCharts.NumericFormat.Number
         SwiftPlotDiagram1.AxisY.Range.Auto = False
         SwiftPlotDiagram1.AxisY.Range.MaxValueSerializable = "1"
         SwiftPlotDiagram1.AxisY.Range.MinValueSerializable = "0"
@@ -114,7 +114,7 @@ Partial Class sxfrPotencias3Fases
         Series1.ArgumentScaleType = DevExpress.XtraCharts.ScaleType.DateTime
         PointOptions1.ArgumentDateTimeOptions.Format = DevExpress.XtraCharts.DateTimeFormat.Custom
         PointOptions1.ArgumentDateTimeOptions.FormatString = resources.GetString("resource.FormatString")
-        PointOptions1.ValueNumericOptions.Format = DevExpress.XtraCharts.NumericFormat.Percent
+        PointOptions1.ValueNumericOptions.Format = DevExpress.XtraCharts.NumericFormat.Number
         PointOptions1.ValueNumericOptions.Precision = 3
         Series1.LegendPointOptions = PointOptions1
         resources.ApplyResources(Series1, "Series1")
@@ -127,7 +127,7 @@ Partial Class sxfrPotencias3Fases
         Series2.ArgumentScaleType = DevExpress.XtraCharts.ScaleType.DateTime
         PointOptions2.ArgumentDateTimeOptions.Format = DevExpress.XtraCharts.DateTimeFormat.Custom
         PointOptions2.ArgumentDateTimeOptions.FormatString = resources.GetString("resource.FormatString1")
-        PointOptions2.ValueNumericOptions.Format = DevExpress.XtraCharts.NumericFormat.Percent
+        PointOptions2.ValueNumericOptions.Format = DevExpress.XtraCharts.NumericFormat.Number
         PointOptions2.ValueNumericOptions.Precision = 3
         Series2.LegendPointOptions = PointOptions2
         resources.ApplyResources(Series2, "Series2")
@@ -140,7 +140,7 @@ Partial Class sxfrPotencias3Fases
         Series3.ArgumentScaleType = DevExpress.XtraCharts.ScaleType.DateTime
         PointOptions3.ArgumentDateTimeOptions.Format = DevExpress.XtraCharts.DateTimeFormat.Custom
         PointOptions3.ArgumentDateTimeOptions.FormatString = resources.GetString("resource.FormatString2")
-        PointOptions3.ValueNumericOptions.Format = DevExpress.XtraCharts.NumericFormat.Percent
+        PointOptions3.ValueNumericOptions.Format = DevExpress.XtraCharts.NumericFormat.Number
         PointOptions3.ValueNumericOptions.Precision = 3
         Series3.LegendPointOptions = PointOptions3
         resources.ApplyResources(Series3, "Series3")
@@ -153,7 +153,7 @@ Partial Class sxfrPotencias3Fases
         Series4.ArgumentScaleType = DevExpress.XtraCharts.ScaleType.DateTime
         PointOptions4.ArgumentDateTimeOptions.Format = DevExpress.XtraCharts.DateTimeFormat.Custom
         PointOptions4.ArgumentDateTimeOptions.FormatString = resources.GetString("resource.FormatString3")
-        PointOptions4.ValueNumericOptions.Format = DevExpress.XtraCharts.NumericFormat.Percent
+        PointOptions4.ValueNumericOptions.Format = DevExpress.XtraCharts.NumericFormat.Number
         PointOptions4.ValueNumericOptions.Precision = 3
         Series4.LegendPointOptions = PointOptions4
         resources.ApplyResources(Series4, "Series4")
