@@ -50,16 +50,6 @@ Public Class AdminTests
         Return dt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(sCol))).ToArray
     End Function
 
-    Private Shared Sub EnCultura(ByVal ci As CultureInfo, ByVal prueba As Action)
-        Dim ciAntes As CultureInfo = Thread.CurrentThread.CurrentCulture
-        Thread.CurrentThread.CurrentCulture = ci
-        Try
-            prueba()
-        Finally
-            Thread.CurrentThread.CurrentCulture = ciAntes
-        End Try
-    End Sub
-
     ' A1: description and password changed and saved; they come back on reopening and after a server restart.
     <Fact>
     Public Sub A1_PropiedadesDelAdministrador_SeGuardanYSobrevivenAlReinicio()

@@ -38,13 +38,6 @@ Public Class CanalesTcpTests
         s.Send(Encoding.UTF8.GetBytes(texto))
     End Sub
 
-    Private Shared Function PuertoLibre() As Integer
-        Dim l As New TcpListener(IPAddress.Loopback, 0)
-        l.Start()
-        PuertoLibre = CType(l.LocalEndpoint, IPEndPoint).Port
-        l.Stop()
-    End Function
-
     ' The main window with its persistent channel connected to a listener, receiving.
     Private Shared Sub ConectarCanalPermanente(ByVal puerto As Integer)
         NuevaVentanaPrincipal()
@@ -117,7 +110,7 @@ Public Class CanalesTcpTests
     Public Sub ServidorCerrado()
         ' Nobody listening: a request gives an empty reply, a login is refused.
         CONEX_HOST = "127.0.0.1"
-        CONEX_PUERTO_CONEXION = PuertoLibre()
+        CONEX_PUERTO_CONEXION = Sesion.PuertoLibre()
         Assert.Equal("", COMM_GET_Envio_SINCRONO("ACTION=GETGROUPNAME;ID=7", 0))
         Assert.False(COMM_Login(10, "ADMIN", "ADMIN10"))
 

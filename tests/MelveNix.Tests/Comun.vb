@@ -52,4 +52,15 @@ Friend Module Comun
                              End Sub
         tmr.Start()
     End Sub
+
+    ' Runs prueba with ci as the thread's culture, then puts the previous one back.
+    Friend Sub EnCultura(ByVal ci As Globalization.CultureInfo, ByVal prueba As Action)
+        Dim ciAntes As Globalization.CultureInfo = Thread.CurrentThread.CurrentCulture
+        Thread.CurrentThread.CurrentCulture = ci
+        Try
+            prueba()
+        Finally
+            Thread.CurrentThread.CurrentCulture = ciAntes
+        End Try
+    End Sub
 End Module

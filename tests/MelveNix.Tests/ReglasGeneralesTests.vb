@@ -6,16 +6,6 @@ Imports MelveNix
 <Collection("MelveNix")>
 Public Class ReglasGeneralesTests
 
-    Private Shared Sub EnCultura(ByVal sCultura As String, ByVal prueba As Action)
-        Dim ciAntes As CultureInfo = Thread.CurrentThread.CurrentCulture
-        Thread.CurrentThread.CurrentCulture = New CultureInfo(sCultura)
-        Try
-            prueba()
-        Finally
-            Thread.CurrentThread.CurrentCulture = ciAntes
-        End Try
-    End Sub
-
     <Fact>
     Public Sub CuartoDeHora_IdaYVuelta()
         Assert.Equal(0, QH_Desde_Hora(#12:14:59 AM#))
@@ -57,12 +47,12 @@ Public Class ReglasGeneralesTests
 
     <Fact>
     Public Sub N2Local_Y_N2USA_EnAmbosSentidos()
-        EnCultura("es-ES", Sub()
+        EnCultura(New CultureInfo("es-ES"), Sub()
                                Assert.Equal("1234,5", N2Local("1234.5"))
                                Assert.Equal(0.25, CDbl(N2Local("0.25")))
                                Assert.Equal("1234.5", N2USA((1234.5).ToString))
                            End Sub)
-        EnCultura("en-US", Sub()
+        EnCultura(New CultureInfo("en-US"), Sub()
                                Assert.Equal("1234.5", N2Local("1234.5"))
                                Assert.Equal("1234.5", N2USA((1234.5).ToString))
                            End Sub)
@@ -70,7 +60,7 @@ Public Class ReglasGeneralesTests
 
     <Fact>
     Public Sub DameValorNumerico_CamposVaciosOMalos()
-        EnCultura("es-ES", Sub()
+        EnCultura(New CultureInfo("es-ES"), Sub()
                                Assert.Equal(12.5, DameValorNumericoDobleDeCampo("12.5"))
                                Assert.Equal(0.0, DameValorNumericoDobleDeCampo(""))
                                Assert.Equal(0.0, DameValorNumericoDobleDeCampo(Nothing))

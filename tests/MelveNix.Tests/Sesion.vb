@@ -13,7 +13,7 @@ Public Class Sesion
     Public ReadOnly Carpeta As String = Path.Combine(Path.GetTempPath(), "MelveNixTests_" & Guid.NewGuid.ToString("N"))
     Public ReadOnly PuertoWeb As Integer
 
-    Private Shared Function PuertoLibre() As Integer
+    Friend Shared Function PuertoLibre() As Integer
         Dim l As New TcpListener(IPAddress.Loopback, 0)
         l.Start()
         PuertoLibre = CType(l.LocalEndpoint, IPEndPoint).Port
