@@ -126,20 +126,28 @@ Namespace DevExpress.XtraReports.UI
         Inherits List(Of FormattingRule)
     End Class
 
-    Public Class XRControlCollection
-        Inherits System.Collections.ObjectModel.Collection(Of XRControl)
+    ''' <summary>Controls of a report control: each one added gets it as its parent.</summary>
+    Public Class XRControlCollection(Of T As XRControl)
+        Inherits System.Collections.ObjectModel.Collection(Of T)
         Private ReadOnly _owner As XRControl
         Friend Sub New(owner As XRControl)
             _owner = owner
         End Sub
-        Public Sub AddRange(items As XRControl())
-            For Each c As XRControl In items
+        Public Sub AddRange(items As T())
+            For Each c As T In items
                 Add(c)
             Next
         End Sub
-        Protected Overrides Sub InsertItem(index As Integer, item As XRControl)
+        Protected Overrides Sub InsertItem(index As Integer, item As T)
             item.ParentControl = _owner
             MyBase.InsertItem(index, item)
+        End Sub
+    End Class
+
+    Public Class XRControlCollection
+        Inherits XRControlCollection(Of XRControl)
+        Friend Sub New(owner As XRControl)
+            MyBase.New(owner)
         End Sub
     End Class
 
@@ -332,19 +340,9 @@ Namespace DevExpress.XtraReports.UI
     End Class
 
     Public Class XRTableCellCollection
-        Inherits System.Collections.ObjectModel.Collection(Of XRTableCell)
-        Private ReadOnly _owner As XRControl
+        Inherits XRControlCollection(Of XRTableCell)
         Friend Sub New(owner As XRControl)
-            _owner = owner
-        End Sub
-        Public Sub AddRange(items As XRTableCell())
-            For Each c As XRTableCell In items
-                Add(c)
-            Next
-        End Sub
-        Protected Overrides Sub InsertItem(index As Integer, item As XRTableCell)
-            item.ParentControl = _owner
-            MyBase.InsertItem(index, item)
+            MyBase.New(owner)
         End Sub
     End Class
 
@@ -358,19 +356,9 @@ Namespace DevExpress.XtraReports.UI
     End Class
 
     Public Class XRTableRowCollection
-        Inherits System.Collections.ObjectModel.Collection(Of XRTableRow)
-        Private ReadOnly _owner As XRControl
+        Inherits XRControlCollection(Of XRTableRow)
         Friend Sub New(owner As XRControl)
-            _owner = owner
-        End Sub
-        Public Sub AddRange(items As XRTableRow())
-            For Each r As XRTableRow In items
-                Add(r)
-            Next
-        End Sub
-        Protected Overrides Sub InsertItem(index As Integer, item As XRTableRow)
-            item.ParentControl = _owner
-            MyBase.InsertItem(index, item)
+            MyBase.New(owner)
         End Sub
     End Class
 
@@ -546,19 +534,9 @@ Namespace DevExpress.XtraReports.UI
     End Class
 
     Public Class BandCollection
-        Inherits System.Collections.ObjectModel.Collection(Of Band)
-        Private ReadOnly _owner As XRControl
+        Inherits XRControlCollection(Of Band)
         Friend Sub New(owner As XRControl)
-            _owner = owner
-        End Sub
-        Public Sub AddRange(items As Band())
-            For Each b As Band In items
-                Add(b)
-            Next
-        End Sub
-        Protected Overrides Sub InsertItem(index As Integer, item As Band)
-            item.ParentControl = _owner
-            MyBase.InsertItem(index, item)
+            MyBase.New(owner)
         End Sub
     End Class
 
