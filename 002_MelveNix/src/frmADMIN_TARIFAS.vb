@@ -579,6 +579,7 @@ Public Class frmADMIN_TARIFAS
             sDescrip = grvTarifas.GetDataRow(grvTarifas.GetSelectedRows(0))("NAME")
         Catch ex As Exception
         End Try
+        sZONA = txtZona.Text.Trim
         If Me.sZONA <> "" Then
             ' Without a connection the cache is always rebuilt.
             If Not fMainForm.tcpCliente.Connected Then Me.PROP_RecargarFestivos = True
@@ -589,8 +590,6 @@ Public Class frmADMIN_TARIFAS
                 If sZONA <> "" Then
                     If Not fMainForm.tcpCliente.Connected Then REALIZA_LOGIN(False)
                     If fMainForm.tcpCliente.Connected Then
-                        ' Holidays are requested for sZONA, which this class only sets at its
-                        ' declaration, not for the zone shown in txtZona.
                         Dim dtFestivos As DataTable = ADMIN_GET_PideFestivosPorZona(sZONA)
                         If dtFestivos IsNot Nothing Then
                             dtFestivos.Columns.Add("FechaAMostrar", GetType(String))

@@ -479,21 +479,21 @@ Public Class AdminTests
         End Sub)
     End Sub
 
-    ' A13 from A14: the holidays and the zone variables of the focused tariff's zone.
+    ' A13 from A14: the holidays and the zone variables of the focused tariff's zone (La Paz GDMTH, not NACIONAL).
     <Fact>
     Public Sub A13_FestivosYVariablesDeZona_DesdeTarifas()
         Using s As New Sesion()
             s.Arrancar()
             fMainForm.bbtnADMIN_Tarifas.PerformClick()
             Dim t As frmADMIN_TARIFAS = Abierto(Of frmADMIN_TARIFAS)()
-            t.CargaTarifa(10, 10)
+            t.CargaTarifa(10, 30)
             Dim sFestivos As String() = Nothing
             AlAbrirse(Of frmADMIN_Festivos)(Sub(x)
                                                 sFestivos = Textos(x.lbcTAR_Festivos.DataSource, "FechaAMostrar")
                                                 x.Close()
                                             End Sub)
             t.sbtTAR_Festivos.PerformClick()
-            Assert.Equal(Filas(s, "holidays").Where(Function(r) r("ZONE") = "NACIONAL").Select(Function(r) Date.Parse(r("DATE"), CultureInfo.InvariantCulture).ToString(FMT_FECHA)).Reverse, sFestivos)
+            Assert.Equal(Filas(s, "holidays").Where(Function(r) r("ZONE") = "BAJACALIFORNIASUR").Select(Function(r) Date.Parse(r("DATE"), CultureInfo.InvariantCulture).ToString(FMT_FECHA)).Reverse, sFestivos)
 
             Dim iVariables As Integer = -1
             AlAbrirse(Of frmADMIN_ZonasTarifarias_Variables)(Sub(z)
@@ -501,7 +501,7 @@ Public Class AdminTests
                                                                  z.Close()
                                                              End Sub, Function(z) z.grdVariables.DataSource IsNot Nothing)
             t.sbtZONE_Ver.PerformClick()
-            Assert.Equal(Filas(s, "zonevars").Where(Function(r) r("ZONE") = "NACIONAL").Count, iVariables)
+            Assert.Equal(Filas(s, "zonevars").Where(Function(r) r("ZONE") = "BAJACALIFORNIASUR").Count, iVariables)
         End Using
     End Sub
 
