@@ -38,8 +38,6 @@ Public Class frmADMIN_GruposDeTarificacion
         If (GENERAL_IDCliente = 0) Then Call SeleccionaPrimerCliente()
 
         Call EstadoBotones(True)
-        ' Whenever the shared client list has rows, this reselects its first client. That replaces
-        ' the one restored above.
         Call Lateral_CargarDatos()
 
         INICIANDO = False
@@ -108,10 +106,10 @@ Public Class frmADMIN_GruposDeTarificacion
 
     Private Sub Lateral_CargarDatos()
         If Me.DesignMode Then Exit Sub
-        ' Both lookups read the main form's client list. It must be a DataTable; Nothing fails at
-        ' Rows.
+        ' Both lookups read the main form's client list; the client taken from the main form in
+        ' Load is kept.
         Me.lueClientes.Properties.DataSource = fMainForm.lueClientes.Properties.DataSource
-        If DirectCast(Me.lueClientes.Properties.DataSource, DataTable).Rows.Count > 0 Then Call SeleccionaPrimerCliente()
+        If (GENERAL_IDCliente > 0) Then Me.lueClientes.EditValue = GENERAL_IDCliente Else Call SeleccionaPrimerCliente()
 
         Call Obtener_GruposTarificacion(GENERAL_IDCliente)
 

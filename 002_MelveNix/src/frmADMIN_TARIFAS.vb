@@ -128,10 +128,10 @@ Public Class frmADMIN_TARIFAS
     Private Sub Lateral_CargarDatos()
         If Not Me.DesignMode Then
 
-            ' Shares the main form's client DataTable rather than loading its own; the cast below
-            ' requires that source to be a DataTable.
+            ' Shares the main form's client DataTable rather than loading its own, and keeps the
+            ' client taken from the main form in Load.
             Me.lueClientes.Properties.DataSource = fMainForm.lueClientes.Properties.DataSource
-            If CType(Me.lueClientes.Properties.DataSource, DataTable).Rows.Count > 0 Then SeleccionaPrimerCliente()
+            If GENERAL_IDCliente > 0 Then lueClientes.EditValue = GENERAL_IDCliente Else SeleccionaPrimerCliente()
         End If
     End Sub
     Private Sub cmbClientes_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)

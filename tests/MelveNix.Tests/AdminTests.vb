@@ -560,6 +560,13 @@ Public Class AdminTests
             t.sbtTARIFA_Eliminar.PerformClick()
             Assert.DoesNotContain("Norte 2.0TD", Textos(t.grdTarifas.DataSource, "NAME"))
             Assert.Null(Fila(s, "rates", "NAME", "Norte 2.0TD"))
+
+            ' Opened with customer 20 chosen in the main window: its tariffs, not the first customer's.
+            t.Close()
+            fMainForm.lueClientes.EditValue = 20
+            fMainForm.ClienteCambiado()
+            fMainForm.bbtnADMIN_Tarifas.PerformClick()
+            Assert.Equal(Filas(s, "rates").Where(Function(r) r("IDCUST") = "0" OrElse r("IDCUST") = "20").Select(Function(r) r("NAME")), Textos(Abierto(Of frmADMIN_TARIFAS)().grdTarifas.DataSource, "NAME"))
         End Using
     End Sub
 
@@ -613,6 +620,13 @@ Public Class AdminTests
             g.sbtGRUPO_Eliminar.PerformClick()
             Assert.Equal({"Naves industriales"}, Textos(g.grdGruposTarificacion.DataSource, "NAME"))
             Assert.Null(Fila(s, "ratesgroups", "NAME", "Naves de servicios"))
+
+            ' Opened with customer 20 chosen in the main window: its groups, not the first customer's.
+            g.Close()
+            fMainForm.lueClientes.EditValue = 20
+            fMainForm.ClienteCambiado()
+            fMainForm.bbtnADMIN_GrupoTarificacion.PerformClick()
+            Assert.Equal({"Comercios"}, Textos(Abierto(Of frmADMIN_GruposDeTarificacion)().grdGruposTarificacion.DataSource, "NAME"))
         End Using
     End Sub
 
