@@ -339,11 +339,13 @@ SinNiveles:
 
 
         If XtraMessageBox.Show("¿Desea guardar los cambios?", MSG_Caption, MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
-            Guardar()
-            ' HayCambios is set and the form closes once the user confirms, whatever Guardar
-            ' returns.
-            _HayCambios = True
-            Salir()
+            If Guardar() Then
+                _HayCambios = True
+                Salir()
+            Else
+                Beep()
+                XtraMessageBox.Show("No ha sido posible guardar el registro", MSG_Caption, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
         End If
     End Sub
 

@@ -50,6 +50,29 @@ Public Class FormulariosTests
             frmA.sbtNIV_Editar.PerformClick()
             Assert.Contains("Produccion alta", Textos(frmA.grdNiveles.DataSource, "Descripcion"))
             Assert.Contains("Produccion alta", Textos(COMM_GET_NivelesPorAgrupacion(101), "Descripcion"))
+
+            ' A model removed meanwhile (as from another session): the server refuses its save, and the editor says so
+            ' and stays open with the edit.
+            frmA.grvModelos.FocusedRowHandle = 1
+            Dim sAviso As String = Nothing
+            Dim sEditado As String = Nothing
+            AlAbrirse(Of frmADMIN_Modelo)(Sub(m)
+                                              EXEC_Modelo_Eliminar(2)
+                                              m.txtDescripcion.Text = "Fin de semana largo"
+                                              AlAbrirse(Of Form)(Sub(q)
+                                                                     AlAbrirse(Of Form)(Sub(a)
+                                                                                            sAviso = CStr(a.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(a))
+                                                                                            a.DialogResult = DialogResult.OK
+                                                                                        End Sub, Function(a) a IsNot q AndAlso a.GetType.Name = "MessageBoxForm")
+                                                                     q.DialogResult = DialogResult.Yes
+                                                                 End Sub, Function(q) q.GetType.Name = "MessageBoxForm")
+                                              m.sbtGuardar.PerformClick()
+                                              If m.Visible Then sEditado = m.txtDescripcion.Text
+                                              m.Close()
+                                          End Sub)
+            frmA.sbtMOD_Editar.PerformClick()
+            Assert.Equal("No ha sido posible guardar el registro", sAviso)
+            Assert.Equal("Fin de semana largo", sEditado)
             frmA.Close()
         End Using
     End Sub
