@@ -4,7 +4,7 @@ Imports DevExpress.XtraEditors
 ''' Espera modal que Dispositivo_Pedir muestra antes de abrir una ventana de medidas en vivo: pide al
 ''' servidor la vinculación del dispositivo (UENABLE_DEV, por el canal permanente) y espera hasta Count
 ''' segundos a que ProcesaPaquete la confirme (VinculadoOK, con el LINK= o las primeras medidas).
-''' Resultado queda en OK si se confirmó, Cancel si el usuario canceló y Abort si se agotó el tiempo.
+''' Resultado queda en OK si se confirmó y Abort si se agotó el tiempo.
 ''' </summary>
 Public Class WAIT_InicializandoVinculacion
     Inherits DevExpress.XtraEditors.XtraForm
@@ -16,7 +16,6 @@ Public Class WAIT_InicializandoVinculacion
 
     Private WithEvents lblMensaje As LabelControl
     Private WithEvents pbcEspera As ProgressBarControl
-    Private WithEvents sbtCancelar As SimpleButton
     Private WithEvents tmrEspera As Timer
 
     Private dLimite As Date
@@ -25,10 +24,9 @@ Public Class WAIT_InicializandoVinculacion
     Public Sub New()
         lblMensaje = New LabelControl With {.Location = New Point(12, 12), .Size = New Size(316, 20), .Text = "Iniciando la vinculación con el dispositivo..."}
         pbcEspera = New ProgressBarControl With {.Location = New Point(12, 40), .Size = New Size(316, 18)}
-        sbtCancelar = New SimpleButton With {.Location = New Point(253, 68), .Size = New Size(75, 23), .Text = "Cancelar"}
         tmrEspera = New Timer With {.Interval = 200}
-        Controls.AddRange(New Control() {lblMensaje, pbcEspera, sbtCancelar})
-        ClientSize = New Size(340, 100)
+        Controls.AddRange(New Control() {lblMensaje, pbcEspera})
+        ClientSize = New Size(340, 70)
         FormBorderStyle = FormBorderStyle.FixedDialog
         ControlBox = False
         ShowInTaskbar = False
@@ -69,10 +67,6 @@ Public Class WAIT_InicializandoVinculacion
         Else
             pbcEspera.Position = Count - CInt(Math.Ceiling((dLimite - Now).TotalSeconds))
         End If
-    End Sub
-
-    Private Sub sbtCancelar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles sbtCancelar.Click
-        Terminar(DialogResult.Cancel)
     End Sub
 
     ''' <summary>Sin vinculación, la petición pendiente se retira para que no se sondee después.</summary>

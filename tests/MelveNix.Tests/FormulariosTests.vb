@@ -20,8 +20,12 @@ Public Class FormulariosTests
             cllPidiendo_Medidores.Clear()
             cllPidiendo_Medidas_Vinculaciones.Clear()
             Dim sKey As String = "10:1;PAC"
+            ' The wait for the link has no button: its caller takes any end short of the link for a timeout.
+            Dim iBotones As Integer = -1
+            AlAbrirse(Of WAIT_InicializandoVinculacion)(Sub(w) iBotones = w.Controls.OfType(Of DevExpress.XtraEditors.SimpleButton).Count)
             Dim frmX As DevExpress.XtraEditors.XtraForm = GRA_PAC(sKey, 1, "Potencia activa", fMainForm)
 
+            Assert.Equal(0, iBotones)
             Assert.True(cllFormsAbiertos.Contains(sKey))
             Assert.False(frmX.IsDisposed)
             Assert.True(CType(cllPidiendo_Medidas_Vinculaciones("1"), clsPidiendoMedidas_Vinculaciones).VinculadoOK)
