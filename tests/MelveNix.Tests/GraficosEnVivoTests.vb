@@ -343,6 +343,9 @@ Public Class EnergiaDiariaTests
             Assert.Equal(esperado.Select(Function(x) Math.Round(x, 4)).ToArray, Reales(f))
             ' The day's kWh is the sum of its readings, as in Q1/Q7 (shown without decimals from 1000 kWh).
             Assert.Equal(esperado.Sum, Kwh(Grafico(f).Titles(1).Text), 0)
+            ' Title 0: the day and its CO2, 0.25 kg a kWh for this meter (devices.tsv).
+            Dim sCO2 = Text.RegularExpressions.Regex.Match(Grafico(f).Titles(0).Text, "^" & DIA.ToString(FMT_DIA_Y_FECHA) & " .*: ([\d.,]+) kg$").Groups(1).Value
+            Assert.Equal(0.25 * esperado.Sum, Double.Parse(sCO2, Globalization.NumberStyles.Number), 0)
             ' Every quarter-hour above the model gets an excess bar from the model up to the reading.
             Dim modelo = Grafico(f).Series("Modelo").Points.Cast(Of SeriesPoint).Select(Function(p) p.Values(1)).ToArray
             Dim exceso = Grafico(f).Series("Exceso").Points.Cast(Of SeriesPoint).ToList
