@@ -143,7 +143,7 @@ Partial Public Class sxfrQH_RES
     Dim dtModelo As DataTable
 
     Dim sNombreConsumoSinDefinir As String = My.Resources.UserMessages.DATA_QH_NombreDeConsumoSinDefinir
-    Dim sTituloHorasConsumo As String = My.Resources.UserMessages.DATA_QH_NombreDeConsumoSinDefinir
+    Dim sTituloHorasConsumo As String = My.Resources.UserMessages.DATA_QH_TituloHorasDeConsumo
     Dim sTCS_Horas As String = My.Resources.UserMessages.DATA_QH_TituloChartParaSeleccion_Horas
     Dim sTCS_KWDelModelo As String
     Dim sTCS_PotenciaMediaEfectiva As String

@@ -356,6 +356,7 @@ Public Class EnergiaDiariaTests
             f.rtcHoras.EditValue = New DevExpress.XtraEditors.Repository.TrackBarRange(32, 71)
             Assert.Equal("08:00", f.txtGND_Desde.Text)
             Assert.Equal("18:00", f.txtGND_Hasta.Text)
+            Assert.Equal("Horas de consumo: 08:00 - 18:00", f.gvGND.ViewCaption)
             Assert.Equal(esperado.Skip(32).Take(40).Sum, Kwh(Grafico(f).Titles(1).Text), 0)
 
             ' The day before, through the date editor's button.
