@@ -54,7 +54,6 @@ Partial Public Class sxfrQH_RES
                 'Hay datos, obtenemos la referencia a la curva
                 If dtQH.Rows.Count > 0 Then
                     Dim dC97 As Object
-                    Dim iDiv As Integer = dtQH.Rows.Count
                     Dim nElem As Double
                     ' Compute returns DBNull when no row has Coste>0. The check below turns that
                     ' into 0, and a negative result is also clamped to 0.
@@ -65,9 +64,9 @@ Partial Public Class sxfrQH_RES
                         nElem = CDbl(dC97)
                     End If
                     If nElem < 0 Then nElem = 0
-                    ' The price per kWh is taken only over quarters with positive cost. It is then
-                    ' divided by the row count before being stored in dCosteKWH.
-                    nElem = nElem / iDiv
+                    ' The price per kWh is taken only over quarters with positive cost. Energia is
+                    ' the quarter's mean power (kW), so its kWh are Energia / 4.
+                    nElem = nElem * 4
                     dCosteKWH = nElem
                 End If
 

@@ -346,6 +346,9 @@ Public Class EnergiaDiariaTests
             ' Title 0: the day and its CO2, 0.25 kg a kWh for this meter (devices.tsv).
             Dim sCO2 = Text.RegularExpressions.Regex.Match(Grafico(f).Titles(0).Text, "^" & DIA.ToString(FMT_DIA_Y_FECHA) & " .*: ([\d.,]+) kg$").Groups(1).Value
             Assert.Equal(0.25 * esperado.Sum, Double.Parse(sCO2, Globalization.NumberStyles.Number), 0)
+            ' Line 3's saving against the model costs its kWh at the day's price per kWh (line 2's EUR over its kWh).
+            Dim n = Function(iTitulo As Integer, i As Integer, g As Integer) Double.Parse(Text.RegularExpressions.Regex.Matches(Grafico(f).Titles(iTitulo).Text, "([\d.,]+) kWh \(([\d.,]+) EUR\)")(i).Groups(g).Value, Globalization.NumberStyles.Number)
+            Assert.Equal(n(2, 1, 1) * n(1, 0, 2) / esperado.Sum, n(2, 1, 2), 1)
             ' Every quarter-hour above the model gets an excess bar from the model up to the reading.
             Dim modelo = Grafico(f).Series("Modelo").Points.Cast(Of SeriesPoint).Select(Function(p) p.Values(1)).ToArray
             Dim exceso = Grafico(f).Series("Exceso").Points.Cast(Of SeriesPoint).ToList
