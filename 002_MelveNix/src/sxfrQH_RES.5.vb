@@ -396,7 +396,7 @@ Partial Public Class sxfrQH_RES
 
                         Next
 
-                        ' An empty selection is treated as one quarter hour so the hourly averages
+                        ' An empty selection is treated as one quarter hour so the daily averages
                         ' below never divide by zero.
                         If iQHs = 0 Then iQHs = 1
 
@@ -478,11 +478,11 @@ Partial Public Class sxfrQH_RES
 
                         End If
 
-                        ' This gives an hourly average because iQHs / 4 is the number of hours.
-                        ' For example, 8 quarter hours totalling 30 kWh give 30 / 2 = 15 kWh per
-                        ' hour.
-                        dPromedioConsumoKWH = dTotalConsKWH / (iQHs / 4)
-                        dPromedioConsumoEuros = dTotalConsEuros / (iQHs / 4)
+                        ' This gives a daily average because iQHs / 96 is the number of days.
+                        ' For example, 48 quarter hours totalling 30 kWh give 30 / 0.5 = 60 kWh per
+                        ' day.
+                        dPromedioConsumoKWH = dTotalConsKWH / (iQHs / 96)
+                        dPromedioConsumoEuros = dTotalConsEuros / (iQHs / 96)
 
                         Dim sDecimalesKW As String = DecimalesKWH(dTotalConsKWH)
                         Dim sDecimalesE As String = DecimalesEuros(dTotalConsEuros)

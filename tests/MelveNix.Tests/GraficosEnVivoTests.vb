@@ -349,6 +349,8 @@ Public Class EnergiaDiariaTests
             ' Line 3's saving against the model costs its kWh at the day's price per kWh (line 2's EUR over its kWh).
             Dim n = Function(iTitulo As Integer, i As Integer, g As Integer) Double.Parse(Text.RegularExpressions.Regex.Matches(Grafico(f).Titles(iTitulo).Text, "([\d.,]+) kWh \(([\d.,]+) EUR\)")(i).Groups(g).Value, Globalization.NumberStyles.Number)
             Assert.Equal(n(2, 1, 1) * n(1, 0, 2) / esperado.Sum, n(2, 1, 2), 1)
+            ' Its daily mean over one whole day is the day's total.
+            Assert.Equal({n(1, 0, 1), n(1, 0, 2)}, {n(2, 0, 1), n(2, 0, 2)})
             ' Every quarter-hour above the model gets an excess bar from the model up to the reading.
             Dim modelo = Grafico(f).Series("Modelo").Points.Cast(Of SeriesPoint).Select(Function(p) p.Values(1)).ToArray
             Dim exceso = Grafico(f).Series("Exceso").Points.Cast(Of SeriesPoint).ToList
