@@ -199,12 +199,11 @@ Partial Module mdlComunicacion
                                                 drNuevo("Coste") = DameValorNumericoDobleDeCampo(aCampos(11))
 
                                                 ' Phase power is current times voltage divided by
-                                                ' 1000. For example, 10 × 230 / 1000 = 2.3. Unlike
-                                                ' the live readings further down, no cos phi factor
-                                                ' is applied here.
-                                                Dim potA As Double = (drNuevo("CFA") * drNuevo("TFA")) / 1000
-                                                Dim potB As Double = (drNuevo("CFB") * drNuevo("TFB")) / 1000
-                                                Dim potC As Double = (drNuevo("CFC") * drNuevo("TFC")) / 1000
+                                                ' 1000, times |cos phi| as for the live readings
+                                                ' further down. For example, 10 × 230 / 1000 × 0.9 = 2.07.
+                                                Dim potA As Double = (drNuevo("CFA") * drNuevo("TFA")) / 1000 * Abs(drNuevo("PHI"))
+                                                Dim potB As Double = (drNuevo("CFB") * drNuevo("TFB")) / 1000 * Abs(drNuevo("PHI"))
+                                                Dim potC As Double = (drNuevo("CFC") * drNuevo("TFC")) / 1000 * Abs(drNuevo("PHI"))
                                                 ' The mean of the three phases. For example, (2.3 +
                                                 ' 2.3 + 1.7) / 3 = 2.1.
                                                 Dim potMedia As Double = (potA + potB + potC) / 3

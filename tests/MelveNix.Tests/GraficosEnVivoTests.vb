@@ -130,6 +130,9 @@ Public Class GraficosEnVivoTests
             Assert.Equal(pq.Item1.ToString(FMT_FormatoNumeroUSA_2DEC) & " kW", f.lblValue_PotenciaActiva.Text)
             Assert.Equal(pq.Item2.ToString(FMT_FormatoNumeroUSA_2DEC) & " kVAR", f.lblValue_PotenciaReactiva.Text)
             Assert.Equal("50 kW", f.lblValue_PotenciaMaxima.Text) ' PCONTRATADA of the meter (devices.tsv)
+            ' Phase power of the reading shown (the last of those sent on linking): I x V / 1000 x |cos phi|, as L10 draws it.
+            Dim dr = CType(cllPidiendo_Medidas(sDev), DataTable).Select("FechaHoraReal = #" & t.ToString("MM/dd/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "#")(0)
+            Assert.Equal((CDbl(dr("CFA")) * CDbl(dr("TFA")) / 1000 * Math.Abs(CDbl(dr("PHI")))).ToString(FMT_FormatoNumeroUSA_2DEC) & " kW", f.lblValue_PotenciaFaseA.Text)
         Finally
             f.Close()
         End Try
@@ -222,15 +225,19 @@ Public Class GraficosEnVivoTests
     Public Sub PotenciasPorFase_CorrientePorTensionYMedia()
         Dim r = AbrirYLeer(Of sxfrPotencias3Fases)("P3F", "FaseA", "FaseB", "FaseC", "Media")
         Try
-            Dim dr = r.Item3
-            Dim v = r.Item2.Select(Function(p) p.Values(0)).ToArray
-            Dim fases = {"A", "B", "C"}.Select(Function(x) CDbl(dr("CF" & x)) * CDbl(dr("TF" & x)) / 1000).ToArray
-            ' The loaded readings carry |cos phi| (first drawing), a reading appended later does not.
-            Dim k As Double = If(Math.Abs(v(0) - fases(0)) < 0.01, 1, Math.Abs(CDbl(dr("PHI"))))
-            Assert.Equal(fases(0) * k, v(0), 2)
-            Assert.Equal(fases(1) * k, v(1), 2)
-            Assert.Equal(fases(2) * k, v(2), 2)
-            Assert.Equal((v(0) + v(1) + v(2)) / 3, v(3), 2)
+            ' The loaded readings (first drawing) and a reading appended later (every 5 s) alike carry |cos phi|.
+            Dim serie = Grafico(r.Item1).Series("FaseA")
+            Dim tAntes As Date = r.Item2(0).DateTimeArgument
+            Assert.True(Esperar(Function() serie.Points(serie.Points.Count - 1).DateTimeArgument > tAntes, 8000))
+            For Each t In {tAntes, serie.Points(serie.Points.Count - 1).DateTimeArgument}
+                Dim dr = CType(cllPidiendo_Medidas(sDev), DataTable).Select("FechaHoraReal = #" & t.ToString("MM/dd/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "#")(0)
+                Dim v = {"FaseA", "FaseB", "FaseC", "Media"}.Select(Function(n) Grafico(r.Item1).Series(n).Points.Cast(Of SeriesPoint).Single(Function(p) p.DateTimeArgument = t).Values(0)).ToArray
+                Dim fases = {"A", "B", "C"}.Select(Function(x) CDbl(dr("CF" & x)) * CDbl(dr("TF" & x)) / 1000 * Math.Abs(CDbl(dr("PHI")))).ToArray
+                Assert.Equal(fases(0), v(0), 2)
+                Assert.Equal(fases(1), v(1), 2)
+                Assert.Equal(fases(2), v(2), 2)
+                Assert.Equal((v(0) + v(1) + v(2)) / 3, v(3), 2)
+            Next
         Finally
             r.Item1.Close()
         End Try
