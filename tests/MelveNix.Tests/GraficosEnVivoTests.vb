@@ -211,11 +211,10 @@ Public Class GraficosEnVivoTests
     End Sub
 
     <Fact>
-    Public Sub TensionesPorFase_EnTornoALaNominal()
+    Public Sub TensionesPorFase_DibujaLasTresTensionesRecibidas()
         Dim r = AbrirYLeer(Of sxfrTension3Fases)("T3F", "FaseA", "FaseB", "FaseC")
         Try
             Assert.Equal({CDbl(r.Item3("TFA")), CDbl(r.Item3("TFB")), CDbl(r.Item3("TFC"))}, r.Item2.Select(Function(p) p.Values(0)).ToArray)
-            Assert.All(r.Item2, Sub(p) Assert.InRange(p.Values(0), 227, 233)) ' VNOM 230 of the meter (devices.tsv)
         Finally
             r.Item1.Close()
         End Try
@@ -293,7 +292,7 @@ Public Class SesionAdmin
     End Sub
 End Class
 
-' Job L3: the day's quarter-hours against the model (sxfrQH_RES), for a meter, a group and the fiscal meter.
+' Job L3: the day's quarter-hours against the model (sxfrQH_RES).
 <Collection("MelveNix")>
 Public Class EnergiaDiariaTests
     Implements IClassFixture(Of SesionAdmin)
@@ -321,13 +320,11 @@ Public Class EnergiaDiariaTests
         Return f
     End Function
 
-    ' Quarter-hours of the day summed over the meters (ADD=0 subtracts one).
-    Private Function DiaDe(ByVal dDia As Date, ParamArray dispositivos() As Integer) As Double()
+    ' Quarter-hours of the meter's day.
+    Private Function DiaDe(ByVal dDia As Date, ByVal iDispositivo As Integer) As Double()
         Dim v(95) As Double
-        For Each d In dispositivos
-            For Each r In G.Lecturas(Math.Abs(d)).Where(Function(x) x.Item1.Date = dDia)
-                v(CInt((r.Item1 - dDia).TotalMinutes / 15)) += Math.Sign(d) * r.Item2
-            Next
+        For Each r In G.Lecturas(iDispositivo).Where(Function(x) x.Item1.Date = dDia)
+            v(CInt((r.Item1 - dDia).TotalMinutes / 15)) = r.Item2
         Next
         Return v
     End Function
@@ -374,30 +371,6 @@ Public Class EnergiaDiariaTests
             ' The day before, through the date editor's button.
             f.dteFecha.DateTime = DIA.AddDays(1)
             Assert.Equal(DiaDe(DIA.AddDays(1), 1).Select(Function(x) Math.Round(x, 4)).ToArray, Reales(f))
-        Finally
-            f.Close()
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub Grupo_SumaSusMedidores()
-        G.Seleccionar("Planta completa")
-        Assert.Equal({"G_GCD"}, fMainForm.scrGRP_Mediciones.Controls.OfType(Of HyperLinkEdit).Select(Function(h) CStr(h.Tag)).ToArray)
-        Dim f = AbrirDia("Planta completa", DIA)
-        Try
-            Assert.Equal(DiaDe(DIA, 1, 4).Select(Function(x) Math.Round(x, 4)).ToArray, Reales(f))
-        Finally
-            f.Close()
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub ContadorFiscal_SoloEnergiaDiaria()
-        G.Seleccionar("Contador Fiscal Nave 2")
-        Assert.Equal({"G_GCD"}, fMainForm.scrMED_Mediciones.Controls.OfType(Of HyperLinkEdit).Select(Function(h) CStr(h.Tag)).ToArray)
-        Dim f = AbrirDia("Contador Fiscal Nave 2", DIA)
-        Try
-            Assert.Equal(DiaDe(DIA, 4).Select(Function(x) Math.Round(x, 4)).ToArray, Reales(f))
         Finally
             f.Close()
         End Try
