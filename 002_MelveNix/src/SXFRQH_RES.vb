@@ -145,10 +145,10 @@ Partial Public Class sxfrQH_RES
     Dim sNombreConsumoSinDefinir As String = My.Resources.UserMessages.DATA_QH_NombreDeConsumoSinDefinir
     Dim sTituloHorasConsumo As String = My.Resources.UserMessages.DATA_QH_TituloHorasDeConsumo
     Dim sTCS_Horas As String = My.Resources.UserMessages.DATA_QH_TituloChartParaSeleccion_Horas
-    Dim sTCS_KWDelModelo As String
-    Dim sTCS_PotenciaMediaEfectiva As String
+    Dim sTCS_KWDelModelo As String = My.Resources.UserMessages.DATA_QH_TituloChartParaSeleccion_kWDelModelo
+    Dim sTCS_PotenciaMediaEfectiva As String = My.Resources.UserMessages.DATA_QH_TituloChartParaSeleccion_PotenciaMediaEfectiva
     Dim sTCS_Consumo As String = My.Resources.UserMessages.DATA_QH_TituloChartParaSeleccion_Consumo
-    Dim sTCS_CO2 As String
+    Dim sTCS_CO2 As String = My.Resources.UserMessages.DATA_QH_TituloChartParaSeleccion_CO2
     Dim StrVertical_Centro As Strip
     Dim bAñadiendoQH As Boolean
     Dim sConsumoXModelo As String

@@ -355,6 +355,16 @@ Public Class EnergiaDiariaTests
             Assert.Equal(n(2, 1, 1) * n(1, 0, 2) / esperado.Sum, n(2, 1, 2), 1)
             ' Its daily mean over one whole day is the day's total.
             Assert.Equal({n(1, 0, 1), n(1, 0, 2)}, {n(2, 0, 1), n(2, 0, 2)})
+            ' Hovering the 12:00 bar shows its quarter-hour and model, then its mean power, kWh and CO2.
+            Dim ch = Grafico(f), iX As Integer = 0
+            Do Until f.lblSeleccion.Text.StartsWith("Horas: 12:00") OrElse iX = ch.Width
+                GetType(Control).GetMethod("OnMouseMove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ch, {New MouseEventArgs(MouseButtons.None, 0, iX, ch.Height \ 2, 0)})
+                iX += 3
+            Loop
+            Assert.StartsWith("Horas: 12:00 - 12:15   kW del modelo: ", f.lblSeleccion.Text)
+            Dim m = Text.RegularExpressions.Regex.Match(f.lblSeleccion2.Text, "^Potencia media efectiva: ([\d.,]+) kW  /  Consumo: ([\d.,]+) kWh .*/  CO2: ([\d.,]+) kg  $")
+            Dim esperados = {4 * esperado(48), esperado(48), 0.25 * esperado(48)}
+            For i = 1 To 3 : Assert.Equal(esperados(i - 1), Double.Parse(m.Groups(i).Value, Globalization.NumberStyles.Number), 0.06) : Next
             ' Every quarter-hour above the model gets an excess bar from the model up to the reading.
             Dim modelo = Grafico(f).Series("Modelo").Points.Cast(Of SeriesPoint).Select(Function(p) p.Values(1)).ToArray
             Dim exceso = Grafico(f).Series("Exceso").Points.Cast(Of SeriesPoint).ToList
