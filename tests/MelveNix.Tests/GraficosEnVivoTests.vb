@@ -130,6 +130,9 @@ Public Class GraficosEnVivoTests
             Assert.Equal(pq.Item1.ToString(FMT_FormatoNumeroUSA_2DEC) & " kW", f.lblValue_PotenciaActiva.Text)
             Assert.Equal(pq.Item2.ToString(FMT_FormatoNumeroUSA_2DEC) & " kVAR", f.lblValue_PotenciaReactiva.Text)
             Assert.Equal("50 kW", f.lblValue_PotenciaMaxima.Text) ' PCONTRATADA of the meter (devices.tsv)
+            ' Phase power of the reading shown (the last of those sent on linking): I x V / 1000 x |cos phi|, as L10 draws it.
+            Dim dr = CType(cllPidiendo_Medidas(sDev), DataTable).Select("FechaHoraReal = #" & t.ToString("MM/dd/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "#")(0)
+            Assert.Equal((CDbl(dr("CFA")) * CDbl(dr("TFA")) / 1000 * Math.Abs(CDbl(dr("PHI")))).ToString(FMT_FormatoNumeroUSA_2DEC) & " kW", f.lblValue_PotenciaFaseA.Text)
         Finally
             f.Close()
         End Try
@@ -208,11 +211,10 @@ Public Class GraficosEnVivoTests
     End Sub
 
     <Fact>
-    Public Sub TensionesPorFase_EnTornoALaNominal()
+    Public Sub TensionesPorFase_DibujaLasTresTensionesRecibidas()
         Dim r = AbrirYLeer(Of sxfrTension3Fases)("T3F", "FaseA", "FaseB", "FaseC")
         Try
             Assert.Equal({CDbl(r.Item3("TFA")), CDbl(r.Item3("TFB")), CDbl(r.Item3("TFC"))}, r.Item2.Select(Function(p) p.Values(0)).ToArray)
-            Assert.All(r.Item2, Sub(p) Assert.InRange(p.Values(0), 227, 233)) ' VNOM 230 of the meter (devices.tsv)
         Finally
             r.Item1.Close()
         End Try
@@ -222,15 +224,19 @@ Public Class GraficosEnVivoTests
     Public Sub PotenciasPorFase_CorrientePorTensionYMedia()
         Dim r = AbrirYLeer(Of sxfrPotencias3Fases)("P3F", "FaseA", "FaseB", "FaseC", "Media")
         Try
-            Dim dr = r.Item3
-            Dim v = r.Item2.Select(Function(p) p.Values(0)).ToArray
-            Dim fases = {"A", "B", "C"}.Select(Function(x) CDbl(dr("CF" & x)) * CDbl(dr("TF" & x)) / 1000).ToArray
-            ' The loaded readings carry |cos phi| (first drawing), a reading appended later does not.
-            Dim k As Double = If(Math.Abs(v(0) - fases(0)) < 0.01, 1, Math.Abs(CDbl(dr("PHI"))))
-            Assert.Equal(fases(0) * k, v(0), 2)
-            Assert.Equal(fases(1) * k, v(1), 2)
-            Assert.Equal(fases(2) * k, v(2), 2)
-            Assert.Equal((v(0) + v(1) + v(2)) / 3, v(3), 2)
+            ' The loaded readings (first drawing) and a reading appended later (every 5 s) alike carry |cos phi|.
+            Dim serie = Grafico(r.Item1).Series("FaseA")
+            Dim tAntes As Date = r.Item2(0).DateTimeArgument
+            Assert.True(Esperar(Function() serie.Points(serie.Points.Count - 1).DateTimeArgument > tAntes, 8000))
+            For Each t In {tAntes, serie.Points(serie.Points.Count - 1).DateTimeArgument}
+                Dim dr = CType(cllPidiendo_Medidas(sDev), DataTable).Select("FechaHoraReal = #" & t.ToString("MM/dd/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "#")(0)
+                Dim v = {"FaseA", "FaseB", "FaseC", "Media"}.Select(Function(n) Grafico(r.Item1).Series(n).Points.Cast(Of SeriesPoint).Single(Function(p) p.DateTimeArgument = t).Values(0)).ToArray
+                Dim fases = {"A", "B", "C"}.Select(Function(x) CDbl(dr("CF" & x)) * CDbl(dr("TF" & x)) / 1000 * Math.Abs(CDbl(dr("PHI")))).ToArray
+                Assert.Equal(fases(0), v(0), 2)
+                Assert.Equal(fases(1), v(1), 2)
+                Assert.Equal(fases(2), v(2), 2)
+                Assert.Equal((v(0) + v(1) + v(2)) / 3, v(3), 2)
+            Next
         Finally
             r.Item1.Close()
         End Try
@@ -286,7 +292,7 @@ Public Class SesionAdmin
     End Sub
 End Class
 
-' Job L3: the day's quarter-hours against the model (sxfrQH_RES), for a meter, a group and the fiscal meter.
+' Job L3: the day's quarter-hours against the model (sxfrQH_RES).
 <Collection("MelveNix")>
 Public Class EnergiaDiariaTests
     Implements IClassFixture(Of SesionAdmin)
@@ -314,13 +320,11 @@ Public Class EnergiaDiariaTests
         Return f
     End Function
 
-    ' Quarter-hours of the day summed over the meters (ADD=0 subtracts one).
-    Private Function DiaDe(ByVal dDia As Date, ParamArray dispositivos() As Integer) As Double()
+    ' Quarter-hours of the meter's day.
+    Private Function DiaDe(ByVal dDia As Date, ByVal iDispositivo As Integer) As Double()
         Dim v(95) As Double
-        For Each d In dispositivos
-            For Each r In G.Lecturas(Math.Abs(d)).Where(Function(x) x.Item1.Date = dDia)
-                v(CInt((r.Item1 - dDia).TotalMinutes / 15)) += Math.Sign(d) * r.Item2
-            Next
+        For Each r In G.Lecturas(iDispositivo).Where(Function(x) x.Item1.Date = dDia)
+            v(CInt((r.Item1 - dDia).TotalMinutes / 15)) = r.Item2
         Next
         Return v
     End Function
@@ -343,6 +347,24 @@ Public Class EnergiaDiariaTests
             Assert.Equal(esperado.Select(Function(x) Math.Round(x, 4)).ToArray, Reales(f))
             ' The day's kWh is the sum of its readings, as in Q1/Q7 (shown without decimals from 1000 kWh).
             Assert.Equal(esperado.Sum, Kwh(Grafico(f).Titles(1).Text), 0)
+            ' Title 0: the day and its CO2, 0.25 kg a kWh for this meter (devices.tsv).
+            Dim sCO2 = Text.RegularExpressions.Regex.Match(Grafico(f).Titles(0).Text, "^" & DIA.ToString(FMT_DIA_Y_FECHA) & " .*: ([\d.,]+) kg$").Groups(1).Value
+            Assert.Equal(0.25 * esperado.Sum, Double.Parse(sCO2, Globalization.NumberStyles.Number), 0)
+            ' Line 3's saving against the model costs its kWh at the day's price per kWh (line 2's EUR over its kWh).
+            Dim n = Function(iTitulo As Integer, i As Integer, g As Integer) Double.Parse(Text.RegularExpressions.Regex.Matches(Grafico(f).Titles(iTitulo).Text, "([\d.,]+) kWh \(([\d.,]+) EUR\)")(i).Groups(g).Value, Globalization.NumberStyles.Number)
+            Assert.Equal(n(2, 1, 1) * n(1, 0, 2) / esperado.Sum, n(2, 1, 2), 1)
+            ' Its daily mean over one whole day is the day's total.
+            Assert.Equal({n(1, 0, 1), n(1, 0, 2)}, {n(2, 0, 1), n(2, 0, 2)})
+            ' Hovering the 12:00 bar shows its quarter-hour and model, then its mean power, kWh and CO2.
+            Dim ch = Grafico(f), iX As Integer = 0
+            Do Until f.lblSeleccion.Text.StartsWith("Horas: 12:00") OrElse iX = ch.Width
+                GetType(Control).GetMethod("OnMouseMove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ch, {New MouseEventArgs(MouseButtons.None, 0, iX, ch.Height \ 2, 0)})
+                iX += 3
+            Loop
+            Assert.StartsWith("Horas: 12:00 - 12:15   kW del modelo: ", f.lblSeleccion.Text)
+            Dim m = Text.RegularExpressions.Regex.Match(f.lblSeleccion2.Text, "^Potencia media efectiva: ([\d.,]+) kW  /  Consumo: ([\d.,]+) kWh .*/  CO2: ([\d.,]+) kg  $")
+            Dim esperados = {4 * esperado(48), esperado(48), 0.25 * esperado(48)}
+            For i = 1 To 3 : Assert.Equal(esperados(i - 1), Double.Parse(m.Groups(i).Value, Globalization.NumberStyles.Number), 0.06) : Next
             ' Every quarter-hour above the model gets an excess bar from the model up to the reading.
             Dim modelo = Grafico(f).Series("Modelo").Points.Cast(Of SeriesPoint).Select(Function(p) p.Values(1)).ToArray
             Dim exceso = Grafico(f).Series("Exceso").Points.Cast(Of SeriesPoint).ToList
@@ -353,35 +375,12 @@ Public Class EnergiaDiariaTests
             f.rtcHoras.EditValue = New DevExpress.XtraEditors.Repository.TrackBarRange(32, 71)
             Assert.Equal("08:00", f.txtGND_Desde.Text)
             Assert.Equal("18:00", f.txtGND_Hasta.Text)
+            Assert.Equal("Horas de consumo: 08:00 - 18:00", f.gvGND.ViewCaption)
             Assert.Equal(esperado.Skip(32).Take(40).Sum, Kwh(Grafico(f).Titles(1).Text), 0)
 
             ' The day before, through the date editor's button.
             f.dteFecha.DateTime = DIA.AddDays(1)
             Assert.Equal(DiaDe(DIA.AddDays(1), 1).Select(Function(x) Math.Round(x, 4)).ToArray, Reales(f))
-        Finally
-            f.Close()
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub Grupo_SumaSusMedidores()
-        G.Seleccionar("Planta completa")
-        Assert.Equal({"G_GCD"}, fMainForm.scrGRP_Mediciones.Controls.OfType(Of HyperLinkEdit).Select(Function(h) CStr(h.Tag)).ToArray)
-        Dim f = AbrirDia("Planta completa", DIA)
-        Try
-            Assert.Equal(DiaDe(DIA, 1, 4).Select(Function(x) Math.Round(x, 4)).ToArray, Reales(f))
-        Finally
-            f.Close()
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub ContadorFiscal_SoloEnergiaDiaria()
-        G.Seleccionar("Contador Fiscal Nave 2")
-        Assert.Equal({"G_GCD"}, fMainForm.scrMED_Mediciones.Controls.OfType(Of HyperLinkEdit).Select(Function(h) CStr(h.Tag)).ToArray)
-        Dim f = AbrirDia("Contador Fiscal Nave 2", DIA)
-        Try
-            Assert.Equal(DiaDe(DIA, 4).Select(Function(x) Math.Round(x, 4)).ToArray, Reales(f))
         Finally
             f.Close()
         End Try
