@@ -669,8 +669,8 @@ Public Class sxfrQH_QH_RAP_Semanal
     End Sub
 
     ''' <summary>
-    ''' dTotalHoras counts rows (quarter-hours), not hours, so the average is per quarter-hour. For
-    ''' example, 672 rows totalling 1344 kWh give 2 kWh. With no rows, 0/0 is NaN.
+    ''' dTotalHoras counts days of 96 rows (quarter-hours), so the average is per day. For
+    ''' example, 672 rows totalling 1344 kWh give 192 kWh. With no rows, 0/0 is NaN.
     ''' bConsumoMedioMostrable then stays True, and that selects the placeholder text instead of a
     ''' number.
     ''' </summary>
@@ -700,7 +700,7 @@ Public Class sxfrQH_QH_RAP_Semanal
 
             Else
 
-                dTotalHoras = dTotalHoras_Real
+                dTotalHoras = dTotalHoras_Real / 96
 
                 Dim dMediaDeConsumo As Double = dConsumoGastado / dTotalHoras
                 Dim sMedia As String = ""

@@ -504,16 +504,16 @@ Public Class sxfrQH_QH_Semanal
         Else
             ObtenerConsumos(dConsumo, dEuros, dKVA, dExceso)
 
-            ' The averages divide by the row count, zero-filled rows included. For example, 1344
-            ' kWh over 672 rows gives 2 per quarter-hour. With no rows, both averages stay 0.
+            ' The averages are per day of 96 rows, zero-filled rows included. For example, 1344
+            ' kWh over 672 rows gives 192 a day. With no rows, both averages stay 0.
             n = dtQH.Rows.Count
 
             Dim dConsumoMedio As Double = 0
             Dim dEurosMedio As Double = 0
             Dim sConsumoMedio As String = ""
             If n > 0 Then
-                dConsumoMedio = dConsumo / n
-                dEurosMedio = dEuros / n
+                dConsumoMedio = dConsumo / n * 96
+                dEurosMedio = dEuros / n * 96
             End If
             If Not Double.IsNaN(dConsumoMedio) Then
                 bSinDatos = False

@@ -267,6 +267,8 @@ Public Class ConsultasTests
             Assert.Equal(7 * 96, c.Series("Real").Points.Count)
             Assert.Equal(q.Sum(Function(x) x.Value), Puntos(c, "Real").Sum, 1)
             Assert.Equal(q.Sum(Function(x) Math.Max(0, x.Value - If(Abierto105(x.Key), 13, 2))), Puntos(c, "Exceso").Sum, 1)
+            Dim dMedia As Double = q.Sum(Function(x) x.Value) / 7
+            Assert.StartsWith(String.Format(TXT_QH_Multi_Linea3_SinEuros, dMedia.ToString(DecimalesKWH(dMedia))), c.Titles(2).Text)
 
             ' The left button moves the week's first day one day back.
             f.dteFecha.PerformClick(f.dteFecha.Properties.Buttons.Cast(Of DevExpress.XtraEditors.Controls.EditorButton).Single(Function(b) b.Kind = DevExpress.XtraEditors.Controls.ButtonPredefines.Left))
@@ -289,6 +291,7 @@ Public Class ConsultasTests
                 Dim c = Grafico(f)
                 If b Is fMainForm.bbiQHSemanal_PRE Then
                     Assert.Equal(dER, Puntos(c, "Real").Sum, 1)
+                    Assert.Contains((dER / 7).ToString(DecimalesSegunValor(0)), c.Titles(2).Text)
                 Else
                     ' cos phi of each quarter-hour, and its mean in the title.
                     Dim t As Date = #12/7/2026 12:00:00 PM#, ea As Double = Suma(5, t, t.AddMinutes(15)), er As Double = Suma(5, t, t.AddMinutes(15), 3)
