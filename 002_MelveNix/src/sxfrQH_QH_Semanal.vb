@@ -503,6 +503,7 @@ Public Class sxfrQH_QH_Semanal
             CType(Me.ChartControl.Titles.Item(2), Title).Text = TXT_QH_Multi_Linea3_A0
         Else
             ObtenerConsumos(dConsumo, dEuros, dKVA, dExceso)
+            If dConsumo > 0 Then dCosteKWH = dEuros / dConsumo
 
             ' The averages are per day of 96 rows, zero-filled rows included. For example, 1344
             ' kWh over 672 rows gives 192 a day. With no rows, both averages stay 0.

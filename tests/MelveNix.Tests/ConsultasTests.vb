@@ -269,6 +269,10 @@ Public Class ConsultasTests
             Assert.Equal(q.Sum(Function(x) Math.Max(0, x.Value - If(Abierto105(x.Key), 13, 2))), Puntos(c, "Exceso").Sum, 1)
             Dim dMedia As Double = q.Sum(Function(x) x.Value) / 7
             Assert.StartsWith(String.Format(TXT_QH_Multi_Linea3_SinEuros, dMedia.ToString(DecimalesKWH(dMedia))), c.Titles(2).Text)
+            ' The label under the chart: the first quarter-hour's kWh at the week's mean price.
+            Dim dPrecio As Double = q.Sum(Function(x) Precio20(x.Key) * x.Value) / q.Sum(Function(x) x.Value)
+            Dim m = Text.RegularExpressions.Regex.Match(f.lblSeleccion.Text, "[0-9]+[.,][0-9]+")
+            Assert.Equal(q.First.Value * dPrecio, Double.Parse(m.Value, CultureInfo.CurrentCulture), 3)
 
             ' The left button moves the week's first day one day back.
             f.dteFecha.PerformClick(f.dteFecha.Properties.Buttons.Cast(Of DevExpress.XtraEditors.Controls.EditorButton).Single(Function(b) b.Kind = DevExpress.XtraEditors.Controls.ButtonPredefines.Left))
