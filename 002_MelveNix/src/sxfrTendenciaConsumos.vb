@@ -411,7 +411,7 @@ Public Class sxfrTendenciaConsumos
                 If Not primeraVuelta Then
                     If Not IsDBNull(FilaDeDatos("Productivo_Euros")) Then
                         ' A zero previous amount is never used as a divisor. In that case the
-                        ' percentage is not recomputed on this row.
+                        ' row gets no percentage (see below).
                         If Productivo_EurosAnterior <> 0 Then
                             porcProductivoAnterior = FilaDeDatos("Productivo_Euros") / Productivo_EurosAnterior
                             If porcProductivoAnterior > 1 Then
@@ -472,13 +472,13 @@ Public Class sxfrTendenciaConsumos
                     End If
                 End If
 
-                ' The first row, and any row whose amount is DBNull, gets DBNull as its change, so
-                ' the grid and report show a blank instead of a percentage.
-                FilaDeDatos("Productivo_Tendencia") = IIf(primeraVuelta Or IsDBNull(FilaDeDatos("Productivo_Euros")), DBNull.Value, porcProductivoAnterior)
-                FilaDeDatos("NoProductivo_Tendencia") = IIf(primeraVuelta Or IsDBNull(FilaDeDatos("NoProductivo_Euros")), DBNull.Value, porcNoProductivoAnterior)
+                ' The first row, any row whose amount is DBNull, and any row whose previous amount is
+                ' 0 gets DBNull as its change, so the grid and report show a blank instead of a percentage.
+                FilaDeDatos("Productivo_Tendencia") = IIf(primeraVuelta Or IsDBNull(FilaDeDatos("Productivo_Euros")) Or Productivo_EurosAnterior = 0, DBNull.Value, porcProductivoAnterior)
+                FilaDeDatos("NoProductivo_Tendencia") = IIf(primeraVuelta Or IsDBNull(FilaDeDatos("NoProductivo_Euros")) Or NoProductivo_EurosAnterior = 0, DBNull.Value, porcNoProductivoAnterior)
 
-                FilaDeDatos("Productivo_GND_Tendencia") = IIf(primeraVuelta Or IsDBNull(FilaDeDatos("Productivo_GND_Euros")), DBNull.Value, porcGndProductivoAnterior)
-                FilaDeDatos("NoProductivo_GND_Tendencia") = IIf(primeraVuelta Or IsDBNull(FilaDeDatos("NoProductivo_GND_Euros")), DBNull.Value, porcGndnoProductivoAnterior)
+                FilaDeDatos("Productivo_GND_Tendencia") = IIf(primeraVuelta Or IsDBNull(FilaDeDatos("Productivo_GND_Euros")) Or Productivo_GND_EurosAnterior = 0, DBNull.Value, porcGndProductivoAnterior)
+                FilaDeDatos("NoProductivo_GND_Tendencia") = IIf(primeraVuelta Or IsDBNull(FilaDeDatos("NoProductivo_GND_Euros")) Or NoProductivo_GND_EurosAnterior = 0, DBNull.Value, porcGndnoProductivoAnterior)
 
 
                 ' The previous amounts must be stored only after this row's changes are worked

@@ -190,6 +190,9 @@ Public Class ConsultasTests
             Assert.Equal(q.Where(Function(x) Not Abierto105(x.Key)).Sum(Function(x) x.Value), CDbl(r("NoProductivo")), 1)
             Assert.Equal(q.Where(Function(x) Abierto105(x.Key)).Sum(Function(x) Precio20(x.Key) * x.Value), CDbl(r("Productivo_Euros")), 1)
             Assert.Equal(31, Grafico(f).Series("Productivo").Points.Count)
+            ' Sunday 06/12 has no productive spend (-100 %): Monday's change against it is blank.
+            Assert.Equal(-100, CDbl(Tabla(f.grdConsumos).Select("Fecha='2026-12-06'").Single()("Productivo_Tendencia")))
+            Assert.True(IsDBNull(Tabla(f.grdConsumos).Select("Fecha='2026-12-07'").Single()("Productivo_Tendencia")))
 
             Dim lista As New List(Of String)
             AlPreguntar(lista)
