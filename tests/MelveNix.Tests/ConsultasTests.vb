@@ -349,6 +349,13 @@ Public Class ConsultasTests
             Assert.Equal(q.Sum(Function(x) Precio20(x.Key) * x.Value), CDbl(r("GastoTotal")), 1)
             Assert.Equal(q.Sum(Function(x) Precio20(x.Key) * Math.Max(0, x.Value - If(Abierto105(x.Key), 13, 2))), CDbl(r("GND")), 1)
             Assert.Equal(3, Grafico(f).Series("GND").Points.Count)
+            ' The footer's percentages are those of the column totals, not sums of the rows' percentages.
+            Dim pies As New Dictionary(Of String, String)
+            AddHandler f.grvVistaGastos.CustomDrawFooterCell, Sub(o, e) pies(e.Column.FieldName) = e.Info.DisplayText
+            f.grdGastos.Refresh()
+            Application.DoEvents()
+            Assert.Equal((CDbl(dt.Compute("SUM(GND)", "")) * 100 / CDbl(dt.Compute("SUM(GastoTotal)", ""))).ToString("n2"), pies("PorcentajeGND"))
+            Assert.Equal((CDbl(dt.Compute("SUM(AhorroSobreModelo)", "")) * 100 / CDbl(dt.Compute("SUM(GastoAdmitido)", ""))).ToString("n2"), pies("PorcentajeAhorroSobreModelo"))
 
             Dim lista As New List(Of String)
             AlPreguntar(lista)
