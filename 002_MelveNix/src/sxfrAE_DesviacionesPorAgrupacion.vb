@@ -503,14 +503,13 @@ Public Class sxfrAE_DesviacionesPorAgrupacion
 
 
                 r.cellPIE_GastoTotal.DataBindings.Add(New DevExpress.XtraReports.UI.XRBinding("Text", r.DataSource, "GastoTotal", mdlMultiidioma.FMT_FormatString_Moneda))
-                ' Footer sums run per page, so each page totals only its own rows.
-                r.cellPIE_GastoTotal.Summary = New DevExpress.XtraReports.UI.XRSummary(DevExpress.XtraReports.UI.SummaryRunning.Page, DevExpress.XtraReports.UI.SummaryFunc.Sum, mdlMultiidioma.FMT_FormatString_Moneda)
+                r.cellPIE_GastoTotal.Summary = New DevExpress.XtraReports.UI.XRSummary(DevExpress.XtraReports.UI.SummaryRunning.Report, DevExpress.XtraReports.UI.SummaryFunc.Sum, mdlMultiidioma.FMT_FormatString_Moneda)
                 r.cellPIE_GastoAdmitido.DataBindings.Add(New DevExpress.XtraReports.UI.XRBinding("Text", r.DataSource, "GastoAdmitido", mdlMultiidioma.FMT_FormatString_Moneda))
-                r.cellPIE_GastoAdmitido.Summary = New DevExpress.XtraReports.UI.XRSummary(DevExpress.XtraReports.UI.SummaryRunning.Page, DevExpress.XtraReports.UI.SummaryFunc.Sum, mdlMultiidioma.FMT_FormatString_Moneda)
+                r.cellPIE_GastoAdmitido.Summary = New DevExpress.XtraReports.UI.XRSummary(DevExpress.XtraReports.UI.SummaryRunning.Report, DevExpress.XtraReports.UI.SummaryFunc.Sum, mdlMultiidioma.FMT_FormatString_Moneda)
                 r.cellPIE_GND.DataBindings.Add(New DevExpress.XtraReports.UI.XRBinding("Text", r.DataSource, "GND", mdlMultiidioma.FMT_FormatString_Moneda))
-                r.cellPIE_GND.Summary = New DevExpress.XtraReports.UI.XRSummary(DevExpress.XtraReports.UI.SummaryRunning.Page, DevExpress.XtraReports.UI.SummaryFunc.Sum, mdlMultiidioma.FMT_FormatString_Moneda)
+                r.cellPIE_GND.Summary = New DevExpress.XtraReports.UI.XRSummary(DevExpress.XtraReports.UI.SummaryRunning.Report, DevExpress.XtraReports.UI.SummaryFunc.Sum, mdlMultiidioma.FMT_FormatString_Moneda)
                 r.cellPIE_AhorroSobreModelo.DataBindings.Add(New DevExpress.XtraReports.UI.XRBinding("Text", r.DataSource, "AhorroSobreModelo", mdlMultiidioma.FMT_FormatString_Moneda))
-                r.cellPIE_AhorroSobreModelo.Summary = New DevExpress.XtraReports.UI.XRSummary(DevExpress.XtraReports.UI.SummaryRunning.Page, DevExpress.XtraReports.UI.SummaryFunc.Sum, mdlMultiidioma.FMT_FormatString_Moneda)
+                r.cellPIE_AhorroSobreModelo.Summary = New DevExpress.XtraReports.UI.XRSummary(DevExpress.XtraReports.UI.SummaryRunning.Report, DevExpress.XtraReports.UI.SummaryFunc.Sum, mdlMultiidioma.FMT_FormatString_Moneda)
 
                 Dim sValor As String = ""
                 Try
