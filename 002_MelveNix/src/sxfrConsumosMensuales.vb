@@ -232,10 +232,8 @@ Public Class sxfrConsumosMensuales
                 '+ Día
                 Dim sDia As String = ""
                 If IsDate(drResult(0)("FH")) Then
-                    ' Takes the first two characters of the date's culture text as the day. This
-                    ' only works when the short date starts with a two-digit day, as in
-                    ' dd/MM/yyyy.
-                    sDia = drResult(0)("FH").ToString.Substring(0, 2)
+                    ' The day of the month in two digits, as the report's day column shows it.
+                    sDia = CDate(drResult(0)("FH")).ToString("dd")
 
                 End If
                 sDiaPicoMax = sDia
