@@ -195,16 +195,17 @@ Partial Public Class sxfrCONTADOR_FISCAL
                             ' A Date compared with Nothing is compared with its minimum value, so
                             ' an unset timestamp skips the whole export.
                             If dFechaHora_DIURNO <> Nothing Then
-                                ' The date in the name is one hour after the latest reading, so a
-                                ' last reading stamped 23:00 names the file after the following
-                                ' day.
+                                ' Each day's file is dated one hour after that day's latest
+                                ' reading, so a last reading stamped 23:00 names the file after
+                                ' the following day.
                                 sCod_F = dFechaHora_DIURNO.AddHours(1).ToString("yyyyMMdd")
                                 sFicheroSalida = String.Format(sRutaSalida, sCod_P, sCod_F, sCod_U, sEXT)
+                                If My.Computer.FileSystem.FileExists(sFicheroSalida) Then My.Computer.FileSystem.DeleteFile(sFicheroSalida)
                                 For Each rwDV As DataRowView In dtDatos2.DefaultView
                                     dFechaHora = rwDV("FECHAHORA")
                                     ' A change of calendar date ends the current group. Its rows
-                                    ' are written and a fresh table is started for the new date,
-                                    ' and the current row goes into that new table.
+                                    ' are written and a fresh table and file name are started for
+                                    ' the new date, and the current row goes into that new table.
                                     If dFechaHora.Date <> dFechaHora_DIURNO.Date Then
                                         '-> Grabar el fichero del día DIURNO
                                         If dtDatos.Rows.Count > 0 Then
@@ -214,6 +215,8 @@ Partial Public Class sxfrCONTADOR_FISCAL
                                         '-> Limpiar el DataTable de datos
                                         dFechaHora_DIURNO = dFechaHora
                                         dtDatos = Crear_DT_P1()
+                                        sFicheroSalida = String.Format(sRutaSalida, sCod_P, dFechaHora.AddHours(1).ToString("yyyyMMdd"), sCod_U, sEXT)
+                                        If My.Computer.FileSystem.FileExists(sFicheroSalida) Then My.Computer.FileSystem.DeleteFile(sFicheroSalida)
                                     End If
 
                                     '-> Añadir al DataTable un row con los datos

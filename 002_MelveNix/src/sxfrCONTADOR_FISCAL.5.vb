@@ -156,14 +156,15 @@ Partial Public Class sxfrCONTADOR_FISCAL
                             ' skips a reading stamped with the minimum date.
                             If DIA_ACTUAL <> Nothing Then
 
-                                ' Taken once from the newest reading plus one hour, so a newest
-                                ' reading at 23:00 gives the following day.
+                                ' Each day's newest reading plus one hour, so a newest reading at
+                                ' 23:00 gives the following day.
                                 sDESDE = DIA_ACTUAL.AddHours(1).ToString("yyyyMMdd")
 
                                 ' The pattern's last slot takes the correlative, giving names like
-                                ' "P1_0007_<desde>_<today>.1". This name is built once, before the
-                                ' loop.
+                                ' "P1_0007_<desde>_<today>.1". The name is built again for each day,
+                                ' and an earlier file of that name is deleted.
                                 sNombreFichero = String.Format(sPatron, sPART, sDESDE, sHASTA, sCORRELATIVO)
+                                If My.Computer.FileSystem.FileExists(sNombreFichero) Then My.Computer.FileSystem.DeleteFile(sNombreFichero)
                                 Dim sHOLA As String = "NACIONAL" 'CambioHorario
 
                                 For Each drvCURVA As DataRowView In dvCurvas
@@ -182,6 +183,8 @@ Partial Public Class sxfrCONTADOR_FISCAL
 
                                         'Para cada día crearemos un dt y tabla nuevo
                                         dt = Crear_DT_P1()
+                                        sNombreFichero = String.Format(sPatron, sPART, DIA_ACTUAL.AddHours(1).ToString("yyyyMMdd"), sHASTA, sCORRELATIVO)
+                                        If My.Computer.FileSystem.FileExists(sNombreFichero) Then My.Computer.FileSystem.DeleteFile(sNombreFichero)
 
                                     End If
 

@@ -442,13 +442,17 @@ Public Class ConsultasTests
             Assert.Equal(30 * 24, dtCurvas.Rows.Count)
             Assert.Equal(Math.Round(Suma(4, #11/20/2026 9:00:00 AM#, #11/20/2026 10:00:00 AM#)), CDbl(dtCurvas.Select("FECHAHORA='2026-11-20 09:00'").Single()("ACTIVA_IMP")))
 
-            ' P1 file (hourly), then XML files of closures and curves, into the export folder; the folder is not opened.
+            ' P1 files (hourly, one a day, dated the hour after its last reading, written afresh by a second export),
+            ' then XML files of closures and curves, into the export folder; the folder is not opened.
             Dim sRuta As String = f.txtGuardarRutaExportacion.Text, lista As New List(Of String)
             f.rgpFormatoFichero.EditValue = "P1"
-            AlPreguntar(lista, DialogResult.No)
-            f.sbtExportar.PerformClick()
-            Dim sP1 As String = Path.Combine(sRuta, "P1_1234_20261201_" & Today.ToString("yyyyMMdd") & ".1")
-            Assert.Equal(30 * 24, File.ReadAllLines(sP1).Length)
+            Dim sP1 As String = Path.Combine(sRuta, "P1_1234_20261121_" & Today.ToString("yyyyMMdd") & ".1")
+            For k As Integer = 1 To 2
+                AlPreguntar(lista, DialogResult.No)
+                f.sbtExportar.PerformClick()
+                Assert.Equal(30, Directory.GetFiles(sRuta, "P1_*").Length)
+                Assert.Equal(24, File.ReadAllLines(sP1).Length)
+            Next
             f.rgpFormatoFichero.EditValue = "XML"
             f.chkXML_ExportarCurvas.Checked = True
             AlPreguntar(lista, DialogResult.No)
@@ -465,6 +469,12 @@ Public Class ConsultasTests
             Dim r As DataRow = Tabla(f.grdTEMPORAL_Cierre).Select("PERIODO=0").Single
             Assert.Equal(Suma(4, #12/1/2026#, #12/8/2026#), CDbl(r("ACTIVA_INC")), 1)
             Assert.Equal(Suma(4, #11/1/2026#, #12/8/2026#), CDbl(r("ACTIVA_ABS")), 1)
+            ' Its curves as P1 files too, one a day.
+            f.rgpFormatoFichero.EditValue = "P1"
+            AlPreguntar(lista, DialogResult.No)
+            f.sbtExportar.PerformClick()
+            Assert.Equal(24, File.ReadAllLines(Path.Combine(sRuta, "P1_1234_20261208_" & Today.ToString("yyyyMMdd") & ".1")).Length)
+            f.rgpFormatoFichero.EditValue = "XML"
 
             ' Every fiscal meter of the customers chosen in the selector (customer 10 comes checked), into a new folder.
             AlAbrirse(Of sxfrSelectorDeClientes)(Sub(d)
@@ -472,7 +482,7 @@ Public Class ConsultasTests
                                                      d.sbtAceptar.PerformClick()
                                                  End Sub)
             f.sbtExportarTodos.PerformClick()
-            Assert.Equal({"Atención", "Atención", "Atención"}, lista)
+            Assert.Equal(Enumerable.Repeat("Atención", 5), lista)
             Dim sCarpeta As String = Directory.GetDirectories(sRuta).Single
             Assert.Equal({"TEMP-Cierres_ES0021000012345678AB_2026-12-01_2026-12-07.xml", "TEMP-Curvas_ES0021000012345678AB_2026-12-01_2026-12-07.xml"},
                          Directory.GetFiles(sCarpeta).Select(Function(n) Path.GetFileName(n)).OrderBy(Function(n) n))
