@@ -190,6 +190,9 @@ Public Class ConsultasTests
             Assert.Equal(q.Where(Function(x) Not Abierto105(x.Key)).Sum(Function(x) x.Value), CDbl(r("NoProductivo")), 1)
             Assert.Equal(q.Where(Function(x) Abierto105(x.Key)).Sum(Function(x) Precio20(x.Key) * x.Value), CDbl(r("Productivo_Euros")), 1)
             Assert.Equal(31, Grafico(f).Series("Productivo").Points.Count)
+            ' Sunday 06/12 has no productive spend (-100 %): Monday's change against it is blank.
+            Assert.Equal(-100, CDbl(Tabla(f.grdConsumos).Select("Fecha='2026-12-06'").Single()("Productivo_Tendencia")))
+            Assert.True(IsDBNull(Tabla(f.grdConsumos).Select("Fecha='2026-12-07'").Single()("Productivo_Tendencia")))
 
             Dim lista As New List(Of String)
             AlPreguntar(lista)
@@ -267,6 +270,12 @@ Public Class ConsultasTests
             Assert.Equal(7 * 96, c.Series("Real").Points.Count)
             Assert.Equal(q.Sum(Function(x) x.Value), Puntos(c, "Real").Sum, 1)
             Assert.Equal(q.Sum(Function(x) Math.Max(0, x.Value - If(Abierto105(x.Key), 13, 2))), Puntos(c, "Exceso").Sum, 1)
+            Dim dMedia As Double = q.Sum(Function(x) x.Value) / 7
+            Assert.StartsWith(String.Format(TXT_QH_Multi_Linea3_SinEuros, dMedia.ToString(DecimalesKWH(dMedia))), c.Titles(2).Text)
+            ' The label under the chart: the first quarter-hour's kWh at the week's mean price.
+            Dim dPrecio As Double = q.Sum(Function(x) Precio20(x.Key) * x.Value) / q.Sum(Function(x) x.Value)
+            Dim m = Text.RegularExpressions.Regex.Match(f.lblSeleccion.Text, "[0-9]+[.,][0-9]+")
+            Assert.Equal(q.First.Value * dPrecio, Double.Parse(m.Value, CultureInfo.CurrentCulture), 3)
 
             ' The left button moves the week's first day one day back.
             f.dteFecha.PerformClick(f.dteFecha.Properties.Buttons.Cast(Of DevExpress.XtraEditors.Controls.EditorButton).Single(Function(b) b.Kind = DevExpress.XtraEditors.Controls.ButtonPredefines.Left))
@@ -289,6 +298,7 @@ Public Class ConsultasTests
                 Dim c = Grafico(f)
                 If b Is fMainForm.bbiQHSemanal_PRE Then
                     Assert.Equal(dER, Puntos(c, "Real").Sum, 1)
+                    Assert.Contains((dER / 7).ToString(DecimalesSegunValor(0)), c.Titles(2).Text)
                 Else
                     ' cos phi of each quarter-hour, and its mean in the title.
                     Dim t As Date = #12/7/2026 12:00:00 PM#, ea As Double = Suma(5, t, t.AddMinutes(15)), er As Double = Suma(5, t, t.AddMinutes(15), 3)
@@ -339,6 +349,13 @@ Public Class ConsultasTests
             Assert.Equal(q.Sum(Function(x) Precio20(x.Key) * x.Value), CDbl(r("GastoTotal")), 1)
             Assert.Equal(q.Sum(Function(x) Precio20(x.Key) * Math.Max(0, x.Value - If(Abierto105(x.Key), 13, 2))), CDbl(r("GND")), 1)
             Assert.Equal(3, Grafico(f).Series("GND").Points.Count)
+            ' The footer's percentages are those of the column totals, not sums of the rows' percentages.
+            Dim pies As New Dictionary(Of String, String)
+            AddHandler f.grvVistaGastos.CustomDrawFooterCell, Sub(o, e) pies(e.Column.FieldName) = e.Info.DisplayText
+            f.grdGastos.Refresh()
+            Application.DoEvents()
+            Assert.Equal((CDbl(dt.Compute("SUM(GND)", "")) * 100 / CDbl(dt.Compute("SUM(GastoTotal)", ""))).ToString("n2"), pies("PorcentajeGND"))
+            Assert.Equal((CDbl(dt.Compute("SUM(AhorroSobreModelo)", "")) * 100 / CDbl(dt.Compute("SUM(GastoAdmitido)", ""))).ToString("n2"), pies("PorcentajeAhorroSobreModelo"))
 
             Dim lista As New List(Of String)
             AlPreguntar(lista)
@@ -425,13 +442,17 @@ Public Class ConsultasTests
             Assert.Equal(30 * 24, dtCurvas.Rows.Count)
             Assert.Equal(Math.Round(Suma(4, #11/20/2026 9:00:00 AM#, #11/20/2026 10:00:00 AM#)), CDbl(dtCurvas.Select("FECHAHORA='2026-11-20 09:00'").Single()("ACTIVA_IMP")))
 
-            ' P1 file (hourly), then XML files of closures and curves, into the export folder; the folder is not opened.
+            ' P1 files (hourly, one a day, dated the hour after its last reading, written afresh by a second export),
+            ' then XML files of closures and curves, into the export folder; the folder is not opened.
             Dim sRuta As String = f.txtGuardarRutaExportacion.Text, lista As New List(Of String)
             f.rgpFormatoFichero.EditValue = "P1"
-            AlPreguntar(lista, DialogResult.No)
-            f.sbtExportar.PerformClick()
-            Dim sP1 As String = Path.Combine(sRuta, "P1_1234_20261201_" & Today.ToString("yyyyMMdd") & ".1")
-            Assert.Equal(30 * 24, File.ReadAllLines(sP1).Length)
+            Dim sP1 As String = Path.Combine(sRuta, "P1_1234_20261121_" & Today.ToString("yyyyMMdd") & ".1")
+            For k As Integer = 1 To 2
+                AlPreguntar(lista, DialogResult.No)
+                f.sbtExportar.PerformClick()
+                Assert.Equal(30, Directory.GetFiles(sRuta, "P1_*").Length)
+                Assert.Equal(24, File.ReadAllLines(sP1).Length)
+            Next
             f.rgpFormatoFichero.EditValue = "XML"
             f.chkXML_ExportarCurvas.Checked = True
             AlPreguntar(lista, DialogResult.No)
@@ -448,6 +469,12 @@ Public Class ConsultasTests
             Dim r As DataRow = Tabla(f.grdTEMPORAL_Cierre).Select("PERIODO=0").Single
             Assert.Equal(Suma(4, #12/1/2026#, #12/8/2026#), CDbl(r("ACTIVA_INC")), 1)
             Assert.Equal(Suma(4, #11/1/2026#, #12/8/2026#), CDbl(r("ACTIVA_ABS")), 1)
+            ' Its curves as P1 files too, one a day.
+            f.rgpFormatoFichero.EditValue = "P1"
+            AlPreguntar(lista, DialogResult.No)
+            f.sbtExportar.PerformClick()
+            Assert.Equal(24, File.ReadAllLines(Path.Combine(sRuta, "P1_1234_20261208_" & Today.ToString("yyyyMMdd") & ".1")).Length)
+            f.rgpFormatoFichero.EditValue = "XML"
 
             ' Every fiscal meter of the customers chosen in the selector (customer 10 comes checked), into a new folder.
             AlAbrirse(Of sxfrSelectorDeClientes)(Sub(d)
@@ -455,7 +482,7 @@ Public Class ConsultasTests
                                                      d.sbtAceptar.PerformClick()
                                                  End Sub)
             f.sbtExportarTodos.PerformClick()
-            Assert.Equal({"Atención", "Atención", "Atención"}, lista)
+            Assert.Equal(Enumerable.Repeat("Atención", 5), lista)
             Dim sCarpeta As String = Directory.GetDirectories(sRuta).Single
             Assert.Equal({"TEMP-Cierres_ES0021000012345678AB_2026-12-01_2026-12-07.xml", "TEMP-Curvas_ES0021000012345678AB_2026-12-01_2026-12-07.xml"},
                          Directory.GetFiles(sCarpeta).Select(Function(n) Path.GetFileName(n)).OrderBy(Function(n) n))
