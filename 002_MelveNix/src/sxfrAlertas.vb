@@ -142,11 +142,9 @@ Public Class sxfrAlertas
             End If
 
 
-            ' DateDiff counts month boundaries crossed, not elapsed time. So any range that
-            ' crosses into another month is reset to start plus one month minus one day. For
-            ' example, 15 Mar to 20 Apr becomes 15 Mar to 14 Apr, and 31 Mar to 1 Apr becomes 31
-            ' Mar to 29 Apr.
-            If DateDiff(DateInterval.Month, FechaInicio, FechaFinal) >= iLimiteMesesAlerta Then
+            ' A range of a month or more is reset to start plus one month minus one day. For
+            ' example, 15 Mar to 20 Apr becomes 15 Mar to 14 Apr.
+            If FechaFinal >= FechaInicio.AddMonths(iLimiteMesesAlerta) Then
 
                 FechaFinal = FechaInicio.AddMonths(iLimiteMesesAlerta)
                 FechaFinal = FechaFinal.AddDays(-1)
@@ -217,10 +215,10 @@ Public Class sxfrAlertas
 
         Dim Meses As Integer = DateDiff(DateInterval.Month, dteDesde.DateTime, dteHasta.DateTime)
 
-        ' Uses the same month-boundary rule as Consultar. Setting dteHasta here fires
+        ' Uses the same rule as Consultar. Setting dteHasta here fires
         ' dteHasta_DateTimeChanged, which may move dteDesde back; for example, 15 Mar gives 14
         ' Apr, which maps back to 15 Mar.
-        If Meses < 0 Or Meses >= 1 Then
+        If Meses < 0 Or dteHasta.DateTime >= dteDesde.DateTime.AddMonths(iLimiteMesesAlerta) Then
             'Sincronizar desde->hasta --------------------------
             Dim FechaFinal As Date = dteDesde.DateTime
             FechaFinal = FechaFinal.AddMonths(iLimiteMesesAlerta)
@@ -235,7 +233,7 @@ Public Class sxfrAlertas
 
         ' Mirror of the desde handler: 14 Apr gives 14 Mar plus one day, which is 15 Mar. Setting
         ' dteDesde fires that handler in turn.
-        If Meses < 0 Or Meses >= 1 Then
+        If Meses < 0 Or dteDesde.DateTime <= dteHasta.DateTime.AddMonths(-iLimiteMesesAlerta) Then
             'Sincronizar hasta->desde -------------------------------------------------------
             Dim FechaInicio As Date = dteHasta.DateTime
             FechaInicio = FechaInicio.AddMonths(-iLimiteMesesAlerta)

@@ -174,14 +174,12 @@ Public Class sxfrAlertasQH
     End Sub
 
     Private Sub dteHasta_DateTimeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dteHasta.DateTimeChanged
-        ' DateDiff with DateInterval.Month counts month boundaries crossed, not elapsed months.
-        ' From 31 Jan to 1 Feb gives 1, so Desde is reset to 2 Jan (Hasta minus iLimiteMesesAlerta
-        ' months, plus one day).
+        ' A range of a month or more is reset to Hasta minus iLimiteMesesAlerta months, plus one day.
         Dim iMeses As Integer = CInt(DateDiff(DateInterval.Month, dteDesde.DateTime, dteHasta.DateTime))
 
         ' A negative count means Desde lies in a later month than Hasta. Desde is then pulled back
         ' the same way, so the range always ends on Hasta.
-        If iMeses < 0 Or iMeses >= 1 Then
+        If iMeses < 0 Or dteDesde.DateTime <= dteHasta.DateTime.AddMonths(-iLimiteMesesAlerta) Then
             Dim dtFecha As Date = dteHasta.DateTime.AddMonths(-iLimiteMesesAlerta)
             dtFecha = dtFecha.AddDays(1)
             dteDesde.DateTime = dtFecha

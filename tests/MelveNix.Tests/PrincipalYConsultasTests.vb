@@ -294,11 +294,16 @@ Public Class PrincipalYConsultasTests
             Dim dt As DataTable = f.grdAlertas.DataSource
             Assert.NotEmpty(l)
             Assert.Equal(l.ToArray, dt.Rows.Cast(Of DataRow).Select(Function(r) CDate(r("From"))).ToArray)
+            ' A range across a month's end, shorter than a month, stays as asked.
+            f.dteDesde.DateTime = #11/28/2026#
+            f.dteHasta.DateTime = #12/2/2026#
+            Assert.Equal(#11/28/2026#, f.dteDesde.DateTime)
         End Using
     End Sub
 
     ' The rules the two windows rest on: energy above 15000 kWh shown in MWh, no cost without the currency, "-" without
-    ' data; alerts asked for one month at most, and the preview and "Ver alerta" with nothing to show.
+    ' data; alerts asked for one month at most (a shorter range across a month's end stays), and the preview and
+    ' "Ver alerta" with nothing to show.
     <Fact>
     Public Sub Q1_Q2_Reglas_MWh_SinDatos_YUnMesComoMaximo()
         Using s As New Sesion(20, "USUARIO", "USUARIO20")
@@ -335,6 +340,9 @@ Public Class PrincipalYConsultasTests
             Next
             Assert.Equal("No existen datos a mostrar", sMensajes(0))
             Assert.StartsWith(Global.MelveNix.My.Resources.UserMessages.MSG_ERROR_ALERTAS_GraficoNoCargado, sMensajes(1))
+            a.dteDesde.DateTime = #11/28/2026#
+            a.dteHasta.DateTime = #12/2/2026#
+            Assert.Equal({#11/28/2026#, #12/2/2026#}, {a.dteDesde.DateTime, a.dteHasta.DateTime})
         End Using
     End Sub
 
