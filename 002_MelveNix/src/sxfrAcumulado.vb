@@ -848,9 +848,11 @@ Public Class sxfrAcumulado
                 ElseIf dEnergiaActual = 0 Then
                     dPorcentajeDif = 100
                     dDifEnergia = dEnergiaAnteriorTotal
+                    dDifCoste = dCostera
                 ElseIf dEnergiaAnteriorTotal = 0 Then
                     dPorcentajeDif = -100
-                    dDifEnergia = dEnergiaAnteriorTotal * -1
+                    dDifEnergia = dEnergiaActual * -1
+                    dDifCoste = dCoste * -1
                 Else
 
                     Dim dReg2_Anterior As Double

@@ -367,6 +367,14 @@ Public Class PrincipalYConsultasTests
             Assert.Equal(Energia({5}, #12/1/2026#, #1/1/2027#), Ultimo(act), 6)
             Assert.Equal(Energia({5}, #11/1/2026#, #12/1/2026#), Ultimo(ant), 6)
             Assert.True(ant.Visible)
+
+            ' Against October (no data) all of December is the rise; January 2027 (no data) against November falls by all of it.
+            Dim Flecha = Sub(cmb As DevExpress.XtraEditors.ButtonEdit, sTag As String) cmb.PerformClick(cmb.Properties.Buttons.Cast(Of DevExpress.XtraEditors.Controls.EditorButton).First(Function(b) CStr(b.Tag) = sTag))
+            Dim Dif = Function(c As Char, d As Date) String.Format(es, "({0}{1:#,##0.00} kWh = {2:#,##0.00} EUR)", c, Energia({5}, d, d.AddMonths(1)), Coste20({5}, d, d.AddMonths(1)))
+            Flecha(f.cmbMes_Comparacion, "ANTERIOR")
+            Assert.EndsWith(Dif("+"c, #12/1/2026#), ch.Titles(2).Text)
+            Flecha(f.cmbMes, "SIGUIENTE")
+            Assert.EndsWith(Dif("-"c, #11/1/2026#), ch.Titles(2).Text)
         End Using
     End Sub
 
