@@ -961,6 +961,7 @@ Public Class sxfrMinimosYMaximos
         CargaMes_Seleccionado()
     End Sub
     Private Sub cmbVariable_Dia_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbVariable_Dia.SelectedIndexChanged, cmbVariable_Dia_2TR.SelectedIndexChanged
+        Me.DIA_CARGADO = Nothing
         CargarDia_Seleccionado()
     End Sub
     Private Sub dtpDia_EditValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles dtpDia.EditValueChanged
@@ -1007,8 +1008,8 @@ Public Class sxfrMinimosYMaximos
             Exit Sub
         End If
 
-        ' Only the date is compared. A call for the date already loaded returns without reloading,
-        ' whatever variable is now selected.
+        ' A call for the date already loaded returns without reloading. A change of variable
+        ' clears DIA_CARGADO first.
         If dFecha = Me.DIA_CARGADO Then
             Exit Sub
         End If
@@ -1267,9 +1268,8 @@ Public Class sxfrMinimosYMaximos
         End If
 
         ' iDiaSeleccionado must be positive: Load, the VER DIA button and a hovered point set it.
-        ' The day picker shows dFechaCargada, while the load below uses dFecha.
         If Me.iDiaSeleccionado > 0 Then
-            Me.dtpDia.DateTime = Me.dFechaCargada
+            Me.dtpDia.DateTime = dFecha
 
             If _TipoDatos = "2TR" Then
                 Me.cmbVariable_Dia_2TR.SelectedIndex = iVariableMes

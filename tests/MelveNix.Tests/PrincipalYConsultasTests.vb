@@ -412,6 +412,15 @@ Public Class PrincipalYConsultasTests
             f.cmdVerMes.PerformClick()
             Assert.True(ch.Visible)
             Assert.Equal(30, mx.Points.Count)
+
+            ' 5 November again after the month moved on: the day box shows the day drawn; another variable redraws it.
+            f.cmbMes.SelectedIndex = 11
+            f.dtpCargarDia.DateTime = #11/5/2026#
+            f.dtpCargarDia.PerformClick(btnVerDia)
+            Assert.Equal(#11/5/2026#, f.dtpDia.DateTime)
+            f.cmbVariable_Dia.SelectedIndex = 2
+            Assert.EndsWith(f.cmbVariable_Dia.Text, chDia.Titles(1).Text)
+            Assert.NotEqual(l.Select(Function(x) x.Item4).ToArray, chDia.Series("Maximos").Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).Select(Function(p) p.Values(0)).ToArray)
         End Using
     End Sub
 
