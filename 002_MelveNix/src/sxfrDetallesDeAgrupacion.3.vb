@@ -601,6 +601,7 @@ Partial Public Class sxfrDetallesDeAgrupacion
         ' time.
         If dtMisFestivos.Columns.Contains("FechaFestivo") = False Then dtMisFestivos.Columns.Add("FechaFestivo", GetType(DateTime))
         If dtMisFestivos.Columns.Contains("FechaAMostrar") = False Then dtMisFestivos.Columns.Add("FechaAMostrar", GetType(String))
+        dtMisFestivos.Rows.Clear()
 
         ' With no tariff or no zone, no holidays are fetched, but the year list, holiday list and
         ' ranges below are still reset.
@@ -609,8 +610,6 @@ Partial Public Class sxfrDetallesDeAgrupacion
             dtFestivos = COMM_GET_PideFestivosPorZona(iIDTarifa, sZona)
             If dtFestivos IsNot Nothing Then
 
-                ' Rows are appended to dtMisFestivos and not removed here, so holidays loaded for
-                ' earlier tariffs stay in the table.
                 For Each dr As DataRow In dtFestivos.Rows
 
                     If IsDate(dr.Item("FechaFestivo")) Then

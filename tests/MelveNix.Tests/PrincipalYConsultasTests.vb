@@ -157,6 +157,10 @@ Public Class PrincipalYConsultasTests
             Assert.True(f.grpTarifas.Visible)
             Assert.Equal("Sur 2.0TD", CType(f.grdTarifas.DataSource, DataTable).Rows(0)("NombreTarifa"))
             Assert.Equal({0.098, 0.192, 0.139}, CType(f.grdTAR_Periodos.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CDbl(r("Precio"))).ToArray)
+            ' Its zone's holidays of a year (data/holidays.tsv: NACIONAL), once each however often the tariff is shown.
+            PulsarCelda(f.grdDispositivos, f.colTarifas, 0)
+            f.cmbListaAños.EditValue = "2027"
+            Assert.Equal({#1/1/2027#, #1/6/2027#}, CType(f.lbcTAR_Festivos.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CDate(r("FechaFestivo"))).ToArray)
 
             ' The model "Apertura": level Abierto (52 kW) from 10:00 to 20:45, its default level Cerrado (8 kW) elsewhere.
             PulsarCelda(f.grdModelos, f.colMOD_VerModelo, 0)
