@@ -187,6 +187,12 @@ Public Class PrincipalYConsultasTests
             Assert.All(dt.Rows.Cast(Of DataRow), Sub(r) Assert.Equal(Pue(r("DATE"), CDate(r("DATE")).AddDays(1)), CDbl(r("PUE")), 4))
             Dim sr As DevExpress.XtraCharts.Series = Control(Of DevExpress.XtraCharts.ChartControl)(f, "ChartControl").Series("Valores")
             Assert.Equal(30, sr.Points.Count)
+            ' The PUE column's footer is the mean of the days, as the grid paints it.
+            Dim sPie As String = ""
+            AddHandler f.grvVistaAlertas.CustomDrawFooterCell, Sub(o, e) If e.Column Is f.colPUE Then sPie = e.Info.DisplayText
+            Dim pie As Control = f.grdConsumos.Controls.Cast(Of Control).Single(Function(c) c.GetType.Name = "GridFooterPanel")
+            pie.DrawToBitmap(New Drawing.Bitmap(pie.Width, pie.Height), pie.ClientRectangle)
+            Assert.Equal(dt.Rows.Cast(Of DataRow).Average(Function(r) CDbl(r("PUE"))).ToString("n2", es), sPie)
 
             ' By months: November and December.
             f.rgpDetalle.EditValue = 1
