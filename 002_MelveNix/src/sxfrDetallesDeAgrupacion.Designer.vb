@@ -303,7 +303,7 @@ Partial Class sxfrDetallesDeAgrupacion
         XyDiagram1.AxisY.Label.EndText = resources.GetString("resource.EndText")
         XyDiagram1.AxisY.Label.Font = CType(resources.GetObject("resource.Font1"), System.Drawing.Font)
         XyDiagram1.AxisY.Label.TextColor = System.Drawing.Color.Goldenrod
-        XyDiagram1.AxisY.NumericOptions.Format = DevExpress.XtraCharts.NumericFormat.Percent
+        XyDiagram1.AxisY.NumericOptions.Format = DevExpress.XtraCharts.NumericFormat.Number
         XyDiagram1.AxisY.Range.ScrollingRange.SideMarginsEnabled = True
         XyDiagram1.AxisY.Range.SideMarginsEnabled = True
         XyDiagram1.AxisY.Title.Alignment = System.Drawing.StringAlignment.Far

@@ -165,9 +165,14 @@ Public Class PrincipalYConsultasTests
             ' The model "Apertura": level Abierto (52 kW) from 10:00 to 20:45, its default level Cerrado (8 kW) elsewhere.
             PulsarCelda(f.grdModelos, f.colMOD_VerModelo, 0)
             Assert.True(f.grpModelo.Visible)
-            Dim pts = Control(Of DevExpress.XtraCharts.ChartControl)(f, "ChartControl").Series("Modelo").Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).ToList
+            Dim ch As DevExpress.XtraCharts.ChartControl = Control(Of DevExpress.XtraCharts.ChartControl)(f, "ChartControl")
+            Dim pts = ch.Series("Modelo").Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).ToList
             Assert.Equal(96, pts.Count)
             Assert.Equal({8.0, 52.0, 52.0, 8.0}, {pts(39).Values(1), pts(40).Values(1), pts(83).Values(1), pts(84).Values(1)})
+            ' The axes' labels as the chart prints them: the hour, and kW as a number.
+            Dim dg As DevExpress.XtraCharts.XYDiagram = ch.Diagram
+            Dim Etiqueta = Function(o As Object, v As Object) CStr(o.GetType.GetMethod("Text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(o, {v}))
+            Assert.Equal({"10:00", "52,00"}, {Etiqueta(dg.AxisX.DateTimeOptions, pts(40).DateTimeArgument), Etiqueta(dg.AxisY.NumericOptions, 52.0)})
         End Using
     End Sub
 
