@@ -1029,10 +1029,10 @@ Public Class sxfrAcumulado
             'Le doy el formato a la diferencia de energía
             If dDifEnergia > 15000 Then
                 dDifEnergia = dDifEnergia / 1000
-                sTextoMaxDemanda = sTextoMaxDemanda.Replace("{2} kWh", "{2} MWh")
+                sTextoMaxDemanda = sTextoMaxDemanda.Replace("{2} kWh", "{2} MWh").Replace("{3} kWh", "{3} MWh")
                 If dDifEnergia > 15000 Then
                     dDifEnergia = dDifEnergia / 1000
-                    sTextoMaxDemanda = sTextoMaxDemanda.Replace("{2} MWh", "{2} GWh")
+                    sTextoMaxDemanda = sTextoMaxDemanda.Replace("{2} MWh", "{2} GWh").Replace("{3} MWh", "{3} GWh")
                 End If
             End If
             sDiferenciaEnergia = dDifEnergia.ToString(FMT_FormatoNumeroUSA_2DEC)

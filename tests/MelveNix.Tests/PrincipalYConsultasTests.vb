@@ -390,6 +390,17 @@ Public Class PrincipalYConsultasTests
             Assert.EndsWith(Dif("+"c, #12/1/2026#), ch.Titles(2).Text)
             Flecha(f.cmbMes, "SIGUIENTE")
             Assert.EndsWith(Dif("-"c, #11/1/2026#), ch.Titles(2).Text)
+
+            ' Above 15.000 kWh the difference is in MWh: all of group 120's December (meters 5 and 6) against October.
+            Elegir("Tiendas y almacen")
+            fMainForm.bbiAcumulado.PerformClick()
+            Dim g As sxfrAcumulado = fMainForm.MdiChildren.OfType(Of sxfrAcumulado).Single(Function(w) w IsNot f)
+            g.speAño.Text = "2026"
+            g.cmbMes.SelectedIndex = 11
+            g.cbtMesAnterior.Checked = True
+            Flecha(g.cmbMes_Comparacion, "ANTERIOR")
+            Assert.EndsWith(String.Format(es, "(+{0:#,##0.00} MWh = {1:#,##0.00} EUR)", Energia({5, 6}, #12/1/2026#, #1/1/2027#) / 1000, Coste20({5, 6}, #12/1/2026#, #1/1/2027#)),
+                            Control(Of DevExpress.XtraCharts.ChartControl)(g, "ChartControl").Titles(2).Text)
         End Using
     End Sub
 
