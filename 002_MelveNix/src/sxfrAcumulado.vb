@@ -848,9 +848,11 @@ Public Class sxfrAcumulado
                 ElseIf dEnergiaActual = 0 Then
                     dPorcentajeDif = 100
                     dDifEnergia = dEnergiaAnteriorTotal
+                    dDifCoste = dCostera
                 ElseIf dEnergiaAnteriorTotal = 0 Then
                     dPorcentajeDif = -100
-                    dDifEnergia = dEnergiaAnteriorTotal * -1
+                    dDifEnergia = dEnergiaActual * -1
+                    dDifCoste = dCoste * -1
                 Else
 
                     Dim dReg2_Anterior As Double
@@ -1027,10 +1029,10 @@ Public Class sxfrAcumulado
             'Le doy el formato a la diferencia de energía
             If dDifEnergia > 15000 Then
                 dDifEnergia = dDifEnergia / 1000
-                sTextoMaxDemanda = sTextoMaxDemanda.Replace("{2} kWh", "{2} MWh")
+                sTextoMaxDemanda = sTextoMaxDemanda.Replace("{2} kWh", "{2} MWh").Replace("{3} kWh", "{3} MWh")
                 If dDifEnergia > 15000 Then
                     dDifEnergia = dDifEnergia / 1000
-                    sTextoMaxDemanda = sTextoMaxDemanda.Replace("{2} MWh", "{2} GWh")
+                    sTextoMaxDemanda = sTextoMaxDemanda.Replace("{2} MWh", "{2} GWh").Replace("{3} MWh", "{3} GWh")
                 End If
             End If
             sDiferenciaEnergia = dDifEnergia.ToString(FMT_FormatoNumeroUSA_2DEC)

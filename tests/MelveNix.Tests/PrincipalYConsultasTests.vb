@@ -157,13 +157,22 @@ Public Class PrincipalYConsultasTests
             Assert.True(f.grpTarifas.Visible)
             Assert.Equal("Sur 2.0TD", CType(f.grdTarifas.DataSource, DataTable).Rows(0)("NombreTarifa"))
             Assert.Equal({0.098, 0.192, 0.139}, CType(f.grdTAR_Periodos.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CDbl(r("Precio"))).ToArray)
+            ' Its zone's holidays of a year (data/holidays.tsv: NACIONAL), once each however often the tariff is shown.
+            PulsarCelda(f.grdDispositivos, f.colTarifas, 0)
+            f.cmbListaAños.EditValue = "2027"
+            Assert.Equal({#1/1/2027#, #1/6/2027#}, CType(f.lbcTAR_Festivos.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CDate(r("FechaFestivo"))).ToArray)
 
             ' The model "Apertura": level Abierto (52 kW) from 10:00 to 20:45, its default level Cerrado (8 kW) elsewhere.
             PulsarCelda(f.grdModelos, f.colMOD_VerModelo, 0)
             Assert.True(f.grpModelo.Visible)
-            Dim pts = Control(Of DevExpress.XtraCharts.ChartControl)(f, "ChartControl").Series("Modelo").Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).ToList
+            Dim ch As DevExpress.XtraCharts.ChartControl = Control(Of DevExpress.XtraCharts.ChartControl)(f, "ChartControl")
+            Dim pts = ch.Series("Modelo").Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).ToList
             Assert.Equal(96, pts.Count)
             Assert.Equal({8.0, 52.0, 52.0, 8.0}, {pts(39).Values(1), pts(40).Values(1), pts(83).Values(1), pts(84).Values(1)})
+            ' The axes' labels as the chart prints them: the hour, and kW as a number.
+            Dim dg As DevExpress.XtraCharts.XYDiagram = ch.Diagram
+            Dim Etiqueta = Function(o As Object, v As Object) CStr(o.GetType.GetMethod("Text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(o, {v}))
+            Assert.Equal({"10:00", "52,00"}, {Etiqueta(dg.AxisX.DateTimeOptions, pts(40).DateTimeArgument), Etiqueta(dg.AxisY.NumericOptions, 52.0)})
         End Using
     End Sub
 
@@ -183,6 +192,12 @@ Public Class PrincipalYConsultasTests
             Assert.All(dt.Rows.Cast(Of DataRow), Sub(r) Assert.Equal(Pue(r("DATE"), CDate(r("DATE")).AddDays(1)), CDbl(r("PUE")), 4))
             Dim sr As DevExpress.XtraCharts.Series = Control(Of DevExpress.XtraCharts.ChartControl)(f, "ChartControl").Series("Valores")
             Assert.Equal(30, sr.Points.Count)
+            ' The PUE column's footer is the mean of the days, as the grid paints it.
+            Dim sPie As String = ""
+            AddHandler f.grvVistaAlertas.CustomDrawFooterCell, Sub(o, e) If e.Column Is f.colPUE Then sPie = e.Info.DisplayText
+            Dim pie As Control = f.grdConsumos.Controls.Cast(Of Control).Single(Function(c) c.GetType.Name = "GridFooterPanel")
+            pie.DrawToBitmap(New Drawing.Bitmap(pie.Width, pie.Height), pie.ClientRectangle)
+            Assert.Equal(dt.Rows.Cast(Of DataRow).Average(Function(r) CDbl(r("PUE"))).ToString("n2", es), sPie)
 
             ' By months: November and December.
             f.rgpDetalle.EditValue = 1
@@ -294,11 +309,16 @@ Public Class PrincipalYConsultasTests
             Dim dt As DataTable = f.grdAlertas.DataSource
             Assert.NotEmpty(l)
             Assert.Equal(l.ToArray, dt.Rows.Cast(Of DataRow).Select(Function(r) CDate(r("From"))).ToArray)
+            ' A range across a month's end, shorter than a month, stays as asked.
+            f.dteDesde.DateTime = #11/28/2026#
+            f.dteHasta.DateTime = #12/2/2026#
+            Assert.Equal(#11/28/2026#, f.dteDesde.DateTime)
         End Using
     End Sub
 
     ' The rules the two windows rest on: energy above 15000 kWh shown in MWh, no cost without the currency, "-" without
-    ' data; alerts asked for one month at most, and the preview and "Ver alerta" with nothing to show.
+    ' data; alerts asked for one month at most (a shorter range across a month's end stays), and the preview and
+    ' "Ver alerta" with nothing to show.
     <Fact>
     Public Sub Q1_Q2_Reglas_MWh_SinDatos_YUnMesComoMaximo()
         Using s As New Sesion(20, "USUARIO", "USUARIO20")
@@ -335,6 +355,9 @@ Public Class PrincipalYConsultasTests
             Next
             Assert.Equal("No existen datos a mostrar", sMensajes(0))
             Assert.StartsWith(Global.MelveNix.My.Resources.UserMessages.MSG_ERROR_ALERTAS_GraficoNoCargado, sMensajes(1))
+            a.dteDesde.DateTime = #11/28/2026#
+            a.dteHasta.DateTime = #12/2/2026#
+            Assert.Equal({#11/28/2026#, #12/2/2026#}, {a.dteDesde.DateTime, a.dteHasta.DateTime})
         End Using
     End Sub
 
@@ -359,6 +382,25 @@ Public Class PrincipalYConsultasTests
             Assert.Equal(Energia({5}, #12/1/2026#, #1/1/2027#), Ultimo(act), 6)
             Assert.Equal(Energia({5}, #11/1/2026#, #12/1/2026#), Ultimo(ant), 6)
             Assert.True(ant.Visible)
+
+            ' Against October (no data) all of December is the rise; January 2027 (no data) against November falls by all of it.
+            Dim Flecha = Sub(cmb As DevExpress.XtraEditors.ButtonEdit, sTag As String) cmb.PerformClick(cmb.Properties.Buttons.Cast(Of DevExpress.XtraEditors.Controls.EditorButton).First(Function(b) CStr(b.Tag) = sTag))
+            Dim Dif = Function(c As Char, d As Date) String.Format(es, "({0}{1:#,##0.00} kWh = {2:#,##0.00} EUR)", c, Energia({5}, d, d.AddMonths(1)), Coste20({5}, d, d.AddMonths(1)))
+            Flecha(f.cmbMes_Comparacion, "ANTERIOR")
+            Assert.EndsWith(Dif("+"c, #12/1/2026#), ch.Titles(2).Text)
+            Flecha(f.cmbMes, "SIGUIENTE")
+            Assert.EndsWith(Dif("-"c, #11/1/2026#), ch.Titles(2).Text)
+
+            ' Above 15.000 kWh the difference is in MWh: all of group 120's December (meters 5 and 6) against October.
+            Elegir("Tiendas y almacen")
+            fMainForm.bbiAcumulado.PerformClick()
+            Dim g As sxfrAcumulado = fMainForm.MdiChildren.OfType(Of sxfrAcumulado).Single(Function(w) w IsNot f)
+            g.speAño.Text = "2026"
+            g.cmbMes.SelectedIndex = 11
+            g.cbtMesAnterior.Checked = True
+            Flecha(g.cmbMes_Comparacion, "ANTERIOR")
+            Assert.EndsWith(String.Format(es, "(+{0:#,##0.00} MWh = {1:#,##0.00} EUR)", Energia({5, 6}, #12/1/2026#, #1/1/2027#) / 1000, Coste20({5, 6}, #12/1/2026#, #1/1/2027#)),
+                            Control(Of DevExpress.XtraCharts.ChartControl)(g, "ChartControl").Titles(2).Text)
         End Using
     End Sub
 
@@ -396,6 +438,15 @@ Public Class PrincipalYConsultasTests
             f.cmdVerMes.PerformClick()
             Assert.True(ch.Visible)
             Assert.Equal(30, mx.Points.Count)
+
+            ' 5 November again after the month moved on: the day box shows the day drawn; another variable redraws it.
+            f.cmbMes.SelectedIndex = 11
+            f.dtpCargarDia.DateTime = #11/5/2026#
+            f.dtpCargarDia.PerformClick(btnVerDia)
+            Assert.Equal(#11/5/2026#, f.dtpDia.DateTime)
+            f.cmbVariable_Dia.SelectedIndex = 2
+            Assert.EndsWith(f.cmbVariable_Dia.Text, chDia.Titles(1).Text)
+            Assert.NotEqual(l.Select(Function(x) x.Item4).ToArray, chDia.Series("Maximos").Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).Select(Function(p) p.Values(0)).ToArray)
         End Using
     End Sub
 
