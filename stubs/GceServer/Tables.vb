@@ -231,7 +231,6 @@ Module Tables
                 If n > 0 Then Db.Save("devices") : Db.Save("groups")
             Case "CFISC_DATOSFISCALES"
                 Dim r = Fiscal(id)
-                If r Is Nothing AndAlso Db.Find("devices", "IDDEV", id) IsNot Nothing Then r = Db.T("fiscal").Rows.Add(id, "", "", "", "", "", "", "", Today.ToString("yyyy-MM-dd"), 1, 1, 0, 0, 0, 0, 0, 0)
                 If r IsNot Nothing Then
                     For Each c In {"CUPS", "PHONE", "LINK", "POINT", "PASS", "REE_CODPARTICIPANTE", "P1", "P2", "P3", "P4", "P5", "P6"}
                         If q.Has(c) Then r(c) = If(c.StartsWith("P") AndAlso c.Length = 2, Wire.F(q.Dbl(c)), q.S(c))
