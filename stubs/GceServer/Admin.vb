@@ -170,7 +170,10 @@ Module Admin
                                           Db.Add("gtrates", id, q.I("EXEC_IDGT"), q.I("EXEC_IDRATE"), Calc.Ymd(q.D("EXEC_FROM")))
                                           Return Ok("EXEC", "IDGT_RATE", id)
                                       End Function
-        h("AD_EXEC_RATE_IN_GT_UNLINK") = Function(q) Del(Db.Remove("gtrates", "IDGT_RATE", q.I("EXEC_IDGT_RATE")))
+        h("AD_EXEC_RATE_IN_GT_UNLINK") = Function(q)
+                                             If Db.Find("gtrates", "IDGT_RATE", q.I("EXEC_IDGT_RATE")) IsNot Nothing Then Db.Remove("devrates", "IDGT_RATE", q.I("EXEC_IDGT_RATE"))
+                                             Return Del(Db.Remove("gtrates", "IDGT_RATE", q.I("EXEC_IDGT_RATE")))
+                                         End Function
         h("AD_EXEC_DEV_IN_GT_LINK") = Function(q)
                                           If Db.Find("ratesgroups", "IDGT", q.I("EXEC_IDGT")) Is Nothing OrElse Db.Find("devices", "IDDEV", q.I("EXEC_IDDEV")) Is Nothing Then Return "EXEC=NOK"
                                           Dim id = Db.NewId("gtdevices", "IDGT_DEVICE")
