@@ -8,7 +8,7 @@
 '   Excess (GND, unwanted) = energy above LevelTo; saved = LevelTo minus energy when below.
 Module Calc
     Public Class Q
-        Public T As Date, EA, ER, PMAX, COST, CO2 As Double, PER As Integer
+        Public T As Date, EA, ER, PMAX, COST, CO2 As Double, PER As Integer, V As Double()  ' V: phase voltages (a group: its first meter's)
         Public ReadOnly Property EAP As Double
             Get
                 Return Math.Sqrt(EA * EA + ER * ER)
@@ -92,6 +92,11 @@ Module Calc
         Return Db.Rows("groupdev", "IDGROUP", group)
     End Function
 
+    ''' <summary>Phase voltages A, B, C of a meter of nominal voltage vn at its stored quarter-hour number k.</summary>
+    Function Volts(vn As Double, k As Long) As Double()
+        Return {vn + 2 * Math.Sin(k), vn - 1.5 * Math.Cos(k), vn + Math.Sin(k / 2)}
+    End Function
+
     ''' <summary>Quarter-hours of a meter in [from, to).</summary>
     Function DevQh(dev As Integer, from As Date, [to] As Date) As List(Of Q)
         Dim rows = Db.Qh(dev), res As New List(Of Q)
@@ -102,7 +107,7 @@ Module Calc
         If i < 0 Then i = Not i
         Do While i < rows.Count AndAlso rows(i).T < [to]
             Dim r = rows(i), p = Price(dev, r.T)
-            res.Add(New Q With {.T = r.T, .EA = r.EA, .ER = r.ER, .PMAX = r.PMAX, .COST = r.EA * p.Item1, .CO2 = r.EA * co2, .PER = p.Item2})
+            res.Add(New Q With {.T = r.T, .EA = r.EA, .ER = r.ER, .PMAX = r.PMAX, .COST = r.EA * p.Item1, .CO2 = r.EA * co2, .PER = p.Item2, .V = Volts(Db.Num(d!VNOM), i)})
             i += 1
         Loop
         Return res
@@ -115,7 +120,7 @@ Module Calc
             Dim sg = If(CStr(gd!ADD) = "0", -1, 1)
             For Each q In DevQh(CInt(gd!IDDEV), from, [to])
                 Dim a As Q = Nothing
-                If Not acc.TryGetValue(q.T, a) Then a = New Q With {.T = q.T, .PER = q.PER} : acc(q.T) = a
+                If Not acc.TryGetValue(q.T, a) Then a = New Q With {.T = q.T, .PER = q.PER, .V = q.V} : acc(q.T) = a
                 a.EA += sg * q.EA : a.ER += sg * q.ER : a.PMAX += sg * q.PMAX : a.COST += sg * q.COST : a.CO2 += sg * q.CO2
             Next
         Next

@@ -108,7 +108,7 @@ Module Channel
         Dim k = CLng(Math.Floor((t - New Date(2000, 1, 1)).TotalSeconds / sec)) Mod rows.Count
         Dim r = rows(CInt(k)), vn = Db.Num(Db.Find("devices", "IDDEV", dev)!VNOM)
         Dim p = r.EA * 4, qr = r.ER * 4, s = Math.Sqrt(p * p + qr * qr), phi = If(s > 0, p / s, 1)
-        Dim va = vn + 2 * Math.Sin(k), vb = vn - 1.5 * Math.Cos(k), vc = vn + Math.Sin(k / 2)
+        Dim v = Calc.Volts(vn, k), va = v(0), vb = v(1), vc = v(2)
         Dim cost = p * Calc.Price(dev, t).Item1
         Return {p, s, qr, phi, s * 1000 / (3 * va) * 1.04, s * 1000 / (3 * vb) * 0.98, s * 1000 / (3 * vc) * 0.98, va, vb, vc, cost}
     End Function

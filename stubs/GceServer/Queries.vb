@@ -2,7 +2,8 @@
 ' quarter-hours of the asked group (or meter) over the asked days (rules in Calc.vb), so windows asking for the
 ' same days agree. Rules taken where the code names none:
 ' - Power of a quarter-hour = 4 x its energy; its maximum is PMAX, its minimum 2 x mean - PMAX (not below 0); currents
-'   S / (3 x 230 V) per phase; phase voltage 230 V + a daily swing of 1.5 V - 0.02 V per kWh, +-1 V within the quarter-hour.
+'   S / (3 x phase voltage) per phase; phase voltages as live (from the meter's VNOM and the quarter-hour's number in its
+'   readings, Calc.Volts), +-1 V within the quarter-hour.
 ' - GETMINCOST (yearly forecast): the year's stored quarter-hours scaled to the whole year (x days of year / days stored).
 ' - GETQH_LB (baseline): each quarter-hour's baseline is the mean of the same weekday and time in the 4 weeks before.
 ' - GETQH_WEEKLYFORECAST: formula AVG:n of forecasts.tsv = mean of the same weekday and time in the n weeks before the
@@ -183,19 +184,17 @@ Module Queries
 
     ''' <summary>Mean, highest and lowest value of a variable within a quarter-hour (power, currents and voltages as live).</summary>
     Function VarRange(x As Calc.Q, var As String) As Double()
-        Dim r = If(x.EA > 0, x.PMAX / (4 * x.EA), 1), vf = 0.0, cf = 1.0
+        Dim r = If(x.EA > 0, x.PMAX / (4 * x.EA), 1), cf = 1.0
         Dim idx = "ABC".IndexOf(var.Last)
-        If idx >= 0 AndAlso var.Length = 3 Then vf = {1.0, -0.75, 0.5}(idx) : cf = {1.04, 0.98, 0.98}(idx)
+        If idx >= 0 AndAlso var.Length = 3 Then cf = {1.04, 0.98, 0.98}(idx)
         Dim m As Double
         Select Case var
             Case "PAC" : m = 4 * x.EA
             Case "PRE" : m = 4 * x.ER
             Case "PAP" : m = 4 * x.EAP
             Case "PHI" : Return {x.PHI, x.PHI, x.PHI}
-            Case "CFA", "CFB", "CFC" : m = 4 * x.EAP * 1000 / (3 * 230) * cf
-            Case "TFA", "TFB", "TFC"
-                Dim v = 230 + 2 * vf + 1.5 * Math.Sin(2 * Math.PI * (x.T.Hour * 4 + x.T.Minute \ 15) / 96) - 0.02 * x.EA
-                Return {v, v + 1, v - 1}
+            Case "CFA", "CFB", "CFC" : m = 4 * x.EAP * 1000 / (3 * x.V(idx)) * cf
+            Case "TFA", "TFB", "TFC" : Return {x.V(idx), x.V(idx) + 1, x.V(idx) - 1}
             Case Else : Return Nothing
         End Select
         Return {m, m * r, Math.Max(0, m * (2 - r))}

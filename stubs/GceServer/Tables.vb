@@ -160,9 +160,9 @@ Module Tables
         If Has("AP") Then add("EAPARENTE", Function(l) l.Sum(Function(x) x.EAP)) : add("MAX_PAPARENTE", Function(l) mx(l, Function(x) x.EAP * x.PMAX / Math.Max(0.0001, x.EA))) : add("MIN_PAPARENTE", Function(l) mn(l, Function(x) 4 * x.EAP))
         If Has("PHI") Then add("COSPHI", Function(l) l.Average(Function(x) x.PHI)) : add("MAX_PHI", Function(l) l.Max(Function(x) x.PHI)) : add("MIN_PHI", Function(l) l.Min(Function(x) x.PHI))
         For Each ph In {"A", "B", "C"}
-            Dim k = "ABC".IndexOf(ph), vf = {1.0, -0.75, 0.5}(k), cf = {1.04, 0.98, 0.98}(k), vn = 230.0
-            If Has("VOLT") Then add("MAX_TENSIONFASE" & ph, Function(l) vn + 2 * vf + 1) : add("MIN_TENSIONFASE" & ph, Function(l) vn + 2 * vf - 1)
-            If Has("AMP") Then add("MAX_CORRIENTEFASE" & ph, Function(l) mx(l, Function(x) x.EAP * x.PMAX / Math.Max(0.0001, x.EA) * 1000 / (3 * vn) * cf)) : add("MIN_CORRIENTEFASE" & ph, Function(l) mn(l, Function(x) 4 * x.EAP * 1000 / (3 * vn) * cf))
+            Dim k = "ABC".IndexOf(ph), cf = {1.04, 0.98, 0.98}(k)
+            If Has("VOLT") Then add("MAX_TENSIONFASE" & ph, Function(l) l.Max(Function(x) x.V(k)) + 1) : add("MIN_TENSIONFASE" & ph, Function(l) l.Min(Function(x) x.V(k)) - 1)
+            If Has("AMP") Then add("MAX_CORRIENTEFASE" & ph, Function(l) mx(l, Function(x) x.EAP * x.PMAX / Math.Max(0.0001, x.EA) * 1000 / (3 * x.V(k)) * cf)) : add("MIN_CORRIENTEFASE" & ph, Function(l) mn(l, Function(x) 4 * x.EAP * 1000 / (3 * x.V(k)) * cf))
             If Has("PHASE") Then
                 add("MAX_ACTIVAFASE" & ph, Function(l) mx(l, Function(x) x.PMAX / 3 * cf)) : add("MIN_ACTIVAFASE" & ph, Function(l) mn(l, Function(x) 4 * x.EA / 3 * cf))
                 add("MAX_REACTIVAFASE" & ph, Function(l) mx(l, Function(x) x.ER * x.PMAX / Math.Max(0.0001, x.EA) / 3 * cf)) : add("MIN_REACTIVAFASE" & ph, Function(l) mn(l, Function(x) 4 * x.ER / 3 * cf))
