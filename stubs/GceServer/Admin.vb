@@ -113,7 +113,7 @@ Module Admin
                                        End Function
         h("AD_GET_DETAILS_BY_DEVICE") = Function(q) Tbl("MEASURES_DETAILS", "HOSTNAME;PUERTO;TIPO;ACTIVO;ESP_FISCAL",
             Db.Rows("devices", "IDDEV", q.I("GET_IDDEVICE")).Select(Function(d) New Object() {d!HOST, d!PORT, d!DEVTYPE, d!ENABLED, d!FISCAL}))
-        h("AD_GET_PARAMETERS_BY_DEVICE") = Function(q) Channel.Parameters(q.I("GET_IDDEVICE")) & ";RELVOL=1"
+        h("AD_GET_PARAMETERS_BY_DEVICE") = Function(q) Channel.Parameters(q.I("GET_IDDEVICE")) & ";RELVOL=" & Db.Find("devices", "IDDEV", q.I("GET_IDDEVICE"))!RELVOL
         ' ---- tariffs, zones, holidays ----
         h("AD_GET_RATE_FOR_DEVICE") = AddressOf Queries.RatesForDev
         h("AD_GET_HOLIDAYS_FOR_ZONE") = AddressOf Queries.Holidays

@@ -140,7 +140,8 @@ Module Channel
 
     Function Parameters(dev As Integer) As String
         Dim d = Db.Find("devices", "IDDEV", dev), c = Db.Find("customers", "IDCUST", d!IDCUST)
-        Return String.Format("ID={0};VALUE=PARAMETERS;FECHAHORA={1};PCONTRATADA={2};MONEDA={3};UDPANT=0;COSTE={4};LREACTIVA=33;MARGENSEG=10;AVMENSUAL=0;MLCARGA=0;C1ON=08:00;C1OFF=20:00;RELAMP=1;RANGOLEDS=0-{2};3LEDS=000;RANGOKW=0-{2}",
-                             dev, Now.ToString("yyyy-MM-dd HH:mm:ss"), CInt(Val(d!PCONTRATADA)), c!IDCURRENCY, Wire.F(Calc.Price(dev, Now).Item1))
+        Return String.Format("ID={0};VALUE=PARAMETERS;FECHAHORA={1};PCONTRATADA={2};MONEDA={3};UDPANT={5};COSTE={4};LREACTIVA={6};MARGENSEG={7};AVMENSUAL={8};MLCARGA={9};C1ON={10};C1OFF={11};RELAMP={12};RANGOLEDS=0-{2};3LEDS={13};RANGOKW=0-{2}",
+                             dev, Now.ToString("yyyy-MM-dd HH:mm:ss"), CInt(Val(d!PCONTRATADA)), c!IDCURRENCY, Wire.F(Calc.Price(dev, Now).Item1),
+                             d!UDPANT, d!LREACTIVA, d!MARGENSEG, d!AVMENSUAL, d!MLCARGA, d!C1ON, d!C1OFF, d!RELAMP, d("3LEDS"))
     End Function
 End Module
