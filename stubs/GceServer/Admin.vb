@@ -113,7 +113,7 @@ Module Admin
                                        End Function
         h("AD_GET_DETAILS_BY_DEVICE") = Function(q) Tbl("MEASURES_DETAILS", "HOSTNAME;PUERTO;TIPO;ACTIVO;ESP_FISCAL",
             Db.Rows("devices", "IDDEV", q.I("GET_IDDEVICE")).Select(Function(d) New Object() {d!HOST, d!PORT, d!DEVTYPE, d!ENABLED, d!FISCAL}))
-        h("AD_GET_PARAMETERS_BY_DEVICE") = Function(q) Channel.Parameters(q.I("GET_IDDEVICE")) & ";RELVOL=1"
+        h("AD_GET_PARAMETERS_BY_DEVICE") = Function(q) Channel.Parameters(q.I("GET_IDDEVICE")) & ";RELVOL=" & Db.Find("devices", "IDDEV", q.I("GET_IDDEVICE"))!RELVOL
         ' ---- tariffs, zones, holidays ----
         h("AD_GET_RATE_FOR_DEVICE") = AddressOf Queries.RatesForDev
         h("AD_GET_HOLIDAYS_FOR_ZONE") = AddressOf Queries.Holidays
@@ -170,7 +170,10 @@ Module Admin
                                           Db.Add("gtrates", id, q.I("EXEC_IDGT"), q.I("EXEC_IDRATE"), Calc.Ymd(q.D("EXEC_FROM")))
                                           Return Ok("EXEC", "IDGT_RATE", id)
                                       End Function
-        h("AD_EXEC_RATE_IN_GT_UNLINK") = Function(q) Del(Db.Remove("gtrates", "IDGT_RATE", q.I("EXEC_IDGT_RATE")))
+        h("AD_EXEC_RATE_IN_GT_UNLINK") = Function(q)
+                                             If Db.Find("gtrates", "IDGT_RATE", q.I("EXEC_IDGT_RATE")) IsNot Nothing Then Db.Remove("devrates", "IDGT_RATE", q.I("EXEC_IDGT_RATE"))
+                                             Return Del(Db.Remove("gtrates", "IDGT_RATE", q.I("EXEC_IDGT_RATE")))
+                                         End Function
         h("AD_EXEC_DEV_IN_GT_LINK") = Function(q)
                                           If Db.Find("ratesgroups", "IDGT", q.I("EXEC_IDGT")) Is Nothing OrElse Db.Find("devices", "IDDEV", q.I("EXEC_IDDEV")) Is Nothing Then Return "EXEC=NOK"
                                           Dim id = Db.NewId("gtdevices", "IDGT_DEVICE")

@@ -108,7 +108,7 @@ Module Channel
         Dim k = CLng(Math.Floor((t - New Date(2000, 1, 1)).TotalSeconds / sec)) Mod rows.Count
         Dim r = rows(CInt(k)), vn = Db.Num(Db.Find("devices", "IDDEV", dev)!VNOM)
         Dim p = r.EA * 4, qr = r.ER * 4, s = Math.Sqrt(p * p + qr * qr), phi = If(s > 0, p / s, 1)
-        Dim va = vn + 2 * Math.Sin(k), vb = vn - 1.5 * Math.Cos(k), vc = vn + Math.Sin(k / 2)
+        Dim v = Calc.Volts(vn, k), va = v(0), vb = v(1), vc = v(2)
         Dim cost = p * Calc.Price(dev, t).Item1
         Return {p, s, qr, phi, s * 1000 / (3 * va) * 1.04, s * 1000 / (3 * vb) * 0.98, s * 1000 / (3 * vc) * 0.98, va, vb, vc, cost}
     End Function
@@ -140,7 +140,8 @@ Module Channel
 
     Function Parameters(dev As Integer) As String
         Dim d = Db.Find("devices", "IDDEV", dev), c = Db.Find("customers", "IDCUST", d!IDCUST)
-        Return String.Format("ID={0};VALUE=PARAMETERS;FECHAHORA={1};PCONTRATADA={2};MONEDA={3};UDPANT=0;COSTE={4};LREACTIVA=33;MARGENSEG=10;AVMENSUAL=0;MLCARGA=0;C1ON=08:00;C1OFF=20:00;RELAMP=1;RANGOLEDS=0-{2};3LEDS=000;RANGOKW=0-{2}",
-                             dev, Now.ToString("yyyy-MM-dd HH:mm:ss"), CInt(Val(d!PCONTRATADA)), c!IDCURRENCY, Wire.F(Calc.Price(dev, Now).Item1))
+        Return String.Format("ID={0};VALUE=PARAMETERS;FECHAHORA={1};PCONTRATADA={2};MONEDA={3};UDPANT={5};COSTE={4};LREACTIVA={6};MARGENSEG={7};AVMENSUAL={8};MLCARGA={9};C1ON={10};C1OFF={11};RELAMP={12};RANGOLEDS=0-{2};3LEDS={13};RANGOKW=0-{2}",
+                             dev, Now.ToString("yyyy-MM-dd HH:mm:ss"), CInt(Val(d!PCONTRATADA)), c!IDCURRENCY, Wire.F(Calc.Price(dev, Now).Item1),
+                             d!UDPANT, d!LREACTIVA, d!MARGENSEG, d!AVMENSUAL, d!MLCARGA, d!C1ON, d!C1OFF, d!RELAMP, d("3LEDS"))
     End Function
 End Module
