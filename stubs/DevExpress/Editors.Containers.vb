@@ -516,10 +516,13 @@ Namespace DevExpress.XtraEditors
             SplitterPosition = If(_horizontal, fixedP.Width, fixedP.Height)
         End Sub
 
+        ' The panels' children keep the designer's distances to the edges of the panels' final sizes.
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+            Panel1.SuspendLayout() : Panel2.SuspendLayout()
         End Sub
         Public Sub EndInit() Implements ISupportInitialize.EndInit
             LayoutPanels()
+            Panel1.ResumeLayout(False) : Panel2.ResumeLayout(False)
         End Sub
     End Class
 
