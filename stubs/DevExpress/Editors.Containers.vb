@@ -604,15 +604,17 @@ Namespace DevExpress.XtraEditors
             End If
         End Sub
 
-        ' Mono selects the first item of a bound source, which a list without selection refuses.
+        ' Mono selects the first item of a bound source, which a list without selection refuses; and it drops
+        ' DisplayMember and ValueMember when the source is Nothing, where they stay for the next source.
         Public Shadows Property DataSource As Object
             Get
                 Return MyBase.DataSource
             End Get
             Set(value As Object)
-                Dim m As SelectionMode = SelectionMode
+                Dim m As SelectionMode = SelectionMode, sDisplay = DisplayMember, sValue = ValueMember
                 If m = SelectionMode.None Then SelectionMode = SelectionMode.One
                 MyBase.DataSource = value
+                DisplayMember = sDisplay : ValueMember = sValue
                 SelectionMode = m
             End Set
         End Property
