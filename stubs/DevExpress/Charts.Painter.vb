@@ -698,6 +698,7 @@ Namespace DevExpress.XtraCharts
             ' Constant lines, over the series
             For Each pair As Tuple(Of Axis2D, Boolean) In {Tuple.Create(axX, True), Tuple.Create(axY, False)}
                 For Each c As ConstantLine In pair.Item1.ConstantLines
+                    c.Chart = chart
                     If Not c.Visible Then Continue For
                     Dim v As Double = If(pair.Item2, AxisValue(L, c.AxisValue), YValue(c.AxisValue))
                     If Double.IsNaN(v) Then Continue For

@@ -9,6 +9,11 @@ Namespace DevExpress.XtraCharts
     ''' <summary>Base of the chart elements the designers cast to ISupportInitialize.</summary>
     Public Class ChartElement
         Implements ISupportInitialize
+        ' The chart that shows the element, redrawn when a shown property changes.
+        Friend Chart As ChartControl
+        Friend Sub Redraw()
+            If Chart IsNot Nothing Then Chart.Changed()
+        End Sub
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
         Public Sub EndInit() Implements ISupportInitialize.EndInit
@@ -27,6 +32,7 @@ Namespace DevExpress.XtraCharts
 
         Public Sub New()
             _series = New SeriesCollection(Me)
+            Legend.Chart = Me
             SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.ResizeRedraw Or ControlStyles.SupportsTransparentBackColor, True)
             BackColor = Color.White
         End Sub
@@ -881,7 +887,15 @@ Namespace DevExpress.XtraCharts
             End Set
         End Property
         Public Property Color As Color = Color.Empty
-        Public Property Visible As Boolean = True
+        Private _visible As Boolean = True
+        Public Property Visible As Boolean
+            Get
+                Return _visible
+            End Get
+            Set(value As Boolean)
+                _visible = value : Redraw()
+            End Set
+        End Property
         Public Property ShowInLegend As Boolean = True
         Public Property LegendText As String
         Public Property ShowBehind As Boolean
@@ -957,7 +971,6 @@ Namespace DevExpress.XtraCharts
 
     Public Class TitleBase
         Inherits ChartElement
-        Friend Chart As ChartControl
         Private _text As String
         ' A chart's title redraws the chart when its text changes.
         Public Property Text As String
@@ -966,7 +979,7 @@ Namespace DevExpress.XtraCharts
             End Get
             Set(value As String)
                 _text = value
-                If Chart IsNot Nothing Then Chart.Changed()
+                Redraw()
             End Set
         End Property
         Public Property TextColor As Color = Color.Empty
@@ -1033,7 +1046,15 @@ Namespace DevExpress.XtraCharts
 
     Public Class Legend
         Inherits ChartElement
-        Public Property Visible As Boolean = True
+        Private _visible As Boolean = True
+        Public Property Visible As Boolean
+            Get
+                Return _visible
+            End Get
+            Set(value As Boolean)
+                _visible = value : Redraw()
+            End Set
+        End Property
         Public Property AlignmentHorizontal As LegendAlignmentHorizontal = LegendAlignmentHorizontal.RightOutside
         Public Property AlignmentVertical As LegendAlignmentVertical = LegendAlignmentVertical.Top
         Public Property Direction As LegendDirection = LegendDirection.TopToBottom
