@@ -311,8 +311,8 @@ Namespace DevExpress.XtraEditors
     Public Class RangeTrackBarControl
         Inherits BaseEdit
 
-        Private ReadOnly _lo As New TrackBar With {.Dock = DockStyle.Top, .AutoSize = False}
-        Private ReadOnly _hi As New TrackBar With {.Dock = DockStyle.Fill, .AutoSize = False}
+        Private ReadOnly _lo As New TrackBar With {.AutoSize = False}
+        Private ReadOnly _hi As New TrackBar With {.AutoSize = False}
 
         Public Event ValueChanged As EventHandler
 
@@ -357,9 +357,23 @@ Namespace DevExpress.XtraEditors
             _hi.Value = Math.Max(_hi.Minimum, Math.Min(_hi.Maximum, v.Maximum))
         End Sub
 
+        ' The bars share the part of the control below its parent's top edge, one above the other (the model editor
+        ' sets the control at y = -22, where only its lower half shows).
+        Private Sub LayoutBars()
+            If _lo Is Nothing Then Return
+            Dim y As Integer = Math.Min(Height, Math.Max(0, -Top)), h As Integer = (Height - y) \ 2
+            _lo.SetBounds(0, y, Width, h)
+            _hi.SetBounds(0, y + h, Width, Height - y - h)
+        End Sub
+
         Protected Overrides Sub OnResize(e As EventArgs)
             MyBase.OnResize(e)
-            If _lo IsNot Nothing Then _lo.Height = Height \ 2
+            LayoutBars()
+        End Sub
+
+        Protected Overrides Sub OnLocationChanged(e As EventArgs)
+            MyBase.OnLocationChanged(e)
+            LayoutBars()
         End Sub
 
         Private Sub OnBarChanged(sender As Object, e As EventArgs)
@@ -380,7 +394,7 @@ Namespace DevExpress.XtraEditors
                 For Each tb In {_lo, _hi}
                     tb.Minimum = Properties.Minimum
                     tb.Maximum = Math.Max(Properties.Minimum, Properties.Maximum)
-                    tb.TickStyle = Properties.TickStyle
+                    tb.TickStyle = TickStyle.None
                     tb.TickFrequency = Math.Max(1, Properties.TickFrequency)
                     tb.Enabled = Not Properties.ReadOnly
                 Next
