@@ -68,11 +68,6 @@ Namespace DevExpress.XtraBars
 
     Public Class ItemClickEventArgs
         Inherits EventArgs
-        Public Sub New(item As BarItem, link As BarItemLink)
-            Me.Item = item : Me.Link = link
-        End Sub
-        Public ReadOnly Property Item As BarItem
-        Public ReadOnly Property Link As BarItemLink
     End Class
 
     Public Delegate Sub ItemClickEventHandler(sender As Object, e As ItemClickEventArgs)
@@ -100,7 +95,6 @@ Namespace DevExpress.XtraBars
         End Sub
         Public ReadOnly Property Item As BarItem
         Public Property BeginGroup As Boolean
-        Public Property PaintStyle As BarItemPaintStyle
     End Class
 
     Public Class BarItemLinkCollection
@@ -195,15 +189,6 @@ Namespace DevExpress.XtraBars
             End Set
         End Property
 
-        Public Property Hint As String
-            Get
-                Return _hint
-            End Get
-            Set(value As String)
-                _hint = If(value, "") : UpdateElements()
-            End Set
-        End Property
-
         Public Property Enabled As Boolean
             Get
                 Return _enabled
@@ -249,7 +234,7 @@ Namespace DevExpress.XtraBars
         End Sub
 
         Protected Overridable Sub OnUserClick(link As BarItemLink)
-            RaiseEvent ItemClick(Me, New ItemClickEventArgs(Me, link))
+            RaiseEvent ItemClick(Me, New ItemClickEventArgs())
         End Sub
 
         Protected Overridable Function NewElement(inMenu As Boolean) As Component
@@ -530,11 +515,9 @@ Namespace DevExpress.XtraBars
         End Sub
         Public Sub New(userDefine As BarLinkUserDefines, item As BarItem, caption As String, beginGroup As Boolean, visible As Boolean, mostRecentlyUsed As Boolean, width As Integer, keyTip As Object, paintStyle As BarItemPaintStyle)
             Me.New(item, beginGroup)
-            Me.PaintStyle = paintStyle
         End Sub
         Public ReadOnly Property Item As BarItem
         Public ReadOnly Property BeginGroup As Boolean
-        Public ReadOnly Property PaintStyle As BarItemPaintStyle
     End Class
 
     Public Class LinksInfo
@@ -570,9 +553,6 @@ Namespace DevExpress.XtraBars
     Public Class BarManager
         Inherits Component
         Implements ISupportInitialize
-
-        Public Sub New()
-        End Sub
 
         Public Sub New(container As IContainer)
             container.Add(Me)

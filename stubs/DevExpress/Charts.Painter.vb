@@ -36,15 +36,12 @@ Namespace DevExpress.XtraCharts
         End Class
 
         Public Plot As Rectangle
-        Public LegendBounds As Rectangle
-        Public ReadOnly TitleBounds As New List(Of KeyValuePair(Of ChartTitle, RectangleF))
         Public ReadOnly Marks As New List(Of PointMark)
         Public Args As New ArgumentIndex()
         Public XMode As ScaleType = ScaleType.Numerical
         Public X As New ValueRange()
         Public Y As New ValueRange()
         Public Rotated As Boolean
-        Public LastUnmapped As Point
 
         Public Function Find(p As Point) As PointMark
             For i As Integer = Marks.Count - 1 To 0 Step -1
@@ -73,7 +70,6 @@ Namespace DevExpress.XtraCharts
         End Function
 
         Public Sub Unmap(p As Point, ByRef arg As Double, ByRef value As Double)
-            LastUnmapped = p
             If Plot.Width <= 0 OrElse Plot.Height <= 0 Then Return
             Dim fx As Double = (p.X - Plot.Left) / Plot.Width
             Dim fy As Double = (Plot.Bottom - p.Y) / Plot.Height
@@ -148,7 +144,6 @@ Namespace DevExpress.XtraCharts
                         g.DrawString(t.Text, f, b, r, sf)
                     End Using
                 End Using
-                L.TitleBounds.Add(New KeyValuePair(Of ChartTitle, RectangleF)(t, r))
                 If t.Dock = ChartTitleDockStyle.Bottom Then
                     area.Height -= CInt(sz.Height) + 2
                 Else
@@ -244,7 +239,6 @@ Namespace DevExpress.XtraCharts
                 r = New Rectangle(If(left, area.Left, area.Right - w), y, w, hh)
                 area = New Rectangle(If(left, area.Left + w + 4, area.Left), area.Top, area.Width - w - 4, area.Height)
             End If
-            L.LegendBounds = r
             If Not lg.BackColor.IsEmpty AndAlso lg.BackColor.A > 0 Then
                 Using b As New SolidBrush(lg.BackColor)
                     g.FillRectangle(b, r)
@@ -620,8 +614,6 @@ Namespace DevExpress.XtraCharts
                 Dim isBar As Boolean = TypeOf s.View Is BarSeriesView
                 Dim sOpts As DrawOptions = If(isBar, New BarDrawOptions(), If(TypeOf s.View Is AreaSeriesView, New AreaDrawOptions(), DirectCast(New LineDrawOptions(), DrawOptions)))
                 sOpts.Color = color
-                Dim se As New CustomDrawSeriesEventArgs(s, sOpts, New DrawOptions() With {.Color = color})
-                chart.OnCustomDrawSeries(se)
                 color = Solid(sOpts.Color)
                 Dim po As PointOptions = If(s.Label IsNot Nothing, s.Label.PointOptions, s.PointOptions)
                 Dim showLabels As Boolean = s.LabelsVisibility = DevExpress.Utils.DefaultBoolean.True

@@ -210,7 +210,6 @@ Namespace DevExpress.XtraCharts
     End Class
     Public Class HatchFillOptions
         Inherits FillOptionsBase
-        Public Property Color2 As Color = Color.Empty
     End Class
 
     ''' <summary>Setting a fill mode gives Options of the matching kind.</summary>
@@ -247,26 +246,21 @@ Namespace DevExpress.XtraCharts
         Public Property MinorVisible As Boolean
         Public Property Color As Color = Color.Empty
         Public Property MinorColor As Color = Color.Empty
-        Public ReadOnly Property LineStyle As New LineStyle()
         Public ReadOnly Property MinorLineStyle As New LineStyle()
     End Class
 
     Public Class ResolveOverlappingOptions
         Public Property AllowRotate As Boolean = True
-        Public Property AllowStagger As Boolean = True
-        Public Property AllowHide As Boolean = True
     End Class
 
     Public Class AxisLabel
         Public Property Visible As Boolean = True
         Public Property Angle As Integer
-        Public Property Antialiasing As Boolean
         Public Property EnableAntialiasing As DevExpress.Utils.DefaultBoolean
         Public Property Font As Font
         Public Property TextColor As Color = Color.Empty
         Public Property BeginText As String
         Public Property EndText As String
-        Public Property Staggered As Boolean
         Public ReadOnly Property ResolveOverlappingOptions As New ResolveOverlappingOptions()
     End Class
 
@@ -322,7 +316,6 @@ Namespace DevExpress.XtraCharts
         Public Property Pattern As String
         Public Property PointView As PointView = PointView.Values
         Public ReadOnly Property ArgumentDateTimeOptions As New DateTimeOptions()
-        Public ReadOnly Property ArgumentNumericOptions As New NumericOptions()
         Public ReadOnly Property ValueDateTimeOptions As New DateTimeOptions()
         Public ReadOnly Property ValueNumericOptions As New NumericOptions()
 
@@ -347,7 +340,6 @@ Namespace DevExpress.XtraCharts
     End Class
     Public Class PiePointOptions
         Inherits PointOptions
-        Public Property PercentOptions As New NumericOptions()
     End Class
 
     Public Class SeriesLabelBase
@@ -355,16 +347,13 @@ Namespace DevExpress.XtraCharts
         Public Property PointOptions As PointOptions = New PointOptions()
         Public Property Visible As Boolean = True
         Public Property Antialiasing As Boolean
-        Public Property EnableAntialiasing As DevExpress.Utils.DefaultBoolean
         Public Property BackColor As Color = Color.Empty
         Public Property TextColor As Color = Color.Empty
         Public Property Font As Font
         Public Property LineVisible As Boolean
-        Public Property LineLength As Integer
         Public Property ResolveOverlappingMode As ResolveOverlappingMode
         Public ReadOnly Property Border As New RectangularBorder()
         Public ReadOnly Property FillStyle As New RectangleFillStyle()
-        Public ReadOnly Property Shadow As New Shadow()
     End Class
     Public Class PointSeriesLabel
         Inherits SeriesLabelBase
@@ -374,7 +363,6 @@ Namespace DevExpress.XtraCharts
     End Class
     Public Class SideBySideBarSeriesLabel
         Inherits BarSeriesLabel
-        Public Property Position As BarSeriesLabelPosition
     End Class
     Public Enum BarSeriesLabelPosition
         Auto
@@ -415,8 +403,6 @@ Namespace DevExpress.XtraCharts
     Public Class XYDiagramSeriesViewBase
         Inherits SeriesViewBase
         Public Property AxisYName As String
-        Public Property AxisXName As String
-        Public Property Shadow As New Shadow()
     End Class
 
     Public Class MarkerOptions
@@ -426,7 +412,6 @@ Namespace DevExpress.XtraCharts
         Public Property Color As Color = Color.Empty
         Public Property BorderColor As Color = Color.Empty
         Public Property BorderVisible As Boolean = True
-        Public ReadOnly Property FillStyle As New RectangleFillStyle()
     End Class
 
     Public Class PointSeriesView
@@ -455,7 +440,6 @@ Namespace DevExpress.XtraCharts
         Public ReadOnly Property MarkerOptions As New MarkerOptions() With {.Visible = False}
         Public Property Transparency As Byte = 135
         Public ReadOnly Property Border As New RectangularBorder()
-        Public ReadOnly Property FillStyle As New RectangleFillStyle()
     End Class
 
     Public Class SwiftPlotSeriesView
@@ -482,20 +466,14 @@ Namespace DevExpress.XtraCharts
     End Class
     Public Class RangeBarSeriesView
         Inherits BarSeriesView
-        Public ReadOnly Property MinValueMarker As New MarkerOptions() With {.Visible = False}
-        Public ReadOnly Property MaxValueMarker As New MarkerOptions() With {.Visible = False}
     End Class
     Public Class OverlappedRangeBarSeriesView
-        Inherits RangeBarSeriesView
-    End Class
-    Public Class SideBySideRangeBarSeriesView
         Inherits RangeBarSeriesView
     End Class
 
     Public Class PieSeriesView
         Inherits SeriesViewBase
         Public Property SizeAsPercentage As Double = 100
-        Public Property HoleRadiusPercent As Integer
         Friend Overrides Function CreateDiagram() As Diagram
             Return New SimpleDiagram()
         End Function
@@ -516,27 +494,18 @@ Namespace DevExpress.XtraCharts
         Inherits DrawOptions
         Public ReadOnly Property Border As New RectangularBorder()
         Public ReadOnly Property FillStyle As New RectangleFillStyle()
-        Public ReadOnly Property Shadow As New Shadow()
     End Class
     Public Class PointDrawOptions
         Inherits DrawOptions
-        Public ReadOnly Property Marker As New MarkerOptions()
     End Class
     Public Class LineDrawOptions
         Inherits PointDrawOptions
-        Public ReadOnly Property LineStyle As New LineStyle()
     End Class
     Public Class AreaDrawOptions
         Inherits DrawOptions
-        Public ReadOnly Property FillStyle As New RectangleFillStyle()
-        Public ReadOnly Property Border As New RectangularBorder()
     End Class
     Public Class PieDrawOptions
         Inherits DrawOptions
-        Public ReadOnly Property FillStyle As New RectangleFillStyle()
-    End Class
-    Public Class RangeBarDrawOptions
-        Inherits BarDrawOptions
     End Class
 #End Region
 
@@ -555,7 +524,6 @@ Namespace DevExpress.XtraCharts
         Public Property DockCorner As DockCorner
         Public Property DockTargetName As String
         Public ReadOnly Property InnerIndents As New RectangleIndents()
-        Public ReadOnly Property OuterIndents As New RectangleIndents()
     End Class
 
     Public Class Annotation
@@ -574,46 +542,25 @@ Namespace DevExpress.XtraCharts
     End Class
     Public Class TextAnnotation
         Inherits Annotation
-        Public Sub New()
-        End Sub
-        Public Sub New(name As String, text As String)
-            Me.Name = name
-            Me.Text = text
-        End Sub
         Public Property Text As String
     End Class
     Public Class AnnotationCollection
         Inherits List(Of Annotation)
-        Default Public Overloads ReadOnly Property Item(name As String) As Annotation
-            Get
-                Return Me.FirstOrDefault(Function(a) a.Name = name)
-            End Get
-        End Property
     End Class
 
     Public Class PaletteEntry
         Public Sub New(color As Color, color2 As Color)
             Me.Color = color
-            Me.Color2 = color2
-        End Sub
-        Public Sub New(color As Color)
-            Me.New(color, color)
         End Sub
         Public Property Color As Color
-        Public Property Color2 As Color
     End Class
     Public Class Palette
         Inherits List(Of PaletteEntry)
-        Public Sub New(name As String)
-            Me.Name = name
-        End Sub
         Public Sub New(name As String, scaleMode As PaletteScaleMode, entries As PaletteEntry())
             Me.Name = name
-            Me.ScaleMode = scaleMode
             AddRange(entries)
         End Sub
         Public Property Name As String
-        Public Property ScaleMode As PaletteScaleMode
     End Class
     Public Class PaletteRepository
         Inherits Dictionary(Of String, Palette)

@@ -52,7 +52,6 @@ Namespace DevExpress.XtraCharts
             End Set
         End Property
         Public Property SeriesTemplate As New Series()
-        Public Property SeriesDataMember As String
         Public ReadOnly Property Titles As New ChartTitleCollection(Me)
         Public ReadOnly Property Legend As New Legend()
         Public ReadOnly Property Annotations As New AnnotationCollection()
@@ -64,9 +63,7 @@ Namespace DevExpress.XtraCharts
         Public ReadOnly Property PaletteRepository As New PaletteRepository()
         Public ReadOnly Property IndicatorsPaletteRepository As New PaletteRepository()
         Public Property PaletteName As String = "Default"
-        Public Property IndicatorsPaletteName As String
         Public Property AppearanceNameSerializable As String
-        Public Property AppearanceName As String
         Public ReadOnly Property BorderOptions As New RectangularBorder()
         Public ReadOnly Property FillStyle As New RectangleFillStyle()
         Public ReadOnly Property EmptyChartText As New EmptyChartText()
@@ -75,9 +72,7 @@ Namespace DevExpress.XtraCharts
         Public Property ToolTipEnabled As DevExpress.Utils.DefaultBoolean = DevExpress.Utils.DefaultBoolean.Default
         Public Property RuntimeSeriesSelectionMode As SeriesSelectionMode
         Public Property RuntimeHitTesting As Boolean
-        Public Property RuntimeSelection As Boolean
         Public Property SideBySideBarDistanceFixed As Integer
-        Public Property SideBySideBarDistance As Double
         Public ReadOnly Property OptionsPrint As New ChartOptionsPrint()
 
         Private _dataSource As Object
@@ -104,16 +99,11 @@ Namespace DevExpress.XtraCharts
         End Property
 
         Public Event CustomDrawSeriesPoint As CustomDrawSeriesPointEventHandler
-        Public Event CustomDrawSeries As CustomDrawSeriesEventHandler
         Public Event ObjectHotTracked As HotTrackEventHandler
-        Public Event ObjectSelected As HotTrackEventHandler
         Public Event BoundDataChanged As BoundDataChangedEventHandler
 
         Friend Sub OnCustomDrawSeriesPoint(e As CustomDrawSeriesPointEventArgs)
             RaiseEvent CustomDrawSeriesPoint(Me, e)
-        End Sub
-        Friend Sub OnCustomDrawSeries(e As CustomDrawSeriesEventArgs)
-            RaiseEvent CustomDrawSeries(Me, e)
         End Sub
 
         Public Overloads Sub BeginInit() Implements ISupportInitialize.BeginInit
@@ -127,9 +117,6 @@ Namespace DevExpress.XtraCharts
         Public Sub RefreshData()
             RaiseEvent BoundDataChanged(Me, EventArgs.Empty)
             Invalidate()
-        End Sub
-
-        Public Sub ClearSelection()
         End Sub
 
         Friend Sub Changed()
@@ -155,11 +142,6 @@ Namespace DevExpress.XtraCharts
                 _lastHit = hi
                 RaiseEvent ObjectHotTracked(Me, New HotTrackEventArgs(hi))
             End If
-        End Sub
-
-        Protected Overrides Sub OnMouseClick(e As MouseEventArgs)
-            MyBase.OnMouseClick(e)
-            RaiseEvent ObjectSelected(Me, New HotTrackEventArgs(CalcHitInfo(e.Location)))
         End Sub
 
         ''' <summary>Draws the chart into a bitmap of the control's size.</summary>
@@ -196,8 +178,6 @@ Namespace DevExpress.XtraCharts
         Private ReadOnly _owner As ChartControl
         Friend Sub New(owner As ChartControl)
             _owner = owner
-        End Sub
-        Public Sub New()
         End Sub
         ''' <summary>The series of that name, or Nothing.</summary>
         Default Public Overloads ReadOnly Property Item(name As String) As Series
@@ -252,27 +232,11 @@ Namespace DevExpress.XtraCharts
         Public Sub New()
             View = New SideBySideBarSeriesView()
         End Sub
-        Public Sub New(name As String, viewType As ViewType)
-            Me.Name = name
-            Select Case viewType
-                Case ViewType.Line : View = New LineSeriesView()
-                Case ViewType.StepLine : View = New StepLineSeriesView()
-                Case ViewType.Area : View = New AreaSeriesView()
-                Case ViewType.Point : View = New PointSeriesView()
-                Case ViewType.SwiftPlot : View = New SwiftPlotSeriesView()
-                Case ViewType.StackedBar : View = New StackedBarSeriesView()
-                Case ViewType.Pie : View = New PieSeriesView()
-                Case ViewType.Pie3D : View = New Pie3DSeriesView()
-                Case ViewType.SideBySideRangeBar, ViewType.OverlappedRangeBar : View = New OverlappedRangeBarSeriesView()
-                Case Else : View = New SideBySideBarSeriesView()
-            End Select
-        End Sub
 
         Public Property Name As String
         Public Property View As SeriesViewBase
         Public ReadOnly Property Points As New SeriesPointCollection(Me)
         Public Property ArgumentScaleType As ScaleType = ScaleType.Auto
-        Public Property ValueScaleType As ScaleType = ScaleType.Numerical
         Public Property ArgumentDataMember As String
         Public ReadOnly Property ValueDataMembers As New ValueDataMemberCollection()
         Public Property ValueDataMembersSerializable As String
@@ -304,7 +268,6 @@ Namespace DevExpress.XtraCharts
         Public Property SynchronizePointOptions As Boolean = True
         Public Property Tag As Object
         Public Property CrosshairEnabled As DevExpress.Utils.DefaultBoolean = DevExpress.Utils.DefaultBoolean.Default
-        Public Property ToolTipEnabled As DevExpress.Utils.DefaultBoolean = DevExpress.Utils.DefaultBoolean.Default
 
         ''' <summary>A copy with its own view and points, not yet in a chart.</summary>
         Public Function Clone() As Object
@@ -442,10 +405,8 @@ Namespace DevExpress.XtraCharts
         End Sub
         Public Sub New(argument As Object, values As Object(), id As Integer)
             Me.New(argument, values)
-            Me.ID = id
         End Sub
 
-        Public Property ID As Integer
         Public Property Tag As Object
         Public Property Color As Color = Color.Empty
         Public ReadOnly Property IsEmpty As Boolean
@@ -506,16 +467,6 @@ Namespace DevExpress.XtraCharts
     Public Class RectangleIndents
         Public Property Left As Integer
         Public Property Top As Integer
-        Public Property Right As Integer
-        Public Property Bottom As Integer
-        Public Property All As Integer
-            Get
-                Return Left
-            End Get
-            Set(value As Integer)
-                Left = value : Top = value : Right = value : Bottom = value
-            End Set
-        End Property
     End Class
 
     Public Class XYDiagramPaneBase
@@ -533,7 +484,6 @@ Namespace DevExpress.XtraCharts
         Public Property EnableAxisYScrolling As DevExpress.Utils.DefaultBoolean = DevExpress.Utils.DefaultBoolean.Default
         Public Property EnableAxisXZooming As DevExpress.Utils.DefaultBoolean = DevExpress.Utils.DefaultBoolean.Default
         Public Property EnableAxisYZooming As DevExpress.Utils.DefaultBoolean = DevExpress.Utils.DefaultBoolean.Default
-        Public ReadOnly Property Border As New RectangularBorder()
     End Class
 
     Public Class XYDiagramDefaultPane
@@ -545,10 +495,6 @@ Namespace DevExpress.XtraCharts
         Public ReadOnly Property DefaultPane As New XYDiagramDefaultPane()
         Public ReadOnly Property Margins As New RectangleIndents()
         Public Property Rotated As Boolean
-        Public Property EnableAxisXScrolling As Boolean
-        Public Property EnableAxisYScrolling As Boolean
-        Public Property EnableAxisXZooming As Boolean
-        Public Property EnableAxisYZooming As Boolean
         Friend MustOverride ReadOnly Property AxisX2D As Axis2D
         Friend MustOverride ReadOnly Property AxisY2D As Axis2D
         Friend Overridable ReadOnly Property SecondaryY As IList(Of SecondaryAxisY)
@@ -610,11 +556,9 @@ Namespace DevExpress.XtraCharts
         Inherits Diagram
         Public Property RotationAngleX As Integer
         Public Property RotationAngleY As Integer
-        Public Property RotationAngleZ As Integer
         Public Property RotationOrder As RotationOrder
         Public Property RotationType As RotationType
         Public Property VerticalScrollPercent As Double
-        Public Property HorizontalScrollPercent As Double
         Public Property ZoomPercent As Integer = 100
     End Class
 
@@ -626,30 +570,9 @@ Namespace DevExpress.XtraCharts
             _layout = d.LastLayout
             If _layout IsNot Nothing Then _layout.Unmap(p, _arg, _val)
         End Sub
-        Public ReadOnly Property IsEmpty As Boolean
-            Get
-                Return _layout Is Nothing OrElse Not _layout.Plot.Contains(_layout.LastUnmapped)
-            End Get
-        End Property
-        Public ReadOnly Property NumericalArgument As Double
-            Get
-                Return _arg
-            End Get
-        End Property
         Public ReadOnly Property DateTimeArgument As DateTime
             Get
                 Return ListRows.ToDate(_arg)
-            End Get
-        End Property
-        Public ReadOnly Property QualitativeArgument As String
-            Get
-                If _layout Is Nothing Then Return ""
-                Return _layout.QualitativeAt(_arg)
-            End Get
-        End Property
-        Public ReadOnly Property NumericalValue As Double
-            Get
-                Return _val
             End Get
         End Property
     End Class
@@ -673,9 +596,6 @@ Namespace DevExpress.XtraCharts
         Public ReadOnly Property InterlacedFillStyle As New RectangleFillStyle()
         Public Property Visible As Boolean = True
         Public Property Color As Color = Color.Empty
-        Public Property Thickness As Integer = 1
-        Public Property Reverse As Boolean
-        Public Property Logarithmic As Boolean
         Public Property VisibleInPanesSerializable As String
     End Class
 
@@ -701,22 +621,12 @@ Namespace DevExpress.XtraCharts
 
     Public Class SecondaryAxisY
         Inherits AxisY
-        Public Sub New()
-        End Sub
-        Public Sub New(name As String)
-            Me.Name = name
-        End Sub
         Public Property Name As String
         Public Property AxisID As Integer
     End Class
 
     Public Class SecondaryAxisYCollection
         Inherits List(Of SecondaryAxisY)
-        Default Public Overloads ReadOnly Property Item(name As String) As SecondaryAxisY
-            Get
-                Return Me.FirstOrDefault(Function(a) a.Name = name)
-            End Get
-        End Property
     End Class
 
     Public Class SwiftPlotDiagramAxis
@@ -733,7 +643,6 @@ Namespace DevExpress.XtraCharts
 
     Public Class AutoScaleBreaks
         Public Property Enabled As Boolean
-        Public Property MaxCount As Integer = 5
     End Class
 
     ''' <summary>A limit left as Nothing is taken from the data.</summary>
@@ -810,10 +719,6 @@ Namespace DevExpress.XtraCharts
             Me.MinValue = minValue
             Me.MaxValue = maxValue
         End Sub
-        Public Sub SetInternalMinMaxValues(min As Double, max As Double)
-            MinValueInternal = min
-            MaxValueInternal = max
-        End Sub
 
         ''' <summary>The limit as a coordinate; False when it comes from the data.</summary>
         Friend Function Limit(isMax As Boolean, mode As ScaleType, axisArgs As ChartLayout.ArgumentIndex, ByRef v As Double) As Boolean
@@ -845,16 +750,8 @@ Namespace DevExpress.XtraCharts
     Public Class ScrollingRange
         Public Property Auto As Boolean = True
         Public Property SideMarginsEnabled As Boolean = True
-        Public Property MinValue As Object
-        Public Property MaxValue As Object
         Public Property MinValueInternal As Double
         Public Property MaxValueInternal As Double
-        Public Property MinValueSerializable As String
-        Public Property MaxValueSerializable As String
-        Public Sub SetMinMaxValues(minValue As Object, maxValue As Object)
-            Me.MinValue = minValue
-            Me.MaxValue = maxValue
-        End Sub
     End Class
 
     Public Class ConstantLine
@@ -898,18 +795,12 @@ Namespace DevExpress.XtraCharts
         End Property
         Public Property ShowInLegend As Boolean = True
         Public Property LegendText As String
-        Public Property ShowBehind As Boolean
         Public ReadOnly Property Title As New ConstantLineTitle()
         Public ReadOnly Property LineStyle As New LineStyle()
     End Class
 
     Public Class ConstantLineCollection
         Inherits List(Of ConstantLine)
-        Default Public Overloads ReadOnly Property Item(name As String) As ConstantLine
-            Get
-                Return Me.FirstOrDefault(Function(c) c.Name = name)
-            End Get
-        End Property
     End Class
 
     Public Class AxisValueContainer
@@ -941,11 +832,6 @@ Namespace DevExpress.XtraCharts
         Public Sub New(name As String)
             Me.Name = name
         End Sub
-        Public Sub New(name As String, minValue As Object, maxValue As Object)
-            Me.Name = name
-            MinLimit.AxisValue = minValue
-            MaxLimit.AxisValue = maxValue
-        End Sub
         Public Property Name As String
         Public ReadOnly Property MinLimit As New MinStripLimit()
         Public ReadOnly Property MaxLimit As New MaxStripLimit()
@@ -958,11 +844,6 @@ Namespace DevExpress.XtraCharts
 
     Public Class StripCollection
         Inherits List(Of Strip)
-        Default Public Overloads ReadOnly Property Item(name As String) As Strip
-            Get
-                Return Me.FirstOrDefault(Function(s) s.Name = name)
-            End Get
-        End Property
     End Class
 
 #End Region
@@ -986,7 +867,6 @@ Namespace DevExpress.XtraCharts
         Public Property Font As Font
         Public Property Visible As Boolean = True
         Public Property Antialiasing As Boolean
-        Public Property EnableAntialiasing As DevExpress.Utils.DefaultBoolean
     End Class
 
     Public Class Title
@@ -996,23 +876,8 @@ Namespace DevExpress.XtraCharts
 
     Public Class ChartTitle
         Inherits Title
-        Public Sub New()
-        End Sub
-        Public Sub New(text As String)
-            Me.Text = text
-        End Sub
         Public Property Dock As ChartTitleDockStyle = ChartTitleDockStyle.Top
         Public Property Indent As Integer = 5
-        Public Property Lines As String()
-            Get
-                Return If(Text, "").Split(New String() {vbCrLf, vbLf}, StringSplitOptions.None)
-            End Get
-            Set(value As String())
-                Text = String.Join(vbCrLf, value)
-            End Set
-        End Property
-        Public Property WordWrap As Boolean
-        Public Property MaxLineCount As Integer
     End Class
 
     Public Class AxisTitle
@@ -1024,7 +889,6 @@ Namespace DevExpress.XtraCharts
 
     Public Class ConstantLineTitle
         Inherits Title
-        Public Property ShowBelowLine As Boolean
     End Class
 
     Public Class ChartTitleCollection
@@ -1071,7 +935,6 @@ Namespace DevExpress.XtraCharts
         Public Property MarkerVisible As Boolean = True
         Public Property MarkerSize As Size = New Size(20, 16)
         Public ReadOnly Property Margins As New RectangleIndents()
-        Public ReadOnly Property Padding As New RectangleIndents()
         Public ReadOnly Property Border As New RectangularBorder()
         Public ReadOnly Property FillStyle As New RectangleFillStyle()
         Public ReadOnly Property Shadow As New Shadow()
@@ -1091,10 +954,6 @@ Namespace DevExpress.XtraCharts
             _hitPoint = p
             If layout Is Nothing Then Return
             InDiagram = layout.Plot.Contains(p)
-            InLegend = layout.LegendBounds.Contains(p)
-            For Each t As KeyValuePair(Of ChartTitle, RectangleF) In layout.TitleBounds
-                If t.Value.Contains(p) Then ChartTitle = t.Key
-            Next
             Dim found As ChartLayout.PointMark = layout.Find(p)
             If found IsNot Nothing Then
                 Series = found.Series
@@ -1109,39 +968,17 @@ Namespace DevExpress.XtraCharts
         End Property
         Public ReadOnly Property InDiagram As Boolean
         Public ReadOnly Property InSeries As Boolean
-        Public ReadOnly Property InLegend As Boolean
         Public ReadOnly Property InSeriesLabel As Boolean
-        Public ReadOnly Property InChartTitle As Boolean
-            Get
-                Return ChartTitle IsNot Nothing
-            End Get
-        End Property
-        Public ReadOnly Property ChartTitle As ChartTitle
         Public ReadOnly Property Series As Series
         Public ReadOnly Property SeriesPoint As SeriesPoint
-        Public ReadOnly Property HitObject As Object
-            Get
-                If SeriesPoint IsNot Nothing Then Return Series
-                If ChartTitle IsNot Nothing Then Return ChartTitle
-                Return Nothing
-            End Get
-        End Property
     End Class
 
     Public Class HotTrackEventArgs
         Inherits EventArgs
         Friend Sub New(hi As ChartHitInfo)
             HitInfo = hi
-            [Object] = hi.HitObject
         End Sub
         Public ReadOnly Property HitInfo As ChartHitInfo
-        Public ReadOnly Property [Object] As Object
-        Public ReadOnly Property AdditionalObject As Object
-            Get
-                Return HitInfo.SeriesPoint
-            End Get
-        End Property
-        Public Property Cancel As Boolean
     End Class
     Public Delegate Sub HotTrackEventHandler(sender As Object, e As HotTrackEventArgs)
     Public Delegate Sub BoundDataChangedEventHandler(sender As Object, e As EventArgs)
@@ -1157,9 +994,7 @@ Namespace DevExpress.XtraCharts
         Public ReadOnly Property SeriesDrawOptions As DrawOptions
         Public ReadOnly Property LegendDrawOptions As DrawOptions
         Public Property LegendText As String
-        Public Property LegendTextColor As Color
     End Class
-    Public Delegate Sub CustomDrawSeriesEventHandler(sender As Object, e As CustomDrawSeriesEventArgs)
 
     Public Class CustomDrawSeriesPointEventArgs
         Inherits CustomDrawSeriesEventArgs
@@ -1170,7 +1005,6 @@ Namespace DevExpress.XtraCharts
         End Sub
         Public ReadOnly Property SeriesPoint As SeriesPoint
         Public Property LabelText As String
-        Public Property SecondLabelText As String
     End Class
     Public Delegate Sub CustomDrawSeriesPointEventHandler(sender As Object, e As CustomDrawSeriesPointEventArgs)
 

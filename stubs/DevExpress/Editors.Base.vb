@@ -39,29 +39,15 @@ Namespace DevExpress.XtraEditors
         End Sub
     End Class
 
-    Public Class XtraUserControl
-        Inherits UserControl
-        Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel
-        Public ReadOnly Property Appearance As New AppearanceObject
-    End Class
-
     Public Class StyleController
         Inherits Component
         Implements ISupportInitialize
 
-        Public Sub New()
-        End Sub
         Public Sub New(container As IContainer)
             container.Add(Me)
         End Sub
 
         Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel
-        Public ReadOnly Property Appearance As New AppearanceObject
-        Public ReadOnly Property AppearanceFocused As New AppearanceObject
-        Public ReadOnly Property AppearanceDisabled As New AppearanceObject
-        Public ReadOnly Property AppearanceReadOnly As New AppearanceObject
-        Public ReadOnly Property AppearanceDropDown As New AppearanceObject
-        Public ReadOnly Property AppearanceDropDownHeader As New AppearanceObject
         Public Property BorderStyle As Controls.BorderStyles
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
@@ -74,8 +60,6 @@ Namespace DevExpress.XtraEditors
     Friend Module EditorTips
         Friend ReadOnly Tip As New ToolTip
     End Module
-
-    Public Delegate Sub ChangingEventHandler(sender As Object, e As Controls.ChangingEventArgs)
 
     ''' <summary>
     ''' An editor: a Control holding one Windows Forms control (Inner) that shows EditValue. Properties is the
@@ -93,7 +77,6 @@ Namespace DevExpress.XtraEditors
         Protected Updating As Boolean
 
         Public Event EditValueChanged As EventHandler
-        Public Event EditValueChanging As ChangingEventHandler
 
         Public Sub New()
             _props = CreateRepositoryItem()
@@ -176,19 +159,8 @@ Namespace DevExpress.XtraEditors
         ''' <summary>Sets EditValue from the user's edit in the inner control, without writing it back.</summary>
         Protected Sub SetValueFromUser(value As Object)
             If Updating OrElse ValuesEqual(_editValue, value) Then Return
-            Dim e As New Controls.ChangingEventArgs(_editValue, value)
-            RaiseEvent EditValueChanging(Me, e)
-            If e.Cancel Then
-                Updating = True
-                Try
-                    ShowEditValue()
-                Finally
-                    Updating = False
-                End Try
-                Return
-            End If
             OldEditValue = _editValue
-            _editValue = e.NewValue
+            _editValue = value
             OnEditValueChanged()
         End Sub
 
@@ -242,15 +214,7 @@ Namespace DevExpress.XtraEditors
                 If _inner IsNot Nothing Then EditorTips.Tip.SetToolTip(_inner, value)
             End Set
         End Property
-        Public Property ErrorText As String
         Public Property EnterMoveNextControl As Boolean
-        Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel
-
-        Public Overridable ReadOnly Property IsEditorActive As Boolean
-            Get
-                Return ContainsFocus
-            End Get
-        End Property
 
         Public Overrides ReadOnly Property Focused As Boolean
             Get
@@ -300,8 +264,6 @@ Namespace DevExpress.XtraEditors.Repository
         Private _readOnly As Boolean
         Private _initCount As Integer
 
-        Public Event EditValueChanged As EventHandler
-
         Public Sub New()
             AddHandler Appearance.Changed, Sub() OnChanged()
             AddHandler AppearanceReadOnly.Changed, Sub() OnChanged()
@@ -321,7 +283,6 @@ Namespace DevExpress.XtraEditors.Repository
         Public ReadOnly Property Appearance As New AppearanceObject
         Public ReadOnly Property AppearanceReadOnly As New AppearanceObject
         Public ReadOnly Property AppearanceFocused As New AppearanceObject
-        Public ReadOnly Property AppearanceDisabled As New AppearanceObject
 
         Public Property [ReadOnly] As Boolean
             Get
@@ -337,27 +298,16 @@ Namespace DevExpress.XtraEditors.Repository
             If _initCount = 0 AndAlso OwnerEdit IsNot Nothing Then OwnerEdit.OnPropertiesChanged()
         End Sub
 
-        ' Raised by editors made from this item (grid cells, bar items) so handlers on the item hear their edits.
-        Friend Sub RaiseEditValueChanged(sender As Object)
-            RaiseEvent EditValueChanged(sender, EventArgs.Empty)
-        End Sub
-
         ''' <summary>A new editor that shows this item's settings.</summary>
         Public Function CreateEditor() As BaseEdit
             Dim ed = CreateEditorCore()
             ed.SetProperties(Me)
-            AddHandler ed.EditValueChanged, Sub(s, e) RaiseEditValueChanged(s)
             Return ed
         End Function
 
         Protected Overridable Function CreateEditorCore() As BaseEdit
             Return New TextEdit
         End Function
-
-        Public Overridable Sub Assign(item As RepositoryItem)
-            [ReadOnly] = item.ReadOnly
-            Appearance.Assign(item.Appearance)
-        End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
             _initCount += 1

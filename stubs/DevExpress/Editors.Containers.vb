@@ -10,26 +10,14 @@ Namespace DevExpress.XtraEditors
         Private Sub New()
         End Sub
 
-        Public Shared Function Show(text As String) As DialogResult
-            Return MessageBox.Show(text)
-        End Function
-        Public Shared Function Show(text As String, caption As String) As DialogResult
-            Return MessageBox.Show(text, caption)
-        End Function
         Public Shared Function Show(text As String, caption As String, buttons As MessageBoxButtons) As DialogResult
             Return MessageBox.Show(text, caption, buttons)
         End Function
         Public Shared Function Show(text As String, caption As String, buttons As MessageBoxButtons, icon As MessageBoxIcon) As DialogResult
             Return MessageBox.Show(text, caption, buttons, icon)
         End Function
-        Public Shared Function Show(text As String, caption As String, buttons As MessageBoxButtons, icon As MessageBoxIcon, defaultButton As MessageBoxDefaultButton) As DialogResult
-            Return MessageBox.Show(text, caption, buttons, icon, defaultButton)
-        End Function
         Public Shared Function Show(owner As IWin32Window, text As String) As DialogResult
             Return MessageBox.Show(owner, text)
-        End Function
-        Public Shared Function Show(owner As IWin32Window, text As String, caption As String) As DialogResult
-            Return MessageBox.Show(owner, text, caption)
         End Function
         Public Shared Function Show(owner As IWin32Window, text As String, caption As String, buttons As MessageBoxButtons) As DialogResult
             Return MessageBox.Show(owner, text, caption, buttons)
@@ -55,11 +43,9 @@ Namespace DevExpress.XtraEditors
 
         Public ReadOnly Property Appearance As New AppearanceObject
         Public Property AllowHtmlString As Boolean
-        Public Property LineVisible As Boolean
         Public Property ToolTipTitle As String
         Public Property ToolTipIconType As ToolTipIconType
         Public Property ToolTipController As ToolTipController
-        Public Property ShowLineShadow As Boolean
 
         Public Shadows Property BorderStyle As BorderStyles
             Get
@@ -136,11 +122,9 @@ Namespace DevExpress.XtraEditors
 
         Public Shadows ReadOnly Property Appearance As New AppearanceObject
         Public Property ButtonStyle As BorderStyles
-        Public Property AllowFocus As Boolean = True
         Public Property ToolTipController As ToolTipController
         Public Property SuperTip As SuperToolTip
         Public Property AllowHtmlDraw As DefaultBoolean
-        Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel
 
         Public Property ToolTip As String
             Get
@@ -263,9 +247,6 @@ Namespace DevExpress.XtraEditors
         Private _caption As String = ""
         Private _showCaption As Boolean = True
 
-        Public ReadOnly Property Appearance As New AppearanceObject
-        Public ReadOnly Property AppearanceCaption As New AppearanceObject
-        Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel
         Public Property CaptionLocation As Locations
         Public Property UseDisabledStatePainter As Boolean = True
 
@@ -305,7 +286,6 @@ Namespace DevExpress.XtraEditors
         End Sub
 
         Public ReadOnly Property Appearance As New AppearanceObject
-        Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel
         Public Property ContentImage As Image
         Public Property ContentImageAlignment As ContentAlignment
 
@@ -333,7 +313,6 @@ Namespace DevExpress.XtraEditors
         End Sub
 
         Public ReadOnly Property Appearance As New AppearanceObject
-        Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel
     End Class
 
     Public Class SplitterControl
@@ -342,9 +321,6 @@ Namespace DevExpress.XtraEditors
 
     Public Class SplitGroupPanel
         Inherits Panel
-
-        Public Property ShowCaption As Boolean
-        Public ReadOnly Property Appearance As New AppearanceObject
 
         Public Property MinSize As Integer
             Get
@@ -361,11 +337,6 @@ Namespace DevExpress.XtraEditors
 
     Public Class SplitGroupPanelCollapsedEventArgs
         Inherits EventArgs
-        Public Sub New(panel As SplitGroupPanel, collapsed As Boolean)
-            Me.Panel = panel : Me.Collapsed = collapsed
-        End Sub
-        Public ReadOnly Property Panel As SplitGroupPanel
-        Public ReadOnly Property Collapsed As Boolean
     End Class
 
     Public Delegate Sub SplitGroupPanelCollapsedEventHandler(sender As Object, e As SplitGroupPanelCollapsedEventArgs)
@@ -388,7 +359,6 @@ Namespace DevExpress.XtraEditors
         Private _layingOut As Boolean
 
         Public Event SplitGroupPanelCollapsed As SplitGroupPanelCollapsedEventHandler
-        Public Event SplitterPositionChanged As EventHandler
 
         Public Sub New()
             Controls.Add(Panel2)
@@ -400,9 +370,6 @@ Namespace DevExpress.XtraEditors
 
         Public ReadOnly Property Panel1 As New SplitGroupPanel
         Public ReadOnly Property Panel2 As New SplitGroupPanel
-        Public ReadOnly Property Appearance As New AppearanceObject
-        Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel
-        Public Property ShowCaption As Boolean
 
         Public Property Horizontal As Boolean
             Get
@@ -420,7 +387,6 @@ Namespace DevExpress.XtraEditors
             Set(value As Integer)
                 If _position = value Then Return
                 _position = value : LayoutPanels()
-                RaiseEvent SplitterPositionChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -442,15 +408,6 @@ Namespace DevExpress.XtraEditors
             End Set
         End Property
 
-        Public Property PanelVisibility As SplitPanelVisibility
-            Get
-                Return _visibility
-            End Get
-            Set(value As SplitPanelVisibility)
-                _visibility = value : LayoutPanels()
-            End Set
-        End Property
-
         ''' <summary>Hides the CollapsePanel; raises SplitGroupPanelCollapsed.</summary>
         Public Property Collapsed As Boolean
             Get
@@ -461,7 +418,7 @@ Namespace DevExpress.XtraEditors
                 _collapsed = value
                 LayoutPanels()
                 If _collapsePanel <> SplitCollapsePanel.None Then
-                    RaiseEvent SplitGroupPanelCollapsed(Me, New SplitGroupPanelCollapsedEventArgs(If(_collapsePanel = SplitCollapsePanel.Panel1, Panel1, Panel2), value))
+                    RaiseEvent SplitGroupPanelCollapsed(Me, New SplitGroupPanelCollapsedEventArgs())
                 End If
             End Set
         End Property
@@ -528,8 +485,8 @@ Namespace DevExpress.XtraEditors
 
     Public Class ListBoxDrawItemEventArgs
         Inherits EventArgs
-        Public Sub New(cache As DevExpress.Utils.GraphicsCache, appearance As AppearanceObject, bounds As Rectangle, item As Object, index As Integer, state As DrawItemState)
-            Me.Cache = cache : Me.Appearance = appearance : Me.Bounds = bounds : Me.Item = item : Me.Index = index : Me.State = state
+        Public Sub New(cache As DevExpress.Utils.GraphicsCache, appearance As AppearanceObject, bounds As Rectangle, index As Integer, state As DrawItemState)
+            Me.Cache = cache : Me.Appearance = appearance : Me.Bounds = bounds : Me.Index = index : Me.State = state
         End Sub
         Public ReadOnly Property Cache As DevExpress.Utils.GraphicsCache
         Public ReadOnly Property Graphics As Graphics
@@ -539,7 +496,6 @@ Namespace DevExpress.XtraEditors
         End Property
         Public ReadOnly Property Appearance As AppearanceObject
         Public ReadOnly Property Bounds As Rectangle
-        Public ReadOnly Property Item As Object
         Public ReadOnly Property Index As Integer
         Public ReadOnly Property State As DrawItemState
         Public Property Handled As Boolean
@@ -566,7 +522,6 @@ Namespace DevExpress.XtraEditors
         Public Property HotTrackItems As Boolean
         Public Property IncrementalSearch As Boolean
         Public Property UseDisabledStatePainter As Boolean = True
-        Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel
 
         Public Shadows Property BorderStyle As BorderStyles
             Get
@@ -595,7 +550,7 @@ Namespace DevExpress.XtraEditors
             Dim ap As New AppearanceObject
             ap.Assign(Appearance)
             ap.Font = Font
-            Dim a As New ListBoxDrawItemEventArgs(New DevExpress.Utils.GraphicsCache(e.Graphics), ap, e.Bounds, Items(e.Index), e.Index, e.State)
+            Dim a As New ListBoxDrawItemEventArgs(New DevExpress.Utils.GraphicsCache(e.Graphics), ap, e.Bounds, e.Index, e.State)
             RaiseEvent DrawItem(Me, a)
             If Not a.Handled Then
                 e.DrawBackground()
@@ -625,12 +580,6 @@ Namespace DevExpress.XtraEditors
 
         Public Overloads Function GetItemText(index As Integer) As String
             Return GetItemText(GetItem(index))
-        End Function
-
-        Public Function GetItemValue(index As Integer) As Object
-            Dim item = GetItem(index)
-            If item Is Nothing OrElse String.IsNullOrEmpty(ValueMember) Then Return item
-            Return FilterItemOnProperty(item, ValueMember)
         End Function
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit

@@ -120,16 +120,6 @@ Namespace DevExpress.XtraEditors.Controls
         ButtonClick = 4
     End Enum
 
-    Public Class ChangingEventArgs
-        Inherits CancelEventArgs
-        Public Sub New(oldValue As Object, newValue As Object)
-            Me.OldValue = oldValue
-            Me.NewValue = newValue
-        End Sub
-        Public ReadOnly Property OldValue As Object
-        Public Property NewValue As Object
-    End Class
-
     Public Class EditorButton
         Public Sub New()
             Me.New(ButtonPredefines.Combo)
@@ -144,8 +134,7 @@ Namespace DevExpress.XtraEditors.Controls
                        appearance As SerializableAppearanceObject, toolTip As String, tag As Object,
                        superTip As SuperToolTip, enableImageTransparency As Boolean)
             Me.Kind = kind : Me.Caption = caption : Me.Width = width : Me.Enabled = enabled : Me.Visible = visible
-            Me.IsLeft = isLeft : Me.ImageLocation = imageLocation : Me.Image = image : Me.Shortcut = shortcut
-            Me.ToolTip = toolTip : Me.Tag = tag : Me.SuperTip = superTip
+            Me.Image = image : Me.Tag = tag : Me.SuperTip = superTip
         End Sub
 
         Public Property Kind As ButtonPredefines
@@ -153,20 +142,9 @@ Namespace DevExpress.XtraEditors.Controls
         Public Property Width As Integer = -1
         Public Property Enabled As Boolean = True
         Public Property Visible As Boolean = True
-        Public Property IsLeft As Boolean
-        Public Property ImageLocation As ImageLocation
         Public Property Image As Image
-        Public Property Shortcut As KeyShortcut
-        Public Property ToolTip As String
         Public Property Tag As Object
         Public Property SuperTip As SuperToolTip
-        Public ReadOnly Property Appearance As New AppearanceObject
-
-        Public ReadOnly Property Index As Integer
-            Get
-                Return If(Collection Is Nothing, -1, Collection.IndexOf(Me))
-            End Get
-        End Property
 
         Friend Property Collection As EditorButtonCollection
     End Class
@@ -209,10 +187,6 @@ Namespace DevExpress.XtraEditors.Controls
 
     Public Class ClosedEventArgs
         Inherits EventArgs
-        Public Sub New(closeMode As PopupCloseMode)
-            Me.CloseMode = closeMode
-        End Sub
-        Public ReadOnly Property CloseMode As PopupCloseMode
     End Class
 
     Public Delegate Sub ClosedEventHandler(sender As Object, e As ClosedEventArgs)
@@ -250,7 +224,6 @@ Namespace DevExpress.XtraEditors.Controls
         Public Sub New(fieldName As String, caption As String, width As Integer, formatType As FormatType,
                        formatString As String, visible As Boolean, alignment As HorzAlignment, sortOrder As DevExpress.Data.ColumnSortOrder)
             Me.New(fieldName, caption, width, formatType, formatString, visible, alignment)
-            Me.SortOrder = sortOrder
         End Sub
 
         Public Property FieldName As String = ""
@@ -260,7 +233,6 @@ Namespace DevExpress.XtraEditors.Controls
         Public Property FormatString As String = ""
         Public Property Visible As Boolean = True
         Public Property Alignment As HorzAlignment
-        Public Property SortOrder As DevExpress.Data.ColumnSortOrder
     End Class
 
     Public Class LookUpColumnInfoCollection
@@ -278,8 +250,6 @@ Namespace DevExpress.XtraEditors.Controls
     End Class
 
     Public Class RadioGroupItem
-        Public Sub New()
-        End Sub
         Public Sub New(value As Object, description As String)
             Me.Value = value : Me.Description = description
         End Sub
@@ -383,9 +353,6 @@ Namespace DevExpress.XtraEditors.Mask
         Public Property BeepOnError As Boolean
         Public Property UseMaskAsDisplayFormat As Boolean
         Public Property SaveLiteral As Boolean = True
-        Public Property IgnoreMaskBlank As Boolean = True
-        Public Property ShowPlaceHolders As Boolean = True
-        Public Property PlaceHolder As Char = "_"c
     End Class
 
 End Namespace

@@ -12,7 +12,6 @@ Namespace DevExpress.XtraEditors
         Inherits BaseEdit
 
         Public Event CheckedChanged As EventHandler
-        Public Event CheckStateChanged As EventHandler
 
         Public Sub New()
             AddHandler Box.CheckStateChanged, AddressOf OnBoxChanged
@@ -88,8 +87,6 @@ Namespace DevExpress.XtraEditors
             End Try
             MyBase.OnEditValueChanged()
             RaiseEvent CheckedChanged(Me, EventArgs.Empty)
-            RaiseEvent CheckStateChanged(Me, EventArgs.Empty)
-            Properties.RaiseCheckedChanged(Me)
         End Sub
 
         Protected Friend Overrides Sub OnPropertiesChanged()
@@ -218,8 +215,6 @@ Namespace DevExpress.XtraEditors
             End Get
         End Property
 
-        Public Property Sizing As Boolean
-
         Public Property Image As Image
             Get
                 Dim b = TryCast(EditValue, Byte())
@@ -283,14 +278,6 @@ Namespace DevExpress.XtraEditors
                 EditValue = Math.Max(Properties.Minimum, Math.Min(Properties.Maximum, value))
             End Set
         End Property
-
-        Public Sub PerformStep()
-            Position += Properties.Step
-        End Sub
-
-        Public Sub Increment(value As Integer)
-            Position += value
-        End Sub
 
         Protected Overrides Sub ShowEditValue()
             Dim pb = DirectCast(Inner, ProgressBar)

@@ -18,7 +18,6 @@ Namespace DevExpress.XtraEditors.Repository
         Public ReadOnly Property EditFormat As New FormatInfo
         Public Property NullText As String = ""
         Public Property NullValuePrompt As String = ""
-        Public Property NullValuePromptShowForEmptyValue As Boolean
         Public Property AllowNullInput As DefaultBoolean = DefaultBoolean.Default
         Public Property ValidateOnEnterKey As Boolean
         Public Property UseSystemPasswordChar As Boolean
@@ -109,8 +108,6 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property ShowPopupShadow As Boolean = True
         Public Property ShowPopupCloseButton As Boolean = True
         Public Property PopupResizeMode As ResizeMode
-        Public Property CloseUpKey As KeyShortcut
-        Public Property ShowDropDown As Integer
     End Class
 
     Public Class RepositoryItemComboBox
@@ -122,9 +119,7 @@ Namespace DevExpress.XtraEditors.Repository
 
         Public ReadOnly Property Items As New ComboBoxItemCollection
         Public Property CaseSensitiveSearch As Boolean
-        Public Property HotTrackItems As Boolean = True
         Public Property DropDownRows As Integer = 7
-        Public Property Sorted As Boolean
 
         Protected Overrides Function CreateEditorCore() As BaseEdit
             Return New ComboBoxEdit
@@ -217,11 +212,6 @@ Namespace DevExpress.XtraEditors.Repository
             Return If(i < 0, Nothing, GetFieldValue(Rows(i), DisplayMember))
         End Function
 
-        Public Function GetKeyValueByDisplayValue(displayValue As Object) As Object
-            Dim i = FindRow(DisplayMember, displayValue)
-            Return If(i < 0, Nothing, GetFieldValue(Rows(i), ValueMember))
-        End Function
-
         Public Overrides Function GetDisplayText(value As Object) As String
             If _list Is Nothing Then Return MyBase.GetDisplayText(value)
             Dim i = FindRow(ValueMember, value)
@@ -235,11 +225,8 @@ Namespace DevExpress.XtraEditors.Repository
         Public ReadOnly Property Columns As New LookUpColumnInfoCollection
         Public Property ShowHeader As Boolean = True
         Public Property ShowFooter As Boolean = True
-        Public Property AutoSearchColumnIndex As Integer
         Public Property HotTrackItems As Boolean = True
         Public Property BestFitMode As BestFitMode
-        Public Property PopupWidth As Integer
-        Public Property DropDownRows As Integer = 7
 
         Public Function GetDataSourceRowIndex(column As LookUpColumnInfo, value As Object) As Integer
             Return FindRow(If(column Is Nothing, ValueMember, column.FieldName), value)
@@ -261,7 +248,6 @@ Namespace DevExpress.XtraEditors.Repository
 
     Public Class RepositoryItemTimeEdit
         Inherits RepositoryItemButtonEdit
-        Public Property TimeEditStyle As Integer
 
         Protected Overrides Function CreateEditorCore() As BaseEdit
             Return New TimeEdit
@@ -273,10 +259,6 @@ Namespace DevExpress.XtraEditors.Repository
         Public ReadOnly Property VistaTimeProperties As New RepositoryItemTimeEdit
         Public Property VistaEditTime As DefaultBoolean = DefaultBoolean.Default
         Public Property VistaDisplayMode As DefaultBoolean = DefaultBoolean.Default
-        Public Property ShowToday As Boolean = True
-        Public Property ShowClear As Boolean = True
-        Public Property MinValue As Date = Date.MinValue
-        Public Property MaxValue As Date = Date.MinValue
 
         Protected Overrides Function CreateEditorCore() As BaseEdit
             Return New DateEdit
@@ -319,8 +301,6 @@ Namespace DevExpress.XtraEditors.Repository
 
         Private _caption As String = ""
 
-        Public Event CheckedChanged As EventHandler
-
         Public Property Caption As String
             Get
                 Return _caption
@@ -340,11 +320,6 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property ValueChecked As Object = True
         Public Property ValueUnchecked As Object = False
         Public Property ValueGrayed As Object
-        Public Property NullStyle As Integer
-
-        Friend Sub RaiseCheckedChanged(sender As Object)
-            RaiseEvent CheckedChanged(sender, EventArgs.Empty)
-        End Sub
 
         Protected Overrides Function CreateEditorCore() As BaseEdit
             Return New CheckEdit
@@ -372,7 +347,6 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property ShowWebColors As Boolean = True
         Public Property ShowSystemColors As Boolean = True
         Public Property CustomColors As Color()
-        Public Property StoreColorAsInteger As Boolean
 
         Protected Overrides Function CreateEditorCore() As BaseEdit
             Return New ColorEdit
@@ -384,13 +358,6 @@ Namespace DevExpress.XtraEditors.Repository
         Public Property LinkColor As Color = Color.Blue
         Public Property Image As Image
         Public Property Caption As String = ""
-        Public Property SingleClick As Boolean
-
-        Public Event OpenLink As OpenLinkEventHandler
-
-        Friend Sub RaiseOpenLink(sender As Object, e As OpenLinkEventArgs)
-            RaiseEvent OpenLink(sender, e)
-        End Sub
 
         Protected Overrides Function CreateEditorCore() As BaseEdit
             Return New HyperLinkEdit
@@ -412,9 +379,6 @@ Namespace DevExpress.XtraEditors.Repository
         End Property
 
         Public Property PictureAlignment As ContentAlignment = ContentAlignment.MiddleCenter
-        Public Property ShowMenu As Boolean = True
-        Public Property NullText As String = ""
-        Public Property ShowZoomSubMenu As DefaultBoolean
 
         Protected Overrides Function CreateEditorCore() As BaseEdit
             Return New PictureEdit
@@ -423,8 +387,6 @@ Namespace DevExpress.XtraEditors.Repository
 
     Public Class RepositoryItemImageEdit
         Inherits RepositoryItemPopupBase
-        Public Property SizeMode As PictureSizeMode
-        Public Property ShowMenu As Boolean = True
 
         Protected Overrides Function CreateEditorCore() As BaseEdit
             Return New PictureEdit
@@ -455,7 +417,6 @@ Namespace DevExpress.XtraEditors.Repository
 
         Public Property [Step] As Integer = 10
         Public Property ShowTitle As Boolean
-        Public Property PercentView As Boolean = True
 
         Protected Overrides Function CreateEditorCore() As BaseEdit
             Return New ProgressBarControl
@@ -486,8 +447,6 @@ Namespace DevExpress.XtraEditors.Repository
 
         Public Property TickStyle As TickStyle = TickStyle.BottomRight
         Public Property TickFrequency As Integer = 1
-        Public Property SmallChange As Integer = 1
-        Public Property LargeChange As Integer = 5
     End Class
 
     Public Class RepositoryItemRangeTrackBar

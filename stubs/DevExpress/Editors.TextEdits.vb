@@ -80,36 +80,6 @@ Namespace DevExpress.XtraEditors
             If Box IsNot Nothing Then Box.SelectAll()
         End Sub
 
-        Public Sub DeselectAll()
-            If Box IsNot Nothing Then Box.DeselectAll()
-        End Sub
-
-        Public Property SelectionStart As Integer
-            Get
-                Return If(Box Is Nothing, 0, Box.SelectionStart)
-            End Get
-            Set(value As Integer)
-                If Box IsNot Nothing Then Box.SelectionStart = value
-            End Set
-        End Property
-
-        Public Property SelectionLength As Integer
-            Get
-                Return If(Box Is Nothing, 0, Box.SelectionLength)
-            End Get
-            Set(value As Integer)
-                If Box IsNot Nothing Then Box.SelectionLength = value
-            End Set
-        End Property
-
-        Public Property SelectedText As String
-            Get
-                Return If(Box Is Nothing, "", Box.SelectedText)
-            End Get
-            Set(value As String)
-                If Box IsNot Nothing Then Box.SelectedText = value
-            End Set
-        End Property
     End Class
 
     Public Class MemoEdit
@@ -143,7 +113,6 @@ Namespace DevExpress.XtraEditors
         Private ReadOnly _buttonPanel As New FlowLayoutPanel With {.Dock = DockStyle.Right, .AutoSize = True, .WrapContents = False, .Margin = Padding.Empty, .Padding = Padding.Empty}
 
         Public Event ButtonClick As ButtonPressedEventHandler
-        Public Event ButtonPressed As ButtonPressedEventHandler
 
         Public Sub New()
             Controls.Add(_buttonPanel)
@@ -206,11 +175,10 @@ Namespace DevExpress.XtraEditors
             End Select
         End Function
 
-        ''' <summary>Raises ButtonPressed and ButtonClick here and on Properties, as a click on the button does.</summary>
+        ''' <summary>Raises ButtonClick here, and ButtonPressed and ButtonClick on Properties, as a click on the button does.</summary>
         Public Sub PerformClick(button As EditorButton)
             If Properties.ReadOnly Then Return
             Dim e As New ButtonPressedEventArgs(button)
-            RaiseEvent ButtonPressed(Me, e)
             RaiseEvent ButtonClick(Me, e)
             Properties.RaiseButtonClick(Me, e)
             If button IsNot Nothing AndAlso (button.Kind = ButtonPredefines.Combo OrElse button.Kind = ButtonPredefines.DropDown) Then OnDropDownButton()
@@ -225,8 +193,6 @@ Namespace DevExpress.XtraEditors
 
         Public Event Closed As ClosedEventHandler
         Public Event QueryPopUp As CancelEventHandler
-        Public Event QueryCloseUp As CancelEventHandler
-        Public Event Popup As EventHandler
 
         Protected Overrides Function CreateRepositoryItem() As RepositoryItem
             Return New RepositoryItemPopupBase
@@ -257,7 +223,6 @@ Namespace DevExpress.XtraEditors
             RaiseEvent QueryPopUp(Me, e)
             If e.Cancel Then Return
             OpenPopup()
-            RaiseEvent Popup(Me, EventArgs.Empty)
         End Sub
 
         Protected Overridable Sub OpenPopup()
@@ -271,14 +236,8 @@ Namespace DevExpress.XtraEditors
         End Sub
 
         Protected Sub RaiseClosed(mode As PopupCloseMode)
-            RaiseEvent Closed(Me, New ClosedEventArgs(mode))
+            RaiseEvent Closed(Me, New ClosedEventArgs())
         End Sub
-
-        Protected Function RaiseQueryCloseUp() As Boolean
-            Dim e As New CancelEventArgs
-            RaiseEvent QueryCloseUp(Me, e)
-            Return Not e.Cancel
-        End Function
 
         Protected Overrides Sub OnDropDownButton()
             ShowPopup()
@@ -290,7 +249,6 @@ Namespace DevExpress.XtraEditors
         Inherits PopupBaseEdit
 
         Public Event SelectedIndexChanged As EventHandler
-        Public Event SelectedValueChanged As EventHandler
 
         Public Sub New()
             Dim cb = Combo
@@ -376,7 +334,6 @@ Namespace DevExpress.XtraEditors
             If i = _lastIndex Then Return
             _lastIndex = i
             RaiseEvent SelectedIndexChanged(Me, EventArgs.Empty)
-            RaiseEvent SelectedValueChanged(Me, EventArgs.Empty)
         End Sub
 
         Public Property SelectedIndex As Integer
@@ -639,8 +596,6 @@ Namespace DevExpress.XtraEditors
     Public Class SpinEdit
         Inherits ButtonEdit
 
-        Public Event ValueChanged As EventHandler
-
         Public Sub New()
             AddHandler Spin.ValueChanged, AddressOf OnSpinChanged
             EditValue = 0D
@@ -722,18 +677,11 @@ Namespace DevExpress.XtraEditors
         Private Sub OnSpinChanged(sender As Object, e As EventArgs)
             If Not Updating Then SetValueFromUser(Spin.Value)
         End Sub
-
-        Protected Overrides Sub OnEditValueChanged()
-            MyBase.OnEditValueChanged()
-            RaiseEvent ValueChanged(Me, EventArgs.Empty)
-        End Sub
     End Class
 
     ''' <summary>A colour editor: a button showing the colour that opens a ColorDialog.</summary>
     Public Class ColorEdit
         Inherits PopupBaseEdit
-
-        Public Event ColorChanged As EventHandler
 
         Public Sub New()
             AddHandler Inner.Click, Sub() ShowPopup()
@@ -787,11 +735,6 @@ Namespace DevExpress.XtraEditors
             End Using
             RaiseClosed(PopupCloseMode.Normal)
         End Sub
-
-        Protected Overrides Sub OnEditValueChanged()
-            MyBase.OnEditValueChanged()
-            RaiseEvent ColorChanged(Me, EventArgs.Empty)
-        End Sub
     End Class
 
     ''' <summary>A link on a LinkLabel; a click raises OpenLink and, unless handled, starts the link.</summary>
@@ -838,7 +781,6 @@ Namespace DevExpress.XtraEditors
         Public Sub PerformOpenLink()
             Dim e As New OpenLinkEventArgs(EditValue)
             RaiseEvent OpenLink(Me, e)
-            Properties.RaiseOpenLink(Me, e)
             If e.Handled OrElse e.EditValue Is Nothing Then Return
             Try
                 Process.Start(Convert.ToString(e.EditValue))
@@ -853,9 +795,6 @@ Namespace DevExpress.XtraEditors
 
         Private _drop As ToolStripDropDown
         Private _host As ToolStripControlHost
-
-        Public Event QueryResultValue As QueryResultValueEventHandler
-        Public Event QueryDisplayText As QueryDisplayTextEventHandler
 
         Protected Overrides Function CreateRepositoryItem() As RepositoryItem
             Return New RepositoryItemPopupContainerEdit
@@ -895,41 +834,15 @@ Namespace DevExpress.XtraEditors
         End Sub
 
         Private Sub OnDropClosed(e As ToolStripDropDownClosedEventArgs)
-            Dim q As New QueryResultValueEventArgs(EditValue)
-            RaiseEvent QueryResultValue(Me, q)
-            If Not Object.Equals(q.Value, EditValue) Then SetValueFromUser(q.Value)
-            Dim t As New QueryDisplayTextEventArgs(EditValue, Properties.GetDisplayText(EditValue))
-            RaiseEvent QueryDisplayText(Me, t)
             Updating = True
             Try
-                Inner.Text = t.DisplayText
+                Inner.Text = Properties.GetDisplayText(EditValue)
             Finally
                 Updating = False
             End Try
             RaiseClosed(If(e.CloseReason = ToolStripDropDownCloseReason.CloseCalled, PopupCloseMode.Normal, PopupCloseMode.Cancel))
         End Sub
     End Class
-
-    Public Class QueryResultValueEventArgs
-        Inherits EventArgs
-        Public Sub New(value As Object)
-            Me.Value = value
-        End Sub
-        Public Property Value As Object
-    End Class
-
-    Public Delegate Sub QueryResultValueEventHandler(sender As Object, e As QueryResultValueEventArgs)
-
-    Public Class QueryDisplayTextEventArgs
-        Inherits EventArgs
-        Public Sub New(editValue As Object, displayText As String)
-            Me.EditValue = editValue : Me.DisplayText = displayText
-        End Sub
-        Public ReadOnly Property EditValue As Object
-        Public Property DisplayText As String
-    End Class
-
-    Public Delegate Sub QueryDisplayTextEventHandler(sender As Object, e As QueryDisplayTextEventArgs)
 
     Public Class PopupContainerControl
         Inherits PanelControl

@@ -144,29 +144,22 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
     Public Class FooterCellCustomDrawEventArgs
         Inherits EventArgs
-        Public Sub New(graphics As Graphics, column As GridColumn, info As FooterCellInfoArgs, appearance As AppearanceObject)
-            Me.Graphics = graphics
+        Public Sub New(column As GridColumn, info As FooterCellInfoArgs, appearance As AppearanceObject)
             Me.Column = column
             Me.Info = info
             Me.Appearance = appearance
         End Sub
-        Public ReadOnly Property Graphics As Graphics
         Public ReadOnly Property Column As GridColumn
         Public ReadOnly Property Info As FooterCellInfoArgs
         Public ReadOnly Property Appearance As AppearanceObject
-        Public ReadOnly Property Bounds As Rectangle
-            Get
-                Return Info.Bounds
-            End Get
-        End Property
         Public Property Handled As Boolean
     End Class
 
     Public Class GridView
         Inherits ColumnView
 
-        Private Const Invalid As Integer = DevExpress.XtraGrid.GridControl.InvalidRowHandle
-        Private Const NewItem As Integer = DevExpress.XtraGrid.GridControl.NewItemRowHandle
+        Private Const Invalid As Integer = Integer.MinValue
+        Private Const NewItem As Integer = Integer.MinValue + 1
         Private _newItem As Object
         Private _addingNew As Boolean
         Private _list As IList
@@ -445,7 +438,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 End Try
                 _syncing = False
             End If
-            If raise AndAlso (prev <> rowHandle OrElse force) Then RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, rowHandle))
+            If raise AndAlso (prev <> rowHandle OrElse force) Then RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(rowHandle))
         End Sub
 
         Friend Overrides Sub RestoreFocus()
@@ -582,7 +575,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Private Function ItemValue(item As Object, listIndex As Integer, column As GridColumn) As Object
             If column.UnboundType <> UnboundColumnType.Bound Then
-                Dim e As New CustomColumnDataEventArgs(column, listIndex, item, Nothing, True)
+                Dim e As New CustomColumnDataEventArgs(column, listIndex, Nothing, True)
                 RaiseEvent CustomUnboundColumnData(Me, e)
                 Return e.Value
             End If
@@ -996,8 +989,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 ApplyAppearance(a, e.CellStyle)
             End If
             If CustomDrawCellEvent IsNot Nothing Then
-                Dim info As New GridCellInfo(c, h, GetRowCellValue(h, c), New AppearanceObject With {.Font = e.CellStyle.Font})
-                Dim args As New RowCellCustomDrawEventArgs(info, Convert.ToString(e.Value))
+                Dim info As New GridCellInfo(c, GetRowCellValue(h, c), New AppearanceObject With {.Font = e.CellStyle.Font})
+                Dim args As New RowCellCustomDrawEventArgs(info)
                 RaiseEvent CustomDrawCell(Me, args)
                 ApplyAppearance(info.Appearance, e.CellStyle)
             End If
@@ -1042,7 +1035,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 Dim first = c.Summary.First(Function(s) s.SummaryType <> SummaryItemType.None)
                 Dim info As New FooterCellInfoArgs With {.Column = c, .Value = TotalValue(first, c), .DisplayText = FooterText(c), .Bounds = New Rectangle(r.X, 2, r.Width, footer.Height - 4)}
                 Dim a As New AppearanceObject With {.Font = font, .ForeColor = SystemColors.ControlText}
-                Dim args As New FooterCellCustomDrawEventArgs(g, c, info, a)
+                Dim args As New FooterCellCustomDrawEventArgs(c, info, a)
                 RaiseEvent CustomDrawFooterCell(Me, args)
                 If args.Handled Then Continue For
                 g.DrawRectangle(SystemPens.ControlDark, info.Bounds.X, info.Bounds.Y, info.Bounds.Width - 2, info.Bounds.Height - 1)
@@ -1098,14 +1091,12 @@ Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
     End Class
 
     Public Class GridCellInfo
-        Public Sub New(column As GridColumn, rowHandle As Integer, cellValue As Object, appearance As AppearanceObject)
+        Public Sub New(column As GridColumn, cellValue As Object, appearance As AppearanceObject)
             Me.Column = column
-            Me.RowHandle = rowHandle
             Me.CellValue = cellValue
             Me.Appearance = appearance
         End Sub
         Public ReadOnly Property Column As GridColumn
-        Public ReadOnly Property RowHandle As Integer
         Public ReadOnly Property CellValue As Object
         Public ReadOnly Property Appearance As AppearanceObject
     End Class

@@ -29,33 +29,24 @@ Namespace DevExpress.XtraGrid.Views.Base
 
     Public Class FocusedRowChangedEventArgs
         Inherits EventArgs
-        Public Sub New(prevFocusedRowHandle As Integer, focusedRowHandle As Integer)
-            Me.PrevFocusedRowHandle = prevFocusedRowHandle
+        Public Sub New(focusedRowHandle As Integer)
             Me.FocusedRowHandle = focusedRowHandle
         End Sub
-        Public ReadOnly Property PrevFocusedRowHandle As Integer
         Public ReadOnly Property FocusedRowHandle As Integer
     End Class
 
     ''' <summary>Asks for (IsGetData) the value of an unbound column in a row of the data source.</summary>
     Public Class CustomColumnDataEventArgs
         Inherits EventArgs
-        Public Sub New(column As GridColumn, listSourceRowIndex As Integer, row As Object, value As Object, isGetData As Boolean)
+        Public Sub New(column As GridColumn, listSourceRowIndex As Integer, value As Object, isGetData As Boolean)
             Me.Column = column
             Me.ListSourceRowIndex = listSourceRowIndex
-            Me.Row = row
             Me.Value = value
             Me.IsGetData = isGetData
         End Sub
         Public ReadOnly Property Column As GridColumn
         Public ReadOnly Property ListSourceRowIndex As Integer
-        Public ReadOnly Property Row As Object
         Public ReadOnly Property IsGetData As Boolean
-        Public ReadOnly Property IsSetData As Boolean
-            Get
-                Return Not IsGetData
-            End Get
-        End Property
         Public Property Value As Object
     End Class
 
@@ -85,33 +76,10 @@ Namespace DevExpress.XtraGrid.Views.Base
 
     Public Class RowCellCustomDrawEventArgs
         Inherits EventArgs
-        Public Sub New(cell As GridCellInfo, displayText As String)
+        Public Sub New(cell As GridCellInfo)
             Me.Cell = cell
-            Me.DisplayText = displayText
         End Sub
         Public ReadOnly Property Cell As Object
-        Public ReadOnly Property Column As GridColumn
-            Get
-                Return CType(Cell, GridCellInfo).Column
-            End Get
-        End Property
-        Public ReadOnly Property RowHandle As Integer
-            Get
-                Return CType(Cell, GridCellInfo).RowHandle
-            End Get
-        End Property
-        Public ReadOnly Property CellValue As Object
-            Get
-                Return CType(Cell, GridCellInfo).CellValue
-            End Get
-        End Property
-        Public ReadOnly Property Appearance As DevExpress.Utils.AppearanceObject
-            Get
-                Return CType(Cell, GridCellInfo).Appearance
-            End Get
-        End Property
-        Public Property DisplayText As String
-        Public Property Handled As Boolean
     End Class
 
     ''' <summary>A view of a GridControl. The export calls write its visible rows and columns to a file.</summary>

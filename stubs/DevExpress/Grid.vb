@@ -42,9 +42,6 @@ Namespace DevExpress.XtraGrid
         Inherits UserControl
         Implements ISupportInitialize
 
-        Public Const InvalidRowHandle As Integer = Integer.MinValue
-        Public Const NewItemRowHandle As Integer = Integer.MinValue + 1
-
         Friend ReadOnly Grid As New GridDataGridView
         Friend ReadOnly Footer As New GridFooterPanel
         Friend ReadOnly Caption As New Label
@@ -214,8 +211,6 @@ Namespace DevExpress.XtraGrid
 
     Public Class GridColumnSummaryItem
         Inherits GridSummaryItem
-        Public Sub New()
-        End Sub
         Public Sub New(summaryType As SummaryItemType, fieldName As String, displayFormat As String)
             MyBase.New(summaryType, fieldName, displayFormat)
         End Sub
@@ -227,17 +222,13 @@ Namespace DevExpress.XtraGrid
 
     Public Class GridGroupSummaryItem
         Inherits GridSummaryItem
-        Public Sub New()
-        End Sub
         Public Sub New(summaryType As SummaryItemType, fieldName As String, showInGroupColumnFooter As GridColumn, displayFormat As String)
             MyBase.New(summaryType, fieldName, displayFormat)
-            Me.ShowInGroupColumnFooter = showInGroupColumnFooter
         End Sub
         Public Sub New(summaryType As SummaryItemType, fieldName As String, showInGroupColumnFooter As GridColumn, displayFormat As String, tag As Object)
             Me.New(summaryType, fieldName, showInGroupColumnFooter, displayFormat)
             Me.Tag = tag
         End Sub
-        Public Property ShowInGroupColumnFooter As GridColumn
     End Class
 
     Public Class GridSummaryItemCollection

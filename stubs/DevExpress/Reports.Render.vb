@@ -285,7 +285,6 @@ Namespace DevExpress.XtraReports.UI
             End If
             PrintDraw.Borders(_g, r, c.Borders, c.BorderColor, c.BorderWidth)
             DrawControls(c.Controls, units.X, units.Y)
-            c.OnAfterPrint()
         End Sub
 
         Private Sub DrawTable(t As XRTable, units As RectangleF)

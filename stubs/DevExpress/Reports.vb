@@ -47,7 +47,6 @@ Namespace DevExpress.XtraReports.UI
         Public Property UseBackColor As Boolean = True
         Public Property UseBorders As Boolean = True
         Public Property UseBorderColor As Boolean = True
-        Public Property UseBorderWidth As Boolean = True
         Public Property UseBorderDashStyle As Boolean = True
         Public Property UsePadding As Boolean = True
         Public Property UseTextAlignment As Boolean = True
@@ -62,7 +61,6 @@ Namespace DevExpress.XtraReports.UI
         Public Property Func As SummaryFunc = SummaryFunc.Sum
         Public Property Running As SummaryRunning = SummaryRunning.None
         Public Property FormatString As String
-        Public Property IgnoreNullValues As Boolean
     End Class
 
     ''' <summary>Binds a control property (Text) to a field of a data source, with an optional format string.</summary>
@@ -108,7 +106,6 @@ Namespace DevExpress.XtraReports.UI
         Public Property Font As Font
         Public Property ForeColor As Color = Color.Empty
         Public Property BackColor As Color = Color.Empty
-        Public Property BorderColor As Color = Color.Empty
         Public Property Visible As DevExpress.Utils.DefaultBoolean = DevExpress.Utils.DefaultBoolean.Default
     End Class
 
@@ -117,8 +114,6 @@ Namespace DevExpress.XtraReports.UI
         Inherits Component
         Public Property Name As String
         Public Property Condition As String
-        Public Property DataSource As Object
-        Public Property DataMember As String
         Public ReadOnly Property Formatting As New Formatting()
     End Class
 
@@ -173,11 +168,7 @@ Namespace DevExpress.XtraReports.UI
         Public Overridable Property Text As String = ""
         Public Property Visible As Boolean = True
         Public Property Tag As Object
-        Public Property CanGrow As Boolean = True
-        Public Property CanShrink As Boolean
         Public Property WordWrap As Boolean = True
-        Public Property KeepTogether As Boolean
-        Public Property NavigateUrl As String
         Public Property BorderDashStyle As BorderDashStyle
         Public ReadOnly Property Controls As XRControlCollection
         Public ReadOnly Property DataBindings As New XRBindingCollection()
@@ -306,7 +297,6 @@ Namespace DevExpress.XtraReports.UI
         End Property
 
         Public Event BeforePrint As PrintEventHandler
-        Public Event AfterPrint As EventHandler
 
         ''' <summary>Raises BeforePrint; False when a handler cancels the printing of this control.</summary>
         Friend Function OnBeforePrint() As Boolean
@@ -314,15 +304,11 @@ Namespace DevExpress.XtraReports.UI
             RaiseEvent BeforePrint(Me, e)
             Return Not e.Cancel
         End Function
-        Friend Sub OnAfterPrint()
-            RaiseEvent AfterPrint(Me, EventArgs.Empty)
-        End Sub
     End Class
 
     Public Class XRLabel
         Inherits XRControl
         Public Property Multiline As Boolean
-        Public Property AutoWidth As Boolean
         Public Property Angle As Single
         Public Property Summary As New XRSummary()
     End Class
@@ -383,7 +369,6 @@ Namespace DevExpress.XtraReports.UI
         Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
         Public Property Image As Image
-        Public Property ImageUrl As String
         Public Property Sizing As ImageSizeMode = ImageSizeMode.Normal
     End Class
 
@@ -391,7 +376,6 @@ Namespace DevExpress.XtraReports.UI
         Inherits XRControl
         Public Property LineWidth As Integer = 1
         Public Property LineDirection As LineDirection = LineDirection.Horizontal
-        Public Property LineStyle As Drawing2D.DashStyle = Drawing2D.DashStyle.Solid
     End Class
 
     Public Class XRPanel
@@ -406,11 +390,9 @@ Namespace DevExpress.XtraReports.UI
 
         Public Sub New()
             AddHandler Chart.CustomDrawSeriesPoint, Sub(s, e) RaiseEvent CustomDrawSeriesPoint(Me, e)
-            AddHandler Chart.CustomDrawSeries, Sub(s, e) RaiseEvent CustomDrawSeries(Me, e)
         End Sub
 
         Public Event CustomDrawSeriesPoint As DevExpress.XtraCharts.CustomDrawSeriesPointEventHandler
-        Public Event CustomDrawSeries As DevExpress.XtraCharts.CustomDrawSeriesEventHandler
 
         Public ReadOnly Property Series As DevExpress.XtraCharts.SeriesCollection
             Get
@@ -437,11 +419,6 @@ Namespace DevExpress.XtraReports.UI
             Set(value As DevExpress.XtraCharts.Diagram)
                 Chart.Diagram = value
             End Set
-        End Property
-        Public ReadOnly Property Titles As DevExpress.XtraCharts.ChartTitleCollection
-            Get
-                Return Chart.Titles
-            End Get
         End Property
         Public ReadOnly Property Legend As DevExpress.XtraCharts.Legend
             Get
@@ -472,7 +449,6 @@ Namespace DevExpress.XtraReports.UI
             End Set
         End Property
         Public Property IndicatorsPaletteName As String
-        Public Property AppearanceName As String
         Public Property SideBySideEqualBarWidth As Boolean
         Public Property DataSource As Object
             Get
@@ -542,19 +518,15 @@ Namespace DevExpress.XtraReports.UI
 
     Public Class DataSourceRowEventArgs
         Inherits EventArgs
-        Public Sub New(currentRow As Integer, rowCount As Integer)
+        Public Sub New(currentRow As Integer)
             Me.CurrentRow = currentRow
-            Me.RowCount = rowCount
         End Sub
         Public ReadOnly Property CurrentRow As Integer
-        Public ReadOnly Property RowCount As Integer
     End Class
     Public Delegate Sub DataSourceRowEventHandler(sender As Object, e As DataSourceRowEventArgs)
 
     Public Class XRDesignerOptions
         Public Property ShowDesignerHints As Boolean = True
-        Public Property ShowExportWarnings As Boolean = True
-        Public Property ShowPrintingWarnings As Boolean = True
     End Class
 
     Public Class XtraReport
@@ -578,14 +550,6 @@ Namespace DevExpress.XtraReports.UI
         Public Property Landscape As Boolean
         Public Property Version As String
         Public Property DisplayName As String
-        Public Property ReportUnit As ReportUnit
-            Get
-                Return If(Dpi = 254, ReportUnit.TenthsOfAMillimeter, If(Dpi = 96, ReportUnit.Pixels, ReportUnit.HundredthsOfAnInch))
-            End Get
-            Set(value As ReportUnit)
-                _dpi = If(value = ReportUnit.TenthsOfAMillimeter, 254, If(value = ReportUnit.Pixels, 96, 100))
-            End Set
-        End Property
         ''' <summary>Report units per inch. When not set, taken from the page width against the paper's width.</summary>
         Public Property Dpi As Single
             Get
@@ -600,7 +564,7 @@ Namespace DevExpress.XtraReports.UI
 
         Public Event DataSourceRowChanged As DataSourceRowEventHandler
         Friend Sub OnDataSourceRowChanged(row As Integer, count As Integer)
-            RaiseEvent DataSourceRowChanged(Me, New DataSourceRowEventArgs(row, count))
+            RaiseEvent DataSourceRowChanged(Me, New DataSourceRowEventArgs(row))
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
@@ -624,13 +588,6 @@ Namespace DevExpress.XtraReports.UI
         End Sub
         Public Sub ShowRibbonPreviewDialog()
             ShowPreviewDialog()
-        End Sub
-        Public Sub ShowPreview()
-            Dim w As New PreviewWindow(If(DisplayName, If(Name, Me.GetType().Name)), Pages())
-            w.Show()
-        End Sub
-        Public Sub ShowRibbonPreview()
-            ShowPreview()
         End Sub
     End Class
 

@@ -38,10 +38,6 @@ Namespace DevExpress.XtraBars.Ribbon
 
     Public Class RibbonPageGroupEventArgs
         Inherits EventArgs
-        Public Sub New(group As RibbonPageGroup)
-            PageGroup = group
-        End Sub
-        Public ReadOnly Property PageGroup As RibbonPageGroup
     End Class
 
     Public Delegate Sub RibbonPageGroupEventHandler(sender As Object, e As RibbonPageGroupEventArgs)
@@ -52,9 +48,6 @@ Namespace DevExpress.XtraBars.Ribbon
 
     Public Class RibbonCustomizationMenuEventArgs
         Inherits EventArgs
-        Public Sub New(hitInfo As RibbonHitInfo)
-            Me.HitInfo = hitInfo
-        End Sub
         Public ReadOnly Property HitInfo As RibbonHitInfo
         Public Property ShowCustomizationMenu As Boolean = True
     End Class
@@ -164,7 +157,6 @@ Namespace DevExpress.XtraBars.Ribbon
         Public Property Name As String = ""
         Public Property AllowTextClipping As Boolean = True
         Public Property ImageIndex As Integer = -1
-        Public Property Glyph As Image
         Public Property ShowCaptionButton As Boolean = True
         Public ReadOnly Property ItemLinks As New BarItemLinkCollection
 
@@ -189,7 +181,7 @@ Namespace DevExpress.XtraBars.Ribbon
         End Property
 
         Friend Sub RaiseCaptionButtonClick()
-            RaiseEvent CaptionButtonClick(Me, New RibbonPageGroupEventArgs(Me))
+            RaiseEvent CaptionButtonClick(Me, New RibbonPageGroupEventArgs())
         End Sub
 
         Private Sub Changed()
@@ -259,9 +251,6 @@ Namespace DevExpress.XtraBars.Ribbon
     Public Class ApplicationMenu
         Inherits Component
         Implements ISupportInitialize
-
-        Public Sub New()
-        End Sub
 
         Public Sub New(container As IContainer)
             container.Add(Me)
@@ -476,8 +465,6 @@ Namespace DevExpress.XtraBars.Ribbon.Gallery
 
     Public Class GalleryItemAppearances
         Public ReadOnly Property Normal As New DevExpress.Utils.AppearanceObject
-        Public ReadOnly Property Hovered As New DevExpress.Utils.AppearanceObject
-        Public ReadOnly Property Pressed As New DevExpress.Utils.AppearanceObject
     End Class
 
     Public Class GalleryAppearances

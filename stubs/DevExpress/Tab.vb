@@ -6,11 +6,6 @@ Namespace DevExpress.XtraTab
 
     Public Class TabPageChangedEventArgs
         Inherits EventArgs
-        Public Sub New(prevPage As XtraTabPage, page As XtraTabPage)
-            Me.PrevPage = prevPage : Me.Page = page
-        End Sub
-        Public ReadOnly Property PrevPage As XtraTabPage
-        Public ReadOnly Property Page As XtraTabPage
     End Class
 
     Public Delegate Sub TabPageChangedEventHandler(sender As Object, e As TabPageChangedEventArgs)
@@ -119,7 +114,7 @@ Namespace DevExpress.XtraTab
             If cur Is _prev Then Return
             Dim prev As XtraTabPage = _prev
             _prev = cur
-            RaiseEvent SelectedPageChanged(Me, New TabPageChangedEventArgs(prev, cur))
+            RaiseEvent SelectedPageChanged(Me, New TabPageChangedEventArgs())
         End Sub
     End Class
 

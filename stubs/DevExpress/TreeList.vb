@@ -40,21 +40,10 @@ Namespace DevExpress.XtraTreeList
 
     Public Class NodeEventArgs
         Inherits EventArgs
-        Public Sub New(node As TreeListNode)
-            Me.Node = node
-        End Sub
-        Public ReadOnly Property Node As TreeListNode
     End Class
 
     Public Class CheckNodeEventArgs
         Inherits NodeEventArgs
-        Public Sub New(node As TreeListNode, prevState As CheckState, state As CheckState)
-            MyBase.New(node)
-            Me.PrevState = prevState
-            Me.State = state
-        End Sub
-        Public ReadOnly Property PrevState As CheckState
-        Public Property State As CheckState
         Public Property CanCheck As Boolean = True
     End Class
 
@@ -144,7 +133,7 @@ Namespace DevExpress.XtraTreeList
             MyBase.OnBeforeCheck(e)
             Dim node = TryCast(e.Node, TreeListNode)
             If node Is Nothing Then Return
-            Dim args As New CheckNodeEventArgs(node, If(node.Checked, CheckState.Checked, CheckState.Unchecked), If(node.Checked, CheckState.Unchecked, CheckState.Checked))
+            Dim args As New CheckNodeEventArgs()
             RaiseEvent BeforeCheckNode(Me, args)
             If Not args.CanCheck Then e.Cancel = True
         End Sub
@@ -158,7 +147,7 @@ Namespace DevExpress.XtraTreeList
                     If child.Checked <> node.Checked Then child.Checked = node.Checked
                 Next
             End If
-            RaiseEvent AfterCheckNode(Me, New NodeEventArgs(node))
+            RaiseEvent AfterCheckNode(Me, New NodeEventArgs())
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
@@ -175,22 +164,6 @@ End Namespace
 
 Namespace DevExpress.XtraTreeList.Columns
 
-    Public Class TreeListOptionsColumn
-        Public Property AllowEdit As Boolean = True
-        Public Property AllowFocus As Boolean = True
-        Public Property AllowGroup As DefaultBoolean = DefaultBoolean.Default
-        Public Property AllowIncrementalSearch As Boolean = True
-        Public Property AllowMerge As DefaultBoolean = DefaultBoolean.Default
-        Public Property AllowMove As Boolean = True
-        Public Property AllowShowHide As Boolean = True
-        Public Property AllowSize As Boolean = True
-        Public Property AllowSort As DefaultBoolean = DefaultBoolean.Default
-        Public Property FixedWidth As Boolean
-        Public Property [ReadOnly] As Boolean
-        Public Property ShowInCustomizationForm As Boolean = True
-        Public Property TabStop As Boolean = True
-    End Class
-
     <DesignTimeVisible(False), ToolboxItem(False)>
     Public Class TreeListColumn
         Inherits Component
@@ -201,7 +174,6 @@ Namespace DevExpress.XtraTreeList.Columns
         Public Property VisibleIndex As Integer = -1
         Public Property Width As Integer = 75
         Public ReadOnly Property DisplayFormat As New FormatInfo
-        Public ReadOnly Property OptionsColumn As New TreeListOptionsColumn
     End Class
 
     Public Class TreeListColumnCollection

@@ -82,30 +82,17 @@ Namespace DevExpress.Utils
             Return -1
         End Function
 
-        Default Public Overloads ReadOnly Property Item(name As String) As Image
-            Get
-                Dim i = IndexOf(name)
-                Return If(i >= 0 AndAlso i < Count, Me(i), Nothing)
-            End Get
-        End Property
-
-        Public Sub AddRange(images As Image())
-            For Each img In images : Add(img) : Next
-        End Sub
     End Class
 
     Public Class ImageCollection
         Inherits Component
         Implements ISupportInitialize
 
-        Public Sub New()
-        End Sub
         Public Sub New(container As IContainer)
             container.Add(Me)
         End Sub
 
         Public ReadOnly Property Images As New ImageCollectionImages
-        Public Property ImageSize As Size = New Size(16, 16)
         Public Property ImageStream As ImageCollectionStreamer
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit

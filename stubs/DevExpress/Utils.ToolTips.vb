@@ -19,15 +19,8 @@ Namespace DevExpress.Utils
         Inherits ToolTipItem
     End Class
 
-    Public Class ToolTipSeparatorItem
-        Inherits BaseToolTipItem
-    End Class
-
     Public Class ToolTipItemCollection
         Inherits Collections.ObjectModel.Collection(Of BaseToolTipItem)
-        Public Sub AddRange(items As BaseToolTipItem())
-            For Each i In items : Add(i) : Next
-        End Sub
     End Class
 
     <Serializable>

@@ -16,18 +16,17 @@ Namespace DevExpress.XtraWizard
 
     Public Class WizardPageChangedEventArgs
         Inherits EventArgs
-        Public Sub New(prevPage As BaseWizardPage, page As BaseWizardPage, direction As Direction)
-            Me.PrevPage = prevPage : Me.Page = page : Me.Direction = direction
+        Public Sub New(page As BaseWizardPage, direction As Direction)
+            Me.Page = page : Me.Direction = direction
         End Sub
-        Public ReadOnly Property PrevPage As BaseWizardPage
         Public ReadOnly Property Page As BaseWizardPage
         Public ReadOnly Property Direction As Direction
     End Class
 
     Public Class WizardPageChangingEventArgs
         Inherits WizardPageChangedEventArgs
-        Public Sub New(prevPage As BaseWizardPage, page As BaseWizardPage, direction As Direction)
-            MyBase.New(prevPage, page, direction)
+        Public Sub New(page As BaseWizardPage, direction As Direction)
+            MyBase.New(page, direction)
         End Sub
         Public Property Cancel As Boolean
     End Class
@@ -38,7 +37,6 @@ Namespace DevExpress.XtraWizard
     <ToolboxItem(False)>
     Public Class BaseWizardPage
         Inherits Panel
-        Public Property DescriptionText As String = ""
     End Class
 
     Public Class WizardPage
@@ -55,7 +53,6 @@ Namespace DevExpress.XtraWizard
 
     Public Class WizardAppearanceCollection
         Public ReadOnly Property AeroWizardTitle As New DevExpress.Utils.AppearanceObject
-        Public ReadOnly Property PageTitle As New DevExpress.Utils.AppearanceObject
     End Class
 
     Public Class WizardPageCollection
@@ -76,8 +73,6 @@ Namespace DevExpress.XtraWizard
 
         Public Event SelectedPageChanging As WizardPageChangingEventHandler
         Public Event SelectedPageChanged As WizardPageChangedEventHandler
-        Public Event FinishClick As CancelEventHandler
-        Public Event CancelClick As CancelEventHandler
 
         Public Sub New()
             _buttons.Controls.AddRange(New Control() {_cancel, _finish, _next, _back})
@@ -135,11 +130,11 @@ Namespace DevExpress.XtraWizard
             If idx < 0 OrElse idx >= Pages.Count Then Return
             Dim target As BaseWizardPage = Pages(idx)
             Dim dir As Direction = If(stepBy > 0, Direction.Forward, Direction.Backward)
-            Dim ea As New WizardPageChangingEventArgs(cur, target, dir)
+            Dim ea As New WizardPageChangingEventArgs(target, dir)
             RaiseEvent SelectedPageChanging(Me, ea)
             If ea.Cancel Then Return
             ShowPage(target)
-            RaiseEvent SelectedPageChanged(Me, New WizardPageChangedEventArgs(cur, target, dir))
+            RaiseEvent SelectedPageChanged(Me, New WizardPageChangedEventArgs(target, dir))
         End Sub
 
         Private Sub ShowPage(page As BaseWizardPage)
@@ -160,11 +155,8 @@ Namespace DevExpress.XtraWizard
             _finish.Visible = last
         End Sub
 
-        ' Finish closes the owning dialog with OK, Cancel with Cancel, unless a handler cancels.
+        ' Finish closes the owning dialog with OK, Cancel with Cancel.
         Private Sub Finish(ok As Boolean)
-            Dim ea As New CancelEventArgs()
-            If ok Then RaiseEvent FinishClick(Me, ea) Else RaiseEvent CancelClick(Me, ea)
-            If ea.Cancel Then Return
             Dim f As Form = FindForm()
             If f Is Nothing Then Return
             If f.Modal Then f.DialogResult = If(ok, DialogResult.OK, DialogResult.Cancel) Else f.Close()
