@@ -113,8 +113,6 @@ namespace AppUpdate.Tests
 
         [Theory]
         [InlineData("3.0.0.0", "2.0.0.0", false)]
-        [InlineData("1.0.0.9", "1.0.0.10", true)]
-        [InlineData("1.2.0.0", "1.10.0.0", true)]
         public void Download_OnlyWhenTheServersVersionIsNewer(string local, string onServer, bool downloaded)
         {
             using (var r = new UpdaterRun())

@@ -180,11 +180,6 @@ namespace AppUpdate
             }
             return ("Unknown");
         }
-        private static long NumeroDeVersion(string version)
-        {
-            Version v = new Version(version);
-            return ((long)v.Major << 48) + ((long)v.Minor << 32) + ((long)Math.Max(v.Build, 0) << 16) + Math.Max(v.Revision, 0);
-        }
         private void FINALIZAR_APLICACION()
         {
             try { System.IO.File.Delete(sRutaAPP + "\\" + "Mark_Update.dlg"); }
@@ -241,8 +236,16 @@ namespace AppUpdate
 
                     if (Version_Local != "Unknown")
                     {
-                        versionLocal = NumeroDeVersion(Version_Local);
-                        versionServidor = NumeroDeVersion(Version_Servidor);
+                        do
+                        {
+                            if (Version_Servidor.Length > Version_Local.Length)
+                                Version_Local = Version_Local + "0";
+                            else if (Version_Servidor.Length < Version_Local.Length)
+                                Version_Servidor = Version_Servidor + "0";
+
+                        } while (Version_Local.Length != Version_Servidor.Length);
+                        versionLocal = Convert.ToInt64(Version_Local.Replace(".", ""));
+                        versionServidor = Convert.ToInt64(Version_Servidor.Replace(".", ""));
                     }
                     else
                     {
@@ -284,7 +287,7 @@ namespace AppUpdate
                                     }
                                     else
                                     {
-                                        versionActualizado = NumeroDeVersion(Version_Actualizado2);
+                                        versionActualizado = Convert.ToInt64(Version_Actualizado2.Replace(".", ""));
                                     }
                                     
                                     if (versionServidor > versionActualizado || (Version_Actualizado2 == "Unknown") && (correcto != false))
@@ -317,7 +320,7 @@ namespace AppUpdate
                                 }
                                 else
                                 {
-                                    versionActualizado = NumeroDeVersion(Version_Actualizado2);
+                                    versionActualizado = Convert.ToInt64(Version_Actualizado2.Replace(".", ""));
                                 }
                                 
                                 if (versionServidor > versionActualizado || (Version_Actualizado2 == "Unknown") && (correcto != false))
