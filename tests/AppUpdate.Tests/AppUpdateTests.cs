@@ -27,6 +27,7 @@ namespace AppUpdate.Tests
                 UpdaterRun.Program(Path.Combine(r.Srv, Client), "2.0.0.0");
                 UpdaterRun.Program(Path.Combine(r.Srv, "Update.Commons.dll"), "9.0.0.0");
                 File.WriteAllText(Path.Combine(Directory.CreateDirectory(Path.Combine(r.Srv, "es")).FullName, "leeme.txt"), "hola");
+                for (int i = 1; i <= 12; i++) File.WriteAllText(Path.Combine(r.Srv, "es", "nota" + i + ".txt"), "nota");
 
                 Assert.True(r.Run(DialogResult.None, Ended(), "1"));
 

@@ -146,6 +146,11 @@ namespace AppUpdate
         }
         private void AgregarALista(string texto)
         {
+            if (lstLista.InvokeRequired)
+            {
+                lstLista.Invoke(new Action<string>(AgregarALista), texto);
+                return;
+            }
             lstLista.Items.Add(texto);
             lstLista.Refresh();
             lstLista.SelectedIndex = lstLista.Items.Count-1;
