@@ -396,15 +396,15 @@ namespace CustomButtons
 				// in between
 				if (DrawShadow)
 					//here we draw the hover shadow, and then the default shadow, with colors proportional to the opacity
-					e.Graphics.DrawString(_HoverText, Font, new SolidBrush(Color.FromArgb(250 - _Opacity * 25, _ShadowColor)), new RectangleF(1, 1, Width, Height), _sf);
+					e.Graphics.DrawString(_HoverText, Font, new SolidBrush(Color.FromArgb(_Opacity * 25, _ShadowColor)), new RectangleF(1, 1, Width, Height), _sf);
 				// In this branch _Opacity is 1 to 9, so every alpha stays between 25 and 225,
 				// inside the 0 to 255 that Color.FromArgb accepts. Hover text gets _Opacity × 25
 				// and default text 250 − _Opacity × 25. At 4 that is 100 and 150, and the pair
 				// always sums to 250.
 				e.Graphics.DrawString(_HoverText, Font, new SolidBrush(Color.FromArgb(_Opacity * 25, _HoverColor)), new RectangleF(0, 0, Width, Height), _sf);
 
-				// Both shadows use the default text's alpha, 250 − _Opacity × 25. Each is drawn
-				// just before its own text, so the default shadow lands on top of the hover text.
+				// Each shadow takes its own text's alpha and is drawn just before its own text,
+				// so the default shadow lands on top of the hover text.
 				if (DrawShadow)
 					e.Graphics.DrawString(_DefaultText, Font, new SolidBrush(Color.FromArgb(250 - _Opacity * 25, _ShadowColor)), new RectangleF(1, 1, Width, Height), _sf);
 				e.Graphics.DrawString(_DefaultText, Font, new SolidBrush(Color.FromArgb(250 - _Opacity * 25, ForeColor)), new RectangleF(0, 0, Width, Height), _sf);

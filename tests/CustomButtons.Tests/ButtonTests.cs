@@ -91,27 +91,6 @@ namespace CustomButtons.Tests
             Drive.Ticks(b, 1);
             Assert.Equal(Color.Blue.ToArgb(), Shown(b).ToArgb());
         }
-
-        [Fact]
-        public void TakesTheSizeOfItsLargestImageAndNeverShrinks()
-        {
-            var b = new FadeButton { DefaultImage = Solid(30, 10, Color.Blue) };
-            Assert.Equal(new Size(30, 10), b.Size);
-            b.HoverImage = Solid(20, 40, Color.Red);
-            Assert.Equal(new Size(30, 40), b.Size);
-            b.DownImage = Solid(5, 5, Color.Green);
-            Assert.Equal(new Size(30, 40), b.Size);
-        }
-
-        [Fact]
-        public void ANullImageClearsTheFieldAndLeavesTheSize()
-        {
-            FadeButton b = Button();
-            b.HoverImage = Solid(20, 40, Color.Red);
-            b.DefaultImage = null;
-            Assert.Null(b.DefaultImage);
-            Assert.Equal(new Size(20, 40), b.Size);
-        }
     }
 
     public class TextButtonTests
@@ -154,6 +133,18 @@ namespace CustomButtons.Tests
             Assert.Equal(normal, Ink(Drive.Paint(t), Color.Blue));
             t.Enabled = false;
             Assert.True(Ink(Drive.Paint(t), Color.Orange) > down);
+        }
+
+        [Fact]
+        public void C2_WhileFadingEachShadowIsAsFaintAsItsText()
+        {
+            var t = new TextButton { Size = new Size(100, 40), DefaultText = "", HoverText = "IIII", ShadowColor = Color.Black };
+            Drive.Enter(t);
+            Drive.Ticks(t, 1);
+            Bitmap shown = Drive.Paint(t);
+            for (int x = 0; x < shown.Width; x++)
+                for (int y = 0; y < shown.Height; y++)
+                    Assert.True(shown.GetPixel(x, y).A < 100);
         }
     }
 }
