@@ -34,8 +34,8 @@ static class Program
         };
         var text = new TextButton
         {
-            Location = new Point(20, 80), Size = new Size(160, 30),
             Font = new Font(FontFamily.GenericSansSerif, 12, FontStyle.Bold),
+            Location = new Point(20, 80), Size = new Size(160, 30),
             ForeColor = Color.SteelBlue, DefaultText = "TextButton",
             HoverText = "Hover", HoverColor = Color.SeaGreen,
             DownText = "Down", DownColor = Color.DarkOrange,
