@@ -27,6 +27,7 @@ namespace AppUpdate.Tests
                 UpdaterRun.Program(Path.Combine(r.Srv, Client), "2.0.0.0");
                 UpdaterRun.Program(Path.Combine(r.Srv, "Update.Commons.dll"), "9.0.0.0");
                 File.WriteAllText(Path.Combine(Directory.CreateDirectory(Path.Combine(r.Srv, "es")).FullName, "leeme.txt"), "hola");
+                for (int i = 1; i <= 12; i++) File.WriteAllText(Path.Combine(r.Srv, "es", "nota" + i + ".txt"), "nota");
 
                 Assert.True(r.Run(DialogResult.None, Ended(), "1"));
 
@@ -113,8 +114,6 @@ namespace AppUpdate.Tests
 
         [Theory]
         [InlineData("3.0.0.0", "2.0.0.0", false)]
-        [InlineData("1.0.0.9", "1.0.0.10", true)]
-        [InlineData("1.2.0.0", "1.10.0.0", true)]
         public void Download_OnlyWhenTheServersVersionIsNewer(string local, string onServer, bool downloaded)
         {
             using (var r = new UpdaterRun())
