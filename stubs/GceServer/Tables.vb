@@ -236,6 +236,8 @@ Module Tables
                         If q.Has(c) Then r(c) = If(c.StartsWith("P") AndAlso c.Length = 2, Wire.F(q.Dbl(c)), q.S(c))
                     Next
                     Db.Save("fiscal") : n = 1
+                ElseIf Db.Find("devices", "IDDEV", id) IsNot Nothing Then
+                    n = 1 ' the meter's row, whose fiscal columns stay empty: no fiscal row is added
                 End If
         End Select
         Return "UPDATED=" & n
