@@ -46,6 +46,11 @@ Public Class AdminTests
         Return Filas(s, sTabla).FirstOrDefault(Function(r) r(sCol) = sValor)
     End Function
 
+    ' A user reaches the button c: it lies within its parent's client area.
+    Private Shared Sub AlAlcance(ByVal c As Control)
+        Assert.True(c.Parent.ClientRectangle.Contains(c.Bounds), c.Name & " " & c.Bounds.ToString & " outside " & c.Parent.ClientRectangle.ToString)
+    End Sub
+
     Private Shared Function Textos(ByVal dt As DataTable, ByVal sCol As String) As String()
         Return dt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(sCol))).ToArray
     End Function
@@ -187,6 +192,12 @@ Public Class AdminTests
                 f = Abierto(Of frmADMIN_Dispositivos)()
                 f.uAgrYDisp.lbcAgrupaciones.SelectedValue = 104
                 Assert.Equal({"fiscal-nave2.local", "125,5"}, {f.txtDispositivo_HostName.Text, f.txtCFISC_P6.Text})
+                ' A meter with no fiscal data saves as before, and the server adds no fiscal row for it.
+                f.uAgrYDisp.lbcAgrupaciones.SelectedValue = 101
+                f.sbtEditar.PerformClick()
+                f.sbtGuardar.PerformClick()
+                Assert.Null(Fila(s, "fiscal", "IDDEV", "1"))
+                Assert.True(f.sbtEditar.Visible)
             End Using
         End Sub)
     End Sub
@@ -463,6 +474,7 @@ Public Class AdminTests
                                                            p.sbtPrecios_Guardar.PerformClick()
                                                            p.Close()
                                                        End Sub)
+                AlAlcance(t.sbtTAR_RNG_Periodos)
                 t.sbtTAR_RNG_Periodos.PerformClick()
                 ' The price in force is the latest one (from 2026-12-01).
                 Assert.Equal("0,171", sLeido)
@@ -537,6 +549,7 @@ Public Class AdminTests
                                                             v.dteFechaDeVinculo.DateTime = New Date(2026, 12, 1)
                                                             v.sbtVincular.PerformClick()
                                                         End Sub)
+            AlAlcance(t.sbtDIS_Agregar) : AlAlcance(t.sbtDIS_Eliminar) : AlAlcance(t.sbtTAR_Tarifa)
             t.sbtDIS_Agregar.PerformClick()
             Assert.Equal({"Climatizacion"}, Textos(t.grdDispositivos.DataSource, "NAME"))
             Assert.Contains(Filas(s, "devrates"), Function(r) r("IDRATE") = nueva("IDRATE") AndAlso r("IDDEV") = "3" AndAlso r("FROM") = "2026-12-01")
@@ -613,6 +626,7 @@ Public Class AdminTests
             Responder(DialogResult.Yes)
             g.sbtTAR_Eliminar.PerformClick()
             Assert.Empty(Textos(g.grdTarifas.DataSource, "NAME"))
+            Assert.DoesNotContain(Filas(s, "devrates"), Function(r) r("IDDEV") = "2" AndAlso r("IDGT_RATE") <> "0")
             Responder(DialogResult.Yes)
             g.sbtDIS_Eliminar.PerformClick()
             Assert.Empty(Textos(g.grdDispositivos.DataSource, "NAME"))

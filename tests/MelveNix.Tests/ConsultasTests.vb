@@ -134,7 +134,12 @@ Public Class ConsultasTests
             Assert.Equal(31, dt.Rows.Count)
             Assert.Equal(Coste20(5, #12/3/2026#), CDbl(dt.Select("Fecha='2026-12-03'")(0)("Consumo")), 1)
             Assert.Equal(31, Grafico(f).Series("Valores").Points.Count)
+            ' Ticking Media draws its line and the legend at once: the chart repaints.
+            Dim bRepintado As Boolean = False
+            Esperar(Function() False, 500)
+            AddHandler Grafico(f).Paint, Sub() bRepintado = True
             f.chkMedia.Checked = True
+            Assert.True(Esperar(Function() bRepintado, 1000))
             Dim med = CType(Grafico(f).Diagram, DevExpress.XtraCharts.XYDiagram).AxisY.ConstantLines.Cast(Of DevExpress.XtraCharts.ConstantLine).Single(Function(l) l.Name = "MED")
             Assert.True(med.Visible)
             Assert.Equal(Dias(#12/1/2026#, 31).Average(Function(d) Coste20(5, d)), CDbl(med.AxisValue), 1)
@@ -380,12 +385,14 @@ Public Class ConsultasTests
             f.sbtConsultar.PerformClick()
             Dim dt As DataTable = Tabla(f.grdDatos), t As Date = #11/20/2026 9:15:00 AM#
             Assert.Equal(30 * 96, dt.Rows.Count)
+            Assert.Equal("Energía (kWh)", f.GridView1.Columns("ENERGIA").Caption)
             Assert.Equal(Suma(5, t, t.AddMinutes(15)), CDbl(dt.Select("FechaYHora='" & t.ToString("yyyy-MM-dd HH:mm") & "'").Single()("ENERGIA")), 3)
             f.chkALL.Checked = True
             f.sbtConsultar.PerformClick()
             dt = Tabla(f.grdDatos)
             Assert.Equal(Suma(5, t, t.AddMinutes(15), 3), CDbl(dt.Select("FechaYHora='" & t.ToString("yyyy-MM-dd HH:mm") & "'").Single()("EREACTIVA")), 3)
             Assert.True(dt.Columns.Contains("COSTE") AndAlso dt.Columns.Contains("MAX_TENSIONFASEC"))
+            Assert.True(dt.Rows.Cast(Of DataRow).Select(Function(r) r("MAX_TENSIONFASEC")).Distinct.Count > 1)
 
             ' Hourly energy only.
             f.chkSoloEnergiaHoraria.Checked = True

@@ -55,6 +55,26 @@ Public Class FormulariosTests
             Assert.Contains("Produccion alta", Textos(frmA.grdNiveles.DataSource, "Descripcion"))
             Assert.Contains("Produccion alta", Textos(COMM_GET_NivelesPorAgrupacion(101), "Descripcion"))
 
+            ' The model editor's hour band: both bars, the start's and the end's, lie where a user reaches them (inside
+            ' the band's group), and moving the start moves the band's start.
+            Dim lFuera As New List(Of String), iDesde As Integer = -1
+            AlAbrirse(Of frmADMIN_Modelo)(Sub(m)
+                                              m.xtcTABS.SelectedTabPage = m.tabModelo
+                                              Dim grp As Control = m.grpHORA_NuevoRango
+                                              Dim barras = m.rtcHoras.Controls(0).Controls.OfType(Of TrackBar).OrderBy(Function(b) b.Top).ToList
+                                              For Each b As TrackBar In barras
+                                                  Dim r = grp.RectangleToClient(b.RectangleToScreen(b.ClientRectangle))
+                                                  If r.Height <= 0 OrElse Not grp.ClientRectangle.Contains(r) Then lFuera.Add(r.ToString)
+                                              Next
+                                              barras(0).Value = 16
+                                              iDesde = m.rtcHoras.Value.Minimum
+                                              m.Close()
+                                          End Sub)
+            frmA.grvModelos.FocusedRowHandle = 0
+            frmA.sbtMOD_Editar.PerformClick()
+            Assert.Empty(lFuera)
+            Assert.Equal(16, iDesde)
+
             ' A model removed meanwhile (as from another session): the server refuses its save, and the editor says so
             ' and stays open with the edit.
             frmA.grvModelos.FocusedRowHandle = 1
@@ -104,6 +124,15 @@ Public Class FormulariosTests
     Public Sub O9_AcercaDe_MuestraLaVersion()
         Using s As New Sesion()
             s.Arrancar()
+            ' Customer 10 has a branding: the distributor's lines and its report logo.
+            Dim sLineas As String() = Nothing
+            AlAbrirse(Of Form)(Sub(f)
+                                   Dim b = TryCast(f, xfrmAcercaDe_Branding)
+                                   sLineas = If(b Is Nothing, {f.Name}, {b.lblLinea1.Text, b.hypLinea2.Text, b.lblLinea3.Text, If(b.pctLogo.Image Is Nothing, "", "LOGO")})
+                                   f.Close()
+                               End Sub, Function(f) TypeOf f Is xfrmAcercaDe_Branding OrElse TypeOf f Is xfrmAcercaDe)
+            fMainForm.bbtAcercaDe.PerformClick()
+            Assert.Equal({"Distribuciones Ejemplo", "http://www.distribuidor.example", "900 000 000", "LOGO"}, sLineas)
             mdlGUI.imgLOGO_Report = Nothing
             Dim sVersion As String = Nothing
             AlAbrirse(Of xfrmAcercaDe)(Sub(f)

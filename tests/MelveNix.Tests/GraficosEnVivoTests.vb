@@ -130,6 +130,8 @@ Public Class GraficosEnVivoTests
             Assert.Equal(pq.Item1.ToString(FMT_FormatoNumeroUSA_2DEC) & " kW", f.lblValue_PotenciaActiva.Text)
             Assert.Equal(pq.Item2.ToString(FMT_FormatoNumeroUSA_2DEC) & " kVAR", f.lblValue_PotenciaReactiva.Text)
             Assert.Equal("50 kW", f.lblValue_PotenciaMaxima.Text) ' PCONTRATADA of the meter (devices.tsv)
+            Dim cl As clsDatosParaGCE = cllDispositivos(sDev) ' and the rest of its PARAMETERS, e.g. safety margin and load 1 on
+            Assert.Equal({"12", "09:30"}, {cl.MargenSeguridad.ToString, cl.Carga1ON.ToString("HH:mm")})
             ' Phase power of the reading shown (the last of those sent on linking): I x V / 1000 x |cos phi|, as L10 draws it.
             Dim dr = CType(cllPidiendo_Medidas(sDev), DataTable).Select("FechaHoraReal = #" & t.ToString("MM/dd/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "#")(0)
             Assert.Equal((CDbl(dr("CFA")) * CDbl(dr("TFA")) / 1000 * Math.Abs(CDbl(dr("PHI")))).ToString(FMT_FormatoNumeroUSA_2DEC) & " kW", f.lblValue_PotenciaFaseA.Text)

@@ -106,6 +106,14 @@ Public Class PrincipalYConsultasTests
             Assert.True(fMainForm.grpPUE_DCIE.Visible)
             Assert.Equal(dPUE, Cifra(fMainForm.lblPUE.Text))
             Assert.Equal(CInt(100 / dPUE) & "%", fMainForm.lblDCIE.Text)
+
+            ' Back to customer 10: the popup draws each entry's text, the meter or group name.
+            fMainForm.lueClientes.EditValue = 10
+            fMainForm.ClienteCambiado()
+            Dim lst As DevExpress.XtraEditors.ListBoxControl = fMainForm.lstMedidores
+            dt = lst.DataSource
+            Assert.Equal(dt.Rows.Cast(Of DataRow).Select(Function(r) r("NombreMedicion").ToString),
+                         Enumerable.Range(0, lst.Items.Count).Select(Function(i) lst.GetItemText(i)))
         End Using
     End Sub
 
