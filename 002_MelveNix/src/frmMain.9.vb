@@ -339,8 +339,8 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' All three groups are hidden first. The group-query and group-data groups are then shown only
-    ''' for a single meter, and the temperature group is left hidden. bbiAlertas is only ever hidden
-    ''' here, and nothing in this method shows it again.
+    ''' for a single meter, and the temperature group is left hidden. bbiAlertas is hidden for the fiscal
+    ''' meter and INI users, and shown again otherwise.
     ''' </summary>
     Private Sub ConfigurarRibbon()
         Me.rpggConsultaPorMedidorTemperatura.Visible = False
@@ -354,6 +354,8 @@ Partial Public Class frmMain
         ' Or evaluates both operands, so the fiscal-meter check runs even for INI users.
         If ObtenerDelComboMedidores_EsContadorFiscal() Or LOGIN_TipoUsuario = "INI" Then
             Me.bbiAlertas.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
+        Else
+            Me.bbiAlertas.Visibility = DevExpress.XtraBars.BarItemVisibility.Always
         End If
     End Sub
 
