@@ -690,6 +690,7 @@ Partial Public Class frmMain
         mdlModulosContratables_Exportacion.ExportarGrid(FORMULARIO_DEL_ACTIVADO, sTipo)
     End Sub
     Private Sub Repinta()
+        If bCerrandoAplicacion Then Exit Sub
         Me.Refresh()
     End Sub
     Private Sub frmMain_Layout(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LayoutEventArgs) Handles Me.Layout
