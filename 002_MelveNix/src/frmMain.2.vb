@@ -189,8 +189,8 @@ Partial Public Class frmMain
         Call DevExpress.XtraSplashScreen.SplashScreenManager.CloseForm(False)
 
         If bConectado Then
-            ' Positions are recorded after CargarLastView, so they reflect the restored layout.
-            CargarLastView()
+            ' The last view is loaded by frmMain_Shown, once the window is visible, as a load during the session.
+            bPintadoPorPrimeraVez = True
 
             'Graba la posicion inicial de las ventanas
             '-----------------------------------------

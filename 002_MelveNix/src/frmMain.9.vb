@@ -574,6 +574,7 @@ Partial Public Class frmMain
     Private Sub frmMain_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         If Not bPintadoPorPrimeraVez Then Exit Sub
         bPintadoPorPrimeraVez = Not bPintadoPorPrimeraVez
+        CargarLastView()
 
         For Each fch As Object In Me.MdiChildren()
             Try

@@ -225,6 +225,8 @@ Public Class OtrosTests
             Elegir("Tienda Centro")
             fMainForm.bbiConsumosMensual.PerformClick()
             AbrirEnlace("GI")
+            Ventana(Of sxfrConsumosMensuales).Location = New Drawing.Point(40, 30)
+            Ventana(Of sxfrGastoInstantaneo_Linea).Location = New Drawing.Point(300, 120)
             Escribir("Tienda")
             fMainForm.bbiOrgVentana_Guardar.PerformClick()
             sXML = File.ReadAllText(Path.Combine(s.Carpeta, "Disposiciones.xml"))
@@ -233,11 +235,13 @@ Public Class OtrosTests
         Using s As New Sesion(20, "USUARIO", "USUARIO20")
             File.WriteAllText(Path.Combine(s.Carpeta, "Disposiciones.xml"), sXML)
             s.Arrancar()
-            ' The last layout saved comes back at start.
+            ' The last layout saved comes back at start, each window at its place, the PUE box beside them.
             Assert.Equal("1", fMainForm.beiDisposiciones.EditValue)
             Assert.Equal(2, fMainForm.MdiChildren.Length)
             Assert.Contains("Tienda Centro", Ventana(Of sxfrConsumosMensuales).Text)
-            Ventana(Of sxfrGastoInstantaneo_Linea)()
+            Assert.Equal(New Drawing.Point(40, 30), Ventana(Of sxfrConsumosMensuales).Location)
+            Assert.Equal(New Drawing.Point(300, 120), Ventana(Of sxfrGastoInstantaneo_Linea).Location)
+            Assert.True(fMainForm.grpPUE_DCIE.Visible)
 
             ' Closed, and loaded again with the selector's load button.
             fMainForm.bbiCerrarVista.PerformClick()
