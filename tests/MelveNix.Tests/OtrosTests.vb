@@ -88,17 +88,19 @@ Public Class OtrosTests
             ' Activating the window enables the exports: customer 20 has the EXCEL module.
             Assert.True(fMainForm.bbiExportarAExcel.Enabled AndAlso fMainForm.bbiExportarATXT.Enabled AndAlso fMainForm.bbiExportarAPDF.Enabled)
 
-            Dim dDia As Date = CDate(dt.Rows(0)("FH"))
-            Dim sFila As String = dDia.ToString("yyyy/MM/dd") & vbTab & Math.Round(Energia(5, dDia), 2).ToString
-            Dim firmas As New Dictionary(Of DevExpress.XtraBars.BarButtonItem, String()) From {
-                {fMainForm.bbiExportarAExcel, {"xls", "urn:schemas-microsoft-com:office:spreadsheet"}}, {fMainForm.bbiExportarAPDF, {"pdf", "%PDF"}},
-                {fMainForm.bbiExportarAWord, {"doc", "{\rtf"}}, {fMainForm.bbiExportarAHTML, {"html", "<table"}}, {fMainForm.bbiExportarATXT, {"txt", sFila}}}
-            For Each par In firmas
-                Dim sFichero As String = Path.Combine(s.Carpeta, "consumos." & par.Value(0))
+            Assert.NotEmpty(dt.Rows)
+            Dim formatos As New Dictionary(Of DevExpress.XtraBars.BarButtonItem, String) From {
+                {fMainForm.bbiExportarAExcel, "xls"}, {fMainForm.bbiExportarAPDF, "pdf"}, {fMainForm.bbiExportarAWord, "doc"},
+                {fMainForm.bbiExportarAHTML, "html"}, {fMainForm.bbiExportarATXT, "txt"}}
+            For Each par In formatos
+                Dim sFichero As String = Path.Combine(s.Carpeta, "consumos." & par.Value)
                 Exportar(par.Key, sFichero)
                 Dim sTexto As String = File.ReadAllText(sFichero)
-                Assert.Contains(par.Value(1), sTexto)
-                Assert.Contains(dDia.ToString("yyyy/MM/dd"), sTexto)
+                ' Every row of the window: its day, then that day's energy (data/readings.tsv), in the format's own markup.
+                For Each r As DataRow In dt.Rows
+                    Dim sEnergia As String = Math.Round(Energia(5, CDate(r("FH"))), 2).ToString(CultureInfo.InvariantCulture)
+                    Assert.Matches(Regex.Escape(CDate(r("FH")).ToString("yyyy/MM/dd")) & "[^0-9]+" & Regex.Escape(sEnergia) & "[^0-9]", sTexto)
+                Next
             Next
         End Using
     End Sub
