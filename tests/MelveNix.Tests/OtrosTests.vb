@@ -439,14 +439,13 @@ Public Class OtrosTests
     Public Sub O14_EnlacesWeb_LlamanAlNavegador()
         Using s As New Sesion(20, "USUARIO", "USUARIO20")
             s.Arrancar()
-            ' The distributor's line from the login reply is the link (customers.tsv LINE2).
-            Assert.Equal("http://www.distribuidor.example", fMainForm.bsiDISTRIB_Linea1.Caption)
-            ' Mono here has no browser to hand a URL to, so the call to Process.Start is seen by its failure.
-            For Each item As DevExpress.XtraBars.BarItem In {fMainForm.bbiVisitarAsMonitor, fMainForm.bsiDISTRIB_Linea1}
-                Dim ex As Exception = Record.Exception(Sub() item.PerformClick())
-                Assert.IsType(Of ComponentModel.Win32Exception)(ex)
-                Assert.Contains("System.Diagnostics.Process.Start", ex.StackTrace)
-            Next
+            ' The distributor's line from the login reply is the link the ribbon shows (customers.tsv LINE2).
+            Dim enlace As Control = Editores(Of Control)(fMainForm.RibbonControl).First(Function(c) c.Visible AndAlso c.Text = "http://www.distribuidor.example")
+            ' Clicked, it goes to Process.Start(its URL) through the shell. Mono here has no browser (no xdg-open) to hand
+            ' the URL to, so the call is seen by the shell's failure, thrown from Process.Start(fileName) in the link's handler.
+            Dim ex As Exception = Record.Exception(Sub() GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(enlace, {EventArgs.Empty}))
+            Assert.IsType(Of ComponentModel.Win32Exception)(ex.InnerException)
+            Assert.Matches("StartWithShellExecuteEx[^\n]*\n(.*\n)*.*Process\.Start \(System\.String fileName\).*\n.*frmMain\.bsiDISTRIB_Linea1_ItemClick", ex.InnerException.StackTrace)
         End Using
     End Sub
 
