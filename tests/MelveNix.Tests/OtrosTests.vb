@@ -321,34 +321,49 @@ Public Class OtrosTests
     End Sub
 
     <Fact>
-    Public Sub O8_PanelDeMonitor_RecibeLaVentana_YVuelve()
+    Public Sub O8_PanelDeMonitor_DesdeUnaDisposicion_RecibeLaVentana_YVuelve()
+        Dim ds As DataSet
         Using s As New Sesion(20, "USUARIO", "USUARIO20")
             s.Arrancar()
             Elegir("Tienda Centro")
             AbrirEnlace("GI")
-            Dim frmGI As sxfrGastoInstantaneo_Linea = Ventana(Of sxfrGastoInstantaneo_Linea)()
-            fMainForm.bbiPanelMonitor.PerformClick()
-            Dim panel As xfrmPanelMonitor = cllPanelesMonitor("1")
-            Assert.True(panel.Visible)
-
-            Soltar(panel, frmGI)
-            Assert.Same(panel, frmGI.MdiParent)
-            Assert.Equal(1, frmGI.PanelNumber)
-            Escribir("Pared")
-            panel.bbiEstablecerNombrePanel.PerformClick()
-            Assert.Equal(CONST_InicioPanel & " Pared", panel.Text)
             Escribir("Con panel")
             fMainForm.bbiOrgVentana_Guardar.PerformClick()
-            Dim ds As DataSet = Disposiciones(s)
-            Assert.Equal("Pared", ds.Tables("Paneles").Select("IDDisposicion=1 AND PanelNumber=1").Single()("PanelName"))
-            Assert.Equal("1", ds.Tables("Ventanas").Select("IDDisposicion=1").Single()("PanelNumber"))
+            ds = Disposiciones(s)
+        End Using
+        ' The first commit hides the panel button's group, so a panel comes from a saved layout that holds one:
+        ' panel 1, with the chart in it.
+        Dim drPanel As DataRow = ds.Tables("Paneles").Rows.Add(ds.Tables("Paneles").Select("IDDisposicion=1").Single().ItemArray)
+        drPanel("PanelNumber") = "1"
+        drPanel("PanelName") = "Pared"
+        ds.Tables("Ventanas").Select("IDDisposicion=1").Single()("PanelNumber") = "1"
 
-            ' Dropped back on the main window it is saved there again.
+        Using s As New Sesion(20, "USUARIO", "USUARIO20")
+            ds.WriteXml(Path.Combine(s.Carpeta, "Disposiciones.xml"))
+            s.Arrancar()
+            Dim panel As xfrmPanelMonitor = cllPanelesMonitor("1")
+            Assert.True(panel.Visible)
+            Assert.Equal(CONST_InicioPanel & " Pared", panel.Text)
+            Dim frmGI As sxfrGastoInstantaneo_Linea = panel.MdiChildren.OfType(Of sxfrGastoInstantaneo_Linea).Single
+            Assert.Equal(1, frmGI.PanelNumber)
+
+            ' Dropped on the main window it is saved there; dropped on the panel again and the panel renamed, there.
             Soltar(fMainForm, frmGI)
             Assert.Same(fMainForm, frmGI.MdiParent)
             Responder(DialogResult.Yes)
             fMainForm.bbiOrgVentana_Guardar.PerformClick()
             Assert.Equal("0", Disposiciones(s).Tables("Ventanas").Select("IDDisposicion=1").Single()("PanelNumber"))
+            Soltar(panel, frmGI)
+            Assert.Same(panel, frmGI.MdiParent)
+            Assert.Equal(1, frmGI.PanelNumber)
+            Escribir("Norte")
+            panel.bbiEstablecerNombrePanel.PerformClick()
+            Assert.Equal(CONST_InicioPanel & " Norte", panel.Text)
+            Responder(DialogResult.Yes)
+            fMainForm.bbiOrgVentana_Guardar.PerformClick()
+            ds = Disposiciones(s)
+            Assert.Equal("Norte", ds.Tables("Paneles").Select("IDDisposicion=1 AND PanelNumber=1").Single()("PanelName"))
+            Assert.Equal("1", ds.Tables("Ventanas").Select("IDDisposicion=1").Single()("PanelNumber"))
 
             ' Closing all the windows closes the panels too.
             fMainForm.bbiCerrarVista.PerformClick()
