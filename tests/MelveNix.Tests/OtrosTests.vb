@@ -221,7 +221,7 @@ Public Class OtrosTests
 
     <Fact>
     Public Sub O5_CargarLaDisposicion_AlArrancarYConSuBoton()
-        Dim sXML As String
+        Dim ds As DataSet
         Using s As New Sesion(20, "USUARIO", "USUARIO20")
             s.Arrancar()
             Elegir("Tienda Centro")
@@ -231,18 +231,23 @@ Public Class OtrosTests
             Ventana(Of sxfrGastoInstantaneo_Linea).Location = New Drawing.Point(300, 120)
             Escribir("Tienda")
             fMainForm.bbiOrgVentana_Guardar.PerformClick()
-            sXML = File.ReadAllText(Path.Combine(s.Carpeta, "Disposiciones.xml"))
+            ds = Disposiciones(s)
         End Using
+        ' The main window's size saved with it (panel 0).
+        Dim drPrincipal As DataRow = ds.Tables("Paneles").Select("IDDisposicion=1 AND PanelNumber=0").Single()
+        drPrincipal("Width") = "1100"
+        drPrincipal("Height") = "800"
 
         Using s As New Sesion(20, "USUARIO", "USUARIO20")
-            File.WriteAllText(Path.Combine(s.Carpeta, "Disposiciones.xml"), sXML)
+            ds.WriteXml(Path.Combine(s.Carpeta, "Disposiciones.xml"))
             s.Arrancar()
-            ' The last layout saved comes back at start, each window at its place, the PUE box beside them.
+            ' The last layout saved comes back at start, each window at its place, the PUE box above the chart links.
             Assert.Equal("1", fMainForm.beiDisposiciones.EditValue)
             Assert.Equal(2, fMainForm.MdiChildren.Length)
             Assert.Contains("Tienda Centro", Ventana(Of sxfrConsumosMensuales).Text)
             Assert.Equal(New Drawing.Point(40, 30), Ventana(Of sxfrConsumosMensuales).Location)
             Assert.Equal(New Drawing.Point(300, 120), Ventana(Of sxfrGastoInstantaneo_Linea).Location)
+            Assert.Equal(New Drawing.Size(1100, 800), fMainForm.Size)
             Assert.True(fMainForm.grpPUE_DCIE.Visible)
 
             ' Closed, and loaded again with the selector's load button.
