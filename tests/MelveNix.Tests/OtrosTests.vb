@@ -88,17 +88,19 @@ Public Class OtrosTests
             ' Activating the window enables the exports: customer 20 has the EXCEL module.
             Assert.True(fMainForm.bbiExportarAExcel.Enabled AndAlso fMainForm.bbiExportarATXT.Enabled AndAlso fMainForm.bbiExportarAPDF.Enabled)
 
-            Dim dDia As Date = CDate(dt.Rows(0)("FH"))
-            Dim sFila As String = dDia.ToString("yyyy/MM/dd") & vbTab & Math.Round(Energia(5, dDia), 2).ToString
-            Dim firmas As New Dictionary(Of DevExpress.XtraBars.BarButtonItem, String()) From {
-                {fMainForm.bbiExportarAExcel, {"xls", "urn:schemas-microsoft-com:office:spreadsheet"}}, {fMainForm.bbiExportarAPDF, {"pdf", "%PDF"}},
-                {fMainForm.bbiExportarAWord, {"doc", "{\rtf"}}, {fMainForm.bbiExportarAHTML, {"html", "<table"}}, {fMainForm.bbiExportarATXT, {"txt", sFila}}}
-            For Each par In firmas
-                Dim sFichero As String = Path.Combine(s.Carpeta, "consumos." & par.Value(0))
+            Assert.NotEmpty(dt.Rows)
+            Dim formatos As New Dictionary(Of DevExpress.XtraBars.BarButtonItem, String) From {
+                {fMainForm.bbiExportarAExcel, "xls"}, {fMainForm.bbiExportarAPDF, "pdf"}, {fMainForm.bbiExportarAWord, "doc"},
+                {fMainForm.bbiExportarAHTML, "html"}, {fMainForm.bbiExportarATXT, "txt"}}
+            For Each par In formatos
+                Dim sFichero As String = Path.Combine(s.Carpeta, "consumos." & par.Value)
                 Exportar(par.Key, sFichero)
                 Dim sTexto As String = File.ReadAllText(sFichero)
-                Assert.Contains(par.Value(1), sTexto)
-                Assert.Contains(dDia.ToString("yyyy/MM/dd"), sTexto)
+                ' Every row of the window: its day, then that day's energy (data/readings.tsv), in the format's own markup.
+                For Each r As DataRow In dt.Rows
+                    Dim sEnergia As String = Math.Round(Energia(5, CDate(r("FH"))), 2).ToString(CultureInfo.InvariantCulture)
+                    Assert.Matches(Regex.Escape(CDate(r("FH")).ToString("yyyy/MM/dd")) & "[^0-9]+" & Regex.Escape(sEnergia) & "[^0-9]", sTexto)
+                Next
             Next
         End Using
     End Sub
@@ -219,25 +221,34 @@ Public Class OtrosTests
 
     <Fact>
     Public Sub O5_CargarLaDisposicion_AlArrancarYConSuBoton()
-        Dim sXML As String
+        Dim ds As DataSet
         Using s As New Sesion(20, "USUARIO", "USUARIO20")
             s.Arrancar()
             Elegir("Tienda Centro")
             fMainForm.bbiConsumosMensual.PerformClick()
             AbrirEnlace("GI")
+            Ventana(Of sxfrConsumosMensuales).Location = New Drawing.Point(40, 30)
+            Ventana(Of sxfrGastoInstantaneo_Linea).Location = New Drawing.Point(300, 120)
             Escribir("Tienda")
             fMainForm.bbiOrgVentana_Guardar.PerformClick()
-            sXML = File.ReadAllText(Path.Combine(s.Carpeta, "Disposiciones.xml"))
+            ds = Disposiciones(s)
         End Using
+        ' The main window's size saved with it (panel 0).
+        Dim drPrincipal As DataRow = ds.Tables("Paneles").Select("IDDisposicion=1 AND PanelNumber=0").Single()
+        drPrincipal("Width") = "1100"
+        drPrincipal("Height") = "800"
 
         Using s As New Sesion(20, "USUARIO", "USUARIO20")
-            File.WriteAllText(Path.Combine(s.Carpeta, "Disposiciones.xml"), sXML)
+            ds.WriteXml(Path.Combine(s.Carpeta, "Disposiciones.xml"))
             s.Arrancar()
-            ' The last layout saved comes back at start.
+            ' The last layout saved comes back at start, each window at its place, the PUE box above the chart links.
             Assert.Equal("1", fMainForm.beiDisposiciones.EditValue)
             Assert.Equal(2, fMainForm.MdiChildren.Length)
             Assert.Contains("Tienda Centro", Ventana(Of sxfrConsumosMensuales).Text)
-            Ventana(Of sxfrGastoInstantaneo_Linea)()
+            Assert.Equal(New Drawing.Point(40, 30), Ventana(Of sxfrConsumosMensuales).Location)
+            Assert.Equal(New Drawing.Point(300, 120), Ventana(Of sxfrGastoInstantaneo_Linea).Location)
+            Assert.Equal(New Drawing.Size(1100, 800), fMainForm.Size)
+            Assert.True(fMainForm.grpPUE_DCIE.Visible)
 
             ' Closed, and loaded again with the selector's load button.
             fMainForm.bbiCerrarVista.PerformClick()
@@ -315,34 +326,49 @@ Public Class OtrosTests
     End Sub
 
     <Fact>
-    Public Sub O8_PanelDeMonitor_RecibeLaVentana_YVuelve()
+    Public Sub O8_PanelDeMonitor_DesdeUnaDisposicion_RecibeLaVentana_YVuelve()
+        Dim ds As DataSet
         Using s As New Sesion(20, "USUARIO", "USUARIO20")
             s.Arrancar()
             Elegir("Tienda Centro")
             AbrirEnlace("GI")
-            Dim frmGI As sxfrGastoInstantaneo_Linea = Ventana(Of sxfrGastoInstantaneo_Linea)()
-            fMainForm.bbiPanelMonitor.PerformClick()
-            Dim panel As xfrmPanelMonitor = cllPanelesMonitor("1")
-            Assert.True(panel.Visible)
-
-            Soltar(panel, frmGI)
-            Assert.Same(panel, frmGI.MdiParent)
-            Assert.Equal(1, frmGI.PanelNumber)
-            Escribir("Pared")
-            panel.bbiEstablecerNombrePanel.PerformClick()
-            Assert.Equal(CONST_InicioPanel & " Pared", panel.Text)
             Escribir("Con panel")
             fMainForm.bbiOrgVentana_Guardar.PerformClick()
-            Dim ds As DataSet = Disposiciones(s)
-            Assert.Equal("Pared", ds.Tables("Paneles").Select("IDDisposicion=1 AND PanelNumber=1").Single()("PanelName"))
-            Assert.Equal("1", ds.Tables("Ventanas").Select("IDDisposicion=1").Single()("PanelNumber"))
+            ds = Disposiciones(s)
+        End Using
+        ' The first commit hides the panel button's group, so a panel comes from a saved layout that holds one:
+        ' panel 1, with the chart in it.
+        Dim drPanel As DataRow = ds.Tables("Paneles").Rows.Add(ds.Tables("Paneles").Select("IDDisposicion=1").Single().ItemArray)
+        drPanel("PanelNumber") = "1"
+        drPanel("PanelName") = "Pared"
+        ds.Tables("Ventanas").Select("IDDisposicion=1").Single()("PanelNumber") = "1"
 
-            ' Dropped back on the main window it is saved there again.
+        Using s As New Sesion(20, "USUARIO", "USUARIO20")
+            ds.WriteXml(Path.Combine(s.Carpeta, "Disposiciones.xml"))
+            s.Arrancar()
+            Dim panel As xfrmPanelMonitor = cllPanelesMonitor("1")
+            Assert.True(panel.Visible)
+            Assert.Equal(CONST_InicioPanel & " Pared", panel.Text)
+            Dim frmGI As sxfrGastoInstantaneo_Linea = panel.MdiChildren.OfType(Of sxfrGastoInstantaneo_Linea).Single
+            Assert.Equal(1, frmGI.PanelNumber)
+
+            ' Dropped on the main window it is saved there; dropped on the panel again and the panel renamed, there.
             Soltar(fMainForm, frmGI)
             Assert.Same(fMainForm, frmGI.MdiParent)
             Responder(DialogResult.Yes)
             fMainForm.bbiOrgVentana_Guardar.PerformClick()
             Assert.Equal("0", Disposiciones(s).Tables("Ventanas").Select("IDDisposicion=1").Single()("PanelNumber"))
+            Soltar(panel, frmGI)
+            Assert.Same(panel, frmGI.MdiParent)
+            Assert.Equal(1, frmGI.PanelNumber)
+            Escribir("Norte")
+            panel.bbiEstablecerNombrePanel.PerformClick()
+            Assert.Equal(CONST_InicioPanel & " Norte", panel.Text)
+            Responder(DialogResult.Yes)
+            fMainForm.bbiOrgVentana_Guardar.PerformClick()
+            ds = Disposiciones(s)
+            Assert.Equal("Norte", ds.Tables("Paneles").Select("IDDisposicion=1 AND PanelNumber=1").Single()("PanelName"))
+            Assert.Equal("1", ds.Tables("Ventanas").Select("IDDisposicion=1").Single()("PanelNumber"))
 
             ' Closing all the windows closes the panels too.
             fMainForm.bbiCerrarVista.PerformClick()
@@ -433,14 +459,13 @@ Public Class OtrosTests
     Public Sub O14_EnlacesWeb_LlamanAlNavegador()
         Using s As New Sesion(20, "USUARIO", "USUARIO20")
             s.Arrancar()
-            ' The distributor's line from the login reply is the link (customers.tsv LINE2).
-            Assert.Equal("http://www.distribuidor.example", fMainForm.bsiDISTRIB_Linea1.Caption)
-            ' Mono here has no browser to hand a URL to, so the call to Process.Start is seen by its failure.
-            For Each item As DevExpress.XtraBars.BarItem In {fMainForm.bbiVisitarAsMonitor, fMainForm.bsiDISTRIB_Linea1}
-                Dim ex As Exception = Record.Exception(Sub() item.PerformClick())
-                Assert.IsType(Of ComponentModel.Win32Exception)(ex)
-                Assert.Contains("System.Diagnostics.Process.Start", ex.StackTrace)
-            Next
+            ' The distributor's line from the login reply is the link the ribbon shows (customers.tsv LINE2).
+            Dim enlace As Control = Editores(Of Control)(fMainForm.RibbonControl).First(Function(c) c.Visible AndAlso c.Text = "http://www.distribuidor.example")
+            ' Clicked, it goes to Process.Start(its URL) through the shell. Mono here has no browser (no xdg-open) to hand
+            ' the URL to, so the call is seen by the shell's failure, thrown from Process.Start(fileName) in the link's handler.
+            Dim ex As Exception = Record.Exception(Sub() GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(enlace, {EventArgs.Empty}))
+            Assert.IsType(Of ComponentModel.Win32Exception)(ex.InnerException)
+            Assert.Matches("StartWithShellExecuteEx[^\n]*\n(.*\n)*.*Process\.Start \(System\.String fileName\).*\n.*frmMain\.bsiDISTRIB_Linea1_ItemClick", ex.InnerException.StackTrace)
         End Using
     End Sub
 
