@@ -392,6 +392,7 @@ Public Class OtrosTests
                 Assert.Equal("Cancel", fLogin.btnCancelar.Text)
                 Assert.Equal("en", IDIOMA_EN_LOGIN)
                 Assert.Equal("1,234.50", String.Format(FMT_FormatString_Numero_2DEC, 1234.5))
+                Assert.Equal("12/31/2026", #12/31/2026#.ToString(FMT_FECHA))
                 fLogin.btnValidar.PerformClick()
                 Assert.True(fLogin.OK)
 
@@ -399,6 +400,10 @@ Public Class OtrosTests
                 s.Arrancar()
                 Elegir("Tienda Centro")
                 Assert.Matches("^[0-9]{1,3}(,[0-9]{3})*\.[0-9]{2} ", fMainForm.lblGASTO_ACUMULADO_Mes.Text)
+                ' and the messages and captions the code sets.
+                Assert.Equal("Connected", fMainForm.bsInformacion.Caption)
+                fMainForm.bbiConsumoEntreFechas_Agrupacion.PerformClick()
+                Assert.StartsWith("Consumption between dates", Ventana(Of sxfrConsumosEntreFechas)().Text)
 
                 ' The language saved is the one the login offers at the next start; back to Spanish.
                 cAppConfig.Idioma = IDIOMA_EN_LOGIN

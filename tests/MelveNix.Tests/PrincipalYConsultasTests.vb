@@ -147,6 +147,9 @@ Public Class PrincipalYConsultasTests
             Assert.Contains("CUPS: ES0021000012345678AB", sTextos)
             Assert.Contains("Pot. Contratada P6: 120", sTextos)
             Assert.Equal(1, fMainForm.scrMED_Mediciones.Controls.OfType(Of DevExpress.XtraEditors.HyperLinkEdit).Count)
+            ' An ordinary meter afterwards shows Q2's button again.
+            Elegir("Contador General")
+            Assert.Equal(DevExpress.XtraBars.BarItemVisibility.Always, fMainForm.bbiAlertas.Visibility)
         End Using
     End Sub
 
