@@ -583,6 +583,7 @@ Namespace DevExpress.XtraReports.UI
 
         Public Sub ShowPreviewDialog()
             Using w As New PreviewWindow(If(DisplayName, If(Name, Me.GetType().Name)), Pages())
+                w.Tag = Me
                 w.ShowDialog()
             End Using
         End Sub

@@ -114,10 +114,17 @@ Public Class ConsultasTests
             Assert.Equal(30, dt.Rows.Count)
             Assert.Equal(Suma(5, #11/1/2026#, #12/1/2026#), CDbl(dt.Compute("SUM(Energia)", "")), 1)
 
-            Dim lista As New List(Of String)
-            AlPreguntar(lista)
-            f.btnVistaPrevia.PerformClick()
+            ' The preview names the month's peak day, whatever the order of the culture's dates.
+            Dim lista As New List(Of String), sDia As String = Nothing
+            AlAbrirse(Of Form)(Sub(p)
+                                   lista.Add(p.Text)
+                                   sDia = CType(p.Tag, rptConsumos).cellPicoMaximo_Dia.Text
+                                   p.Close()
+                               End Sub, Function(p) p.Modal AndAlso p IsNot fMainForm)
+            EnCultura(New Globalization.CultureInfo("en-US"), Sub() f.btnVistaPrevia.PerformClick())
             Assert.Equal({"rptConsumos"}, lista)
+            Dim pico As DataRow = dt.Rows.Cast(Of DataRow).OrderByDescending(Function(x) CDbl(x("MAX_PActiva"))).First
+            Assert.Equal(CDate(pico("FH")).ToString("dd"), sDia)
         End Using
     End Sub
 
