@@ -209,11 +209,6 @@ Namespace DevExpress.XtraReports.UI
                 SizeF = New SizeF(SizeF.Width, value)
             End Set
         End Property
-        Friend ReadOnly Property BoundsF As RectangleF
-            Get
-                Return New RectangleF(LeftF, TopF, WidthF, HeightF)
-            End Get
-        End Property
 
         Public Property Font As Font
             Get
