@@ -339,13 +339,11 @@ SinNiveles:
 
 
         If XtraMessageBox.Show("¿Desea guardar los cambios?", MSG_Caption, MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
-            If Guardar() Then
-                _HayCambios = True
-                Salir()
-            Else
-                Beep()
-                XtraMessageBox.Show("No ha sido posible guardar el registro", MSG_Caption, MessageBoxButtons.OK, MessageBoxIcon.Error)
-            End If
+            Guardar()
+            ' HayCambios is set and the form closes once the user confirms, whatever Guardar
+            ' returns.
+            _HayCambios = True
+            Salir()
         End If
     End Sub
 

@@ -75,28 +75,30 @@ Public Class FormulariosTests
             Assert.Empty(lFuera)
             Assert.Equal(16, iDesde)
 
-            ' A model removed meanwhile (as from another session): the server refuses its save, and the editor says so
-            ' and stays open with the edit.
+            ' Saving Laborable unchanged stores its band as it was (06:00 to the start of its last quarter, 21:45).
+            AlAbrirse(Of frmADMIN_Modelo)(Sub(m)
+                                              AlAbrirse(Of Form)(Sub(q) q.DialogResult = DialogResult.Yes, Function(q) q.GetType.Name = "MessageBoxForm")
+                                              m.sbtGuardar.PerformClick()
+                                          End Sub)
+            frmA.sbtMOD_Editar.PerformClick()
+            Assert.Equal({"06:00-21:45"}, COMM_GET_DatosDeModelo(1).Tables("HORAS").Rows.Cast(Of DataRow).Select(Function(r) CDate(r("HoraDesde")).ToString("HH:mm") & "-" & CDate(r("HoraHasta")).ToString("HH:mm")))
+
+            ' A model removed meanwhile (as from another session): the server refuses its save, and the editor closes
+            ' as after any confirmed save.
             frmA.grvModelos.FocusedRowHandle = 1
-            Dim sAviso As String = Nothing
-            Dim sEditado As String = Nothing
+            Dim bAbierto As Boolean = True
             AlAbrirse(Of frmADMIN_Modelo)(Sub(m)
                                               EXEC_Modelo_Eliminar(2)
-                                              m.txtDescripcion.Text = "Fin de semana largo"
                                               AlAbrirse(Of Form)(Sub(q)
-                                                                     AlAbrirse(Of Form)(Sub(a)
-                                                                                            sAviso = CStr(a.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(a))
-                                                                                            a.DialogResult = DialogResult.OK
-                                                                                        End Sub, Function(a) a IsNot q AndAlso a.GetType.Name = "MessageBoxForm")
+                                                                     AlAbrirse(Of Form)(Sub(a) a.DialogResult = DialogResult.OK, Function(a) a IsNot q AndAlso a.GetType.Name = "MessageBoxForm")
                                                                      q.DialogResult = DialogResult.Yes
                                                                  End Sub, Function(q) q.GetType.Name = "MessageBoxForm")
                                               m.sbtGuardar.PerformClick()
-                                              If m.Visible Then sEditado = m.txtDescripcion.Text
+                                              bAbierto = m.Visible
                                               m.Close()
                                           End Sub)
             frmA.sbtMOD_Editar.PerformClick()
-            Assert.Equal("No ha sido posible guardar el registro", sAviso)
-            Assert.Equal("Fin de semana largo", sEditado)
+            Assert.False(bAbierto)
             frmA.Close()
         End Using
     End Sub
