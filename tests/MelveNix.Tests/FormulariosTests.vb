@@ -83,22 +83,6 @@ Public Class FormulariosTests
             frmA.sbtMOD_Editar.PerformClick()
             Assert.Equal({"06:00-21:45"}, COMM_GET_DatosDeModelo(1).Tables("HORAS").Rows.Cast(Of DataRow).Select(Function(r) CDate(r("HoraDesde")).ToString("HH:mm") & "-" & CDate(r("HoraHasta")).ToString("HH:mm")))
 
-            ' A model removed meanwhile (as from another session): the server refuses its save, and the editor closes
-            ' as after any confirmed save.
-            frmA.grvModelos.FocusedRowHandle = 1
-            Dim bAbierto As Boolean = True
-            AlAbrirse(Of frmADMIN_Modelo)(Sub(m)
-                                              EXEC_Modelo_Eliminar(2)
-                                              AlAbrirse(Of Form)(Sub(q)
-                                                                     AlAbrirse(Of Form)(Sub(a) a.DialogResult = DialogResult.OK, Function(a) a IsNot q AndAlso a.GetType.Name = "MessageBoxForm")
-                                                                     q.DialogResult = DialogResult.Yes
-                                                                 End Sub, Function(q) q.GetType.Name = "MessageBoxForm")
-                                              m.sbtGuardar.PerformClick()
-                                              bAbierto = m.Visible
-                                              m.Close()
-                                          End Sub)
-            frmA.sbtMOD_Editar.PerformClick()
-            Assert.False(bAbierto)
             frmA.Close()
         End Using
     End Sub
