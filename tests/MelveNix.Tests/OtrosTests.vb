@@ -404,6 +404,14 @@ Public Class OtrosTests
                 Assert.Equal("Connected", fMainForm.bsInformacion.Caption)
                 fMainForm.bbiConsumoEntreFechas_Agrupacion.PerformClick()
                 Assert.StartsWith("Consumption between dates", Ventana(Of sxfrConsumosEntreFechas)().Text)
+                ' L3's titles carry the day with its CO2, and the hours of the track bar.
+                AbrirEnlace("G_GCD")
+                Dim l3 = Ventana(Of sxfrQH_RES)()
+                Assert.True(Esperar(Function() Not l3.tmr1Segundo.Enabled AndAlso l3.dteFecha.Enabled, 8000))
+                l3.dteFecha.DateTime = #12/1/2026#
+                l3.rtcHoras.EditValue = New DevExpress.XtraEditors.Repository.TrackBarRange(32, 71)
+                Assert.Matches("^Tuesday 12/01/2026   -   CO2: [0-9.,]+ kg$", l3.splitFondo.Panel1.Controls.OfType(Of DevExpress.XtraCharts.ChartControl).First.Titles(0).Text)
+                Assert.Equal("Consumption hours: 08:00 - 18:00", l3.gvGND.ViewCaption)
 
                 ' The language saved is the one the login offers at the next start; back to Spanish.
                 cAppConfig.Idioma = IDIOMA_EN_LOGIN
