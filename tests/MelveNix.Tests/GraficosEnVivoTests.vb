@@ -195,7 +195,9 @@ Public Class GraficosEnVivoTests
         Dim r = AbrirYLeer(Of sxfrCosenoPHI)("PHI", "Valores")
         Try
             Dim pq = G.Esperado(r.Item2(0).DateTimeArgument)
-            Assert.Equal(pq.Item1 / Math.Sqrt(pq.Item1 ^ 2 + pq.Item2 ^ 2), r.Item2(0).Values(0), 3)
+            ' The server sends cos φ rounded to 4 decimals: compared within half a thousandth, not rounded to 3.
+            Dim dCos As Double = pq.Item1 / Math.Sqrt(pq.Item1 ^ 2 + pq.Item2 ^ 2)
+            Assert.InRange(r.Item2(0).Values(0), dCos - 0.0005, dCos + 0.0005)
         Finally
             r.Item1.Close()
         End Try
