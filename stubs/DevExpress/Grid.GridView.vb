@@ -773,6 +773,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             _syncing = True
             Try
                 _grid.RowCount = 0
+                _grid.ScrollColumns(0)
                 _grid.Columns.Clear()
                 If RowHeight > 0 Then _grid.RowTemplate.Height = RowHeight
                 For Each c In VisibleColumns()

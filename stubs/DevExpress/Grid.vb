@@ -127,6 +127,7 @@ Namespace DevExpress.XtraGrid
             RowHeadersWidth = 24
             BackgroundColor = SystemColors.Window
             DoubleBuffered = True
+            AddHandler HorizontalScrollBar.Scroll, AddressOf HorizontalScrollBar_Scroll
         End Sub
 
         ' Creating the handle or a new binding context moves the current cell to the first row; the view's focus stays.
@@ -147,6 +148,25 @@ Namespace DevExpress.XtraGrid
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             If View IsNot Nothing Then View.ApplyOptions()
             MyBase.OnPaint(e)
+        End Sub
+
+        ' Mono scrolls by whole columns, and the end of its bar stops short of the columns that fill the last screen (the
+        ' last one stays cut): from the end, the columns scroll on to the first of them.
+        Private Sub HorizontalScrollBar_Scroll(sender As Object, e As ScrollEventArgs)
+            If e.NewValue < HorizontalScrollBar.Maximum - HorizontalScrollBar.LargeChange + 1 Then Return
+            Dim start = Columns.Cast(Of DataGridViewColumn).Sum(Function(c) c.Width), room = HorizontalScrollBar.Width - If(RowHeadersVisible, RowHeadersWidth, 0)
+            For i = ColumnCount - 1 To 0 Step -1
+                If Columns(i).Width > room Then Exit For
+                room -= Columns(i).Width : start -= Columns(i).Width
+            Next
+            If start > e.NewValue Then ScrollColumns(start)
+        End Sub
+
+        ' Mono's resize handler scrolls the columns to the horizontal bar's value. Mono keeps its first shown column when
+        ' the columns are rebuilt, and its paint then reads past them, so the view scrolls back to the start first.
+        Friend Sub ScrollColumns(value As Integer)
+            HorizontalScrollBar.Value = value
+            OnResize(EventArgs.Empty)
         End Sub
 
         Protected Overrides Sub OnScroll(e As ScrollEventArgs)

@@ -401,9 +401,24 @@ Public Class ConsultasTests
             Assert.True(dt.Columns.Contains("COSTE") AndAlso dt.Columns.Contains("MAX_TENSIONFASEC"))
             Assert.True(dt.Rows.Cast(Of DataRow).Select(Function(r) r("MAX_TENSIONFASEC")).Distinct.Count > 1)
 
-            ' Hourly energy only.
+            ' The scroll bar dragged to its end shows the last column whole, left of the vertical bar.
+            Dim dgv = f.grdDatos.Controls.OfType(Of DataGridView).Single
+            Dim Barra = Function(sBarra As String) CType(GetType(DataGridView).GetProperty(sBarra, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dgv), ScrollBar)
+            dgv.Refresh()
+            Dim hsb = Barra("HorizontalScrollBar")
+            hsb.Value = hsb.Maximum - hsb.LargeChange + 1
+            GetType(ScrollBar).GetMethod("OnScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(hsb, {New ScrollEventArgs(ScrollEventType.ThumbPosition, hsb.Value)})
+            Assert.True(dgv.GetColumnDisplayRectangle(dgv.ColumnCount - 1, False).Right <= Barra("VerticalScrollBar").Left)
+
+            ' Hourly energy only: fewer columns after the scroll, and the grid paints them (no error in its paint).
+            Dim lErrores As New List(Of String)
+            Dim hError As Threading.ThreadExceptionEventHandler = Sub(o, ev) lErrores.Add(ev.Exception.Message)
+            AddHandler Application.ThreadException, hError
             f.chkSoloEnergiaHoraria.Checked = True
             f.sbtConsultar.PerformClick()
+            dgv.Refresh()
+            RemoveHandler Application.ThreadException, hError
+            Assert.Empty(lErrores)
             dt = Tabla(f.grdDatos)
             Assert.Equal(30 * 24, dt.Rows.Count)
             Assert.Equal(Suma(5, #11/20/2026 9:00:00 AM#, #11/20/2026 10:00:00 AM#), CDbl(dt.Select("FechaYHora='2026-11-20 09:00'").Single()("ENERGIA")), 3)
