@@ -659,6 +659,9 @@ Partial Public Class sxfrDetallesDeAgrupacion
                 iAñoObjetivo = CInt(cmbListaAños.Properties.Items(0))
                 cmbListaAños.EditValue = iAñoObjetivo.ToString
             End If
+            ' A year equal to the one the combo already holds raises no change event, so the list is
+            ' filled here for the year shown.
+            CargaFestivosDelAño(CInt(cmbListaAños.EditValue))
         Else
             ' With no years to offer, the holiday list is bound directly to the sorted rows, which
             ' may be empty.

@@ -155,8 +155,10 @@ Public Class PrincipalYConsultasTests
 
     <Fact>
     Public Sub M3_DetallesDeLaAgrupacion()
-        Using s As New Sesion(20, "USUARIO", "USUARIO20")
+        Using s As New Sesion()
             s.Arrancar()
+            fMainForm.lueClientes.EditValue = 20
+            fMainForm.ClienteCambiado()
             Elegir("Tienda Centro")
             fMainForm.pcePopup.PerformClick(fMainForm.pcePopup.Properties.Buttons.Cast(Of DevExpress.XtraEditors.Controls.EditorButton).First(Function(b) CStr(b.Tag) = "DETALLES"))
             Dim f As sxfrDetallesDeAgrupacion = Ventana(Of sxfrDetallesDeAgrupacion)()
@@ -168,10 +170,17 @@ Public Class PrincipalYConsultasTests
             Assert.True(f.grpTarifas.Visible)
             Assert.Equal("Sur 2.0TD", CType(f.grdTarifas.DataSource, DataTable).Rows(0)("NombreTarifa"))
             Assert.Equal({0.098, 0.192, 0.139}, CType(f.grdTAR_Periodos.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CDbl(r("Precio"))).ToArray)
-            ' Its zone's holidays of a year (data/holidays.tsv: NACIONAL), once each however often the tariff is shown.
+            ' Another tariff in another window (customer 10's Planta La Paz: La Paz GDMTH), then this one again: its zone's
+            ' holidays of the year shown (data/holidays.tsv: NACIONAL), once each however often the tariff is shown.
+            fMainForm.lueClientes.EditValue = 10
+            fMainForm.ClienteCambiado()
+            Elegir("Planta La Paz")
+            fMainForm.pcePopup.PerformClick(fMainForm.pcePopup.Properties.Buttons.Cast(Of DevExpress.XtraEditors.Controls.EditorButton).First(Function(b) CStr(b.Tag) = "DETALLES"))
+            Dim g As sxfrDetallesDeAgrupacion = fMainForm.MdiChildren.OfType(Of sxfrDetallesDeAgrupacion).Single(Function(w) w IsNot f)
+            PulsarCelda(g.grdDispositivos, g.colTarifas, 0)
             PulsarCelda(f.grdDispositivos, f.colTarifas, 0)
-            f.cmbListaAños.EditValue = "2027"
-            Assert.Equal({#1/1/2027#, #1/6/2027#}, CType(f.lbcTAR_Festivos.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) CDate(r("FechaFestivo"))).ToArray)
+            Assert.Equal({"01/11/2026", "06/12/2026", "08/12/2026", "25/12/2026", "01/01/2027", "06/01/2027"}.Where(Function(d) d.EndsWith(CStr(f.cmbListaAños.EditValue))),
+                         f.lbcTAR_Festivos.Items.Cast(Of Object).Select(Function(o) f.lbcTAR_Festivos.GetItemText(o)))
 
             ' The model "Apertura": level Abierto (52 kW) from 10:00 to 20:45, its default level Cerrado (8 kW) elsewhere.
             PulsarCelda(f.grdModelos, f.colMOD_VerModelo, 0)
