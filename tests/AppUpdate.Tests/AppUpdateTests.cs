@@ -114,6 +114,7 @@ namespace AppUpdate.Tests
 
         [Theory]
         [InlineData("3.0.0.0", "2.0.0.0", false)]
+        [InlineData("1.9.0.0", "1.10.0.0", true)]
         public void Download_OnlyWhenTheServersVersionIsNewer(string local, string onServer, bool downloaded)
         {
             using (var r = new UpdaterRun())
@@ -128,13 +129,14 @@ namespace AppUpdate.Tests
         }
 
         [Theory]
-        [InlineData("2.0.0.0", false)]
-        [InlineData("1.5.0.0", true)]
-        public void Download_ReplacesAStagedCopyOnlyWhenItIsOlder(string staged, bool replaced)
+        [InlineData("2.0.0.0", "1.0.0.0", false)]
+        [InlineData("1.5.0.0", "1.0.0.0", true)]
+        [InlineData("1.5.0.0", null, true)]
+        public void Download_ReplacesAStagedCopyOnlyWhenItIsOlder(string staged, string local, bool replaced)
         {
             using (var r = new UpdaterRun())
             {
-                UpdaterRun.Program(Path.Combine(r.App, Client), "1.0.0.0");
+                if (local != null) UpdaterRun.Program(Path.Combine(r.App, Client), local);
                 UpdaterRun.Program(Path.Combine(r.Srv, Client), "2.0.0.0");
                 UpdaterRun.Program(Path.Combine(Directory.CreateDirectory(r.Updates).FullName, Client), staged, "staged");
 
@@ -144,18 +146,37 @@ namespace AppUpdate.Tests
             }
         }
 
-        [Fact]
-        public void Download_NeverForAnExistingFileOfUnknownVersion()
+        [Theory]
+        [InlineData("la vieja", null, false)]
+        [InlineData("vieja", null, true)]
+        [InlineData("vieja", "vieja", true)]
+        public void Download_AFileOfUnknownVersionOnlyWhenItsSizeDiffersFromTheServers(string local, string staged, bool downloaded)
         {
             using (var r = new UpdaterRun())
             {
-                File.WriteAllText(Path.Combine(r.App, "notas.txt"), "vieja");
+                File.WriteAllText(Path.Combine(r.App, "notas.txt"), local);
+                if (staged != null) File.WriteAllText(Path.Combine(Directory.CreateDirectory(r.Updates).FullName, "notas.txt"), staged);
                 File.WriteAllText(Path.Combine(r.Srv, "notas.txt"), "la nueva");
 
                 Assert.True(r.Run(DialogResult.OK, "", "1"));
 
-                Assert.False(Directory.Exists(r.Updates));
-                Assert.Equal("vieja", File.ReadAllText(Path.Combine(r.App, "notas.txt")));
+                Assert.Equal(downloaded, File.Exists(Path.Combine(r.Updates, "notas.txt")) && File.ReadAllText(Path.Combine(r.Updates, "notas.txt")) == "la nueva");
+                Assert.Equal(local, File.ReadAllText(Path.Combine(r.App, "notas.txt")));
+            }
+        }
+
+        [Fact]
+        public void Download_OverwritesAZipLeftByAnInterruptedRun()
+        {
+            using (var r = new UpdaterRun())
+            {
+                UpdaterRun.Program(Path.Combine(r.App, Client), "1.0.0.0");
+                UpdaterRun.Program(Path.Combine(r.Srv, Client), "2.0.0.0");
+                File.WriteAllText(Path.Combine(Directory.CreateDirectory(r.Updates).FullName, "CYRETIX BClient.zip"), "cortado");
+
+                Assert.True(r.Run(DialogResult.OK, "", "1"));
+
+                Assert.Equal("2.0.0.0", UpdaterRun.Version(Path.Combine(r.Updates, Client)));
             }
         }
 

@@ -241,16 +241,8 @@ namespace AppUpdate
 
                     if (Version_Local != "Unknown")
                     {
-                        do
-                        {
-                            if (Version_Servidor.Length > Version_Local.Length)
-                                Version_Local = Version_Local + "0";
-                            else if (Version_Servidor.Length < Version_Local.Length)
-                                Version_Servidor = Version_Servidor + "0";
-
-                        } while (Version_Local.Length != Version_Servidor.Length);
-                        versionLocal = Convert.ToInt64(Version_Local.Replace(".", ""));
-                        versionServidor = Convert.ToInt64(Version_Servidor.Replace(".", ""));
+                        versionLocal = VersionALong(Version_Local);
+                        versionServidor = VersionALong(Version_Servidor);
                     }
                     else
                     {
@@ -272,8 +264,7 @@ namespace AppUpdate
 
                             if (Version_Local == "Unknown")
                             {
-                                FileInfo FicheroEquivalenteLocalSize = new FileInfo(destino2);
-                                if (FicheroEquivalenteLocalInfo.Length != FicheroEquivalenteLocalSize.Length)
+                                if (FicheroEquivalenteLocalInfo.Length != lArchivoTamaño)
                                     correcto = true;
                             }
 
@@ -286,13 +277,12 @@ namespace AppUpdate
                                     long versionActualizado = 0;
                                     if (Version_Actualizado2 == "Unknown")
                                     {
-                                        FileInfo FicheroEquivalenteActualizadoSize = new FileInfo(destino3);
-                                        if (FicheroEquivalenteActualizadoInfo.Length != FicheroEquivalenteActualizadoSize.Length)
+                                        if (FicheroEquivalenteActualizadoInfo.Length != lArchivoTamaño)
                                             correcto = true;
                                     }
                                     else
                                     {
-                                        versionActualizado = Convert.ToInt64(Version_Actualizado2.Replace(".", ""));
+                                        versionActualizado = VersionALong(Version_Actualizado2);
                                     }
                                     
                                     if (versionServidor > versionActualizado || (Version_Actualizado2 == "Unknown") && (correcto != false))
@@ -312,6 +302,7 @@ namespace AppUpdate
                         }
                         else 
                         {
+                            versionServidor = VersionALong(Version_Servidor);
                             if (FicheroEquivalenteActualizadoInfo.Exists)
                             {
                                 correcto = false;
@@ -319,13 +310,12 @@ namespace AppUpdate
                                 long versionActualizado = 0;
                                 if (Version_Actualizado2 == "Unknown")
                                 {
-                                    FileInfo FicheroEquivalenteActualizadoSize = new FileInfo(destino3);
-                                    if (FicheroEquivalenteActualizadoInfo.Length != FicheroEquivalenteActualizadoSize.Length)
+                                    if (FicheroEquivalenteActualizadoInfo.Length != lArchivoTamaño)
                                         correcto = true;
                                 }
                                 else
                                 {
-                                    versionActualizado = Convert.ToInt64(Version_Actualizado2.Replace(".", ""));
+                                    versionActualizado = VersionALong(Version_Actualizado2);
                                 }
                                 
                                 if (versionServidor > versionActualizado || (Version_Actualizado2 == "Unknown") && (correcto != false))
@@ -500,6 +490,19 @@ namespace AppUpdate
             }
         }
         
+        private static long VersionALong(string version)
+        {
+            try
+            {
+                Version v = new Version(version);
+                return ((long)v.Major << 48) | ((long)v.Minor << 32) | ((long)Math.Max(v.Build, 0) << 16) | (long)Math.Max(v.Revision, 0);
+            }
+            catch (Exception)
+            {
+                return 0;
+            }
+        }
+
         private static bool RutaDentroDe(string carpetaBase, string ruta)
         {
             try
@@ -547,7 +550,7 @@ namespace AppUpdate
             
             AgregarALista("Descargando '" + archivo + "' desde el servidor. (" + sBytesArchivo/1024 + " Kilobytes)");
             data = remoteService.GetFile(archivo, Usuario,sRutaAPP_temp,iIDProgramaOrigen);
-            using (FileStream fs = new FileStream(FicheroZIP, FileMode.CreateNew, FileAccess.Write))
+            using (FileStream fs = new FileStream(FicheroZIP, FileMode.Create, FileAccess.Write))
             {
                 using (BinaryWriter writer = new BinaryWriter(fs))
                 {
