@@ -25,8 +25,7 @@ public class clsAppConfig
     /// </summary>
     public clsAppConfig Load(string sPath)
     {
-        clsAppConfig Config = new clsAppConfig();
-        XmlSerializer clsSerializer = new XmlSerializer(Config.GetType());
+        XmlSerializer clsSerializer = new XmlSerializer(typeof(clsAppConfig));
         clsAppConfig Retorno = null;
         StreamReader Reader = null;
         try
@@ -53,13 +52,11 @@ public class clsAppConfig
 
     public bool IsNumeric(object Expression)
     {
-        bool isNum;
         double retNum;
 
         // NumberStyles.Any with invariant culture accepts "9,503" or "9503.7", yet Convert.ToInt32
         // parses with the current culture and can still throw.
-        isNum = Double.TryParse(Convert.ToString(Expression), System.Globalization.NumberStyles.Any, System.Globalization.NumberFormatInfo.InvariantInfo, out retNum);
-        return isNum;
+        return Double.TryParse(Convert.ToString(Expression), System.Globalization.NumberStyles.Any, System.Globalization.NumberFormatInfo.InvariantInfo, out retNum);
     }
 
     public string Host
