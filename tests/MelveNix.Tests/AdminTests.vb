@@ -3,7 +3,7 @@ Imports System.IO
 Imports System.Threading
 Imports MelveNix
 
-' Issue 20, the admin jobs (A1, A4, A6-A14, A16, A17) from the program's start, against the stand-in server. The admin
+' The admin jobs (A1, A4, A6-A14, A16, A17) from the program's start, against the stand-in server. The admin
 ' of customer 10 is tier ADV, and the group selector leaves its add, remove, alerts and actions buttons to PRO users:
 ' A7 and A9 run as GESTOR, the admin of customer 20 (tier PRO).
 <Collection("MelveNix")>

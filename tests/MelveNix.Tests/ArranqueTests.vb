@@ -1,6 +1,6 @@
 Imports MelveNix
 
-' Issue 13 (job S1): the start's login and connection against the stand-in server (stubs/GceServer).
+' Job S1: the start's login and connection against the stand-in server (stubs/GceServer).
 <Collection("MelveNix")>
 Public Class ArranqueTests
 

@@ -4,7 +4,7 @@ Imports System.Text
 Imports System.Threading
 Imports MelveNix
 
-' Issue 10: the two channels the client talks to its server on, against a small loopback listener.
+' The two channels the client talks to its server on, against a small loopback listener.
 <Collection("MelveNix")>
 Public Class CanalesTcpTests
 

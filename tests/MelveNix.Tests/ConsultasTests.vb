@@ -2,7 +2,7 @@ Imports System.Globalization
 Imports System.IO
 Imports MelveNix
 
-' Issue 20, jobs Q7-Q15, Q17, Q18 and Q20: the query and analysis windows opened from the program's start against
+' Jobs Q7-Q15, Q17, Q18 and Q20: the query and analysis windows opened from the program's start against
 ' the stand-in server; the figures are checked against the sample quarter-hours (data/readings.tsv).
 <Collection("MelveNix")>
 Public Class ConsultasTests

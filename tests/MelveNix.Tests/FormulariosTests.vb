@@ -3,8 +3,8 @@ Imports DevExpress.XtraBars
 Imports DevExpress.XtraBars.Ribbon
 Imports MelveNix
 
-' Issue 12: the forms the first commit lacked and the parts nothing joined (jobs L1-L10, A5, A15, O9, O11 and
-' the start's splash), from the program's start against the stand-in server (stubs/GceServer).
+' Jobs L1-L10, A5, A15, O9, O11 and the start's splash: their forms and parts, from the program's start against the
+' stand-in server (stubs/GceServer).
 <Collection("MelveNix")>
 Public Class FormulariosTests
 

@@ -6,7 +6,7 @@ Imports System.Threading
 Imports DevExpress.XtraEditors
 Imports MelveNix
 
-' Issue 20, jobs O1-O8, O12, O13, O15 and O16 from the program's start, as the plain user of customer 20: export,
+' Jobs O1-O8 and O12-O16 from the program's start, as the plain user of customer 20: export,
 ' report preview, copy, layouts, chart panel, monitor panels, language, reconnection, exit, the web links and the debug logs.
 <Collection("MelveNix")>
 Public Class OtrosTests
@@ -336,7 +336,7 @@ Public Class OtrosTests
             fMainForm.bbiOrgVentana_Guardar.PerformClick()
             ds = Disposiciones(s)
         End Using
-        ' The first commit hides the panel button's group, so a panel comes from a saved layout that holds one:
+        ' The program hides the panel button's group, so a panel comes from a saved layout that holds one:
         ' panel 1, with the chart in it.
         Dim drPanel As DataRow = ds.Tables("Paneles").Rows.Add(ds.Tables("Paneles").Select("IDDisposicion=1").Single().ItemArray)
         drPanel("PanelNumber") = "1"

@@ -3,7 +3,7 @@ Imports System.IO
 Imports System.Threading
 Imports MelveNix
 
-' Issue 20, jobs M1-M4 and Q1-Q5: the main window's selection and summary and the query windows, from the start,
+' Jobs M1-M4 and Q1-Q5: the main window's selection and summary and the query windows, from the start,
 ' in the program's Spanish culture (the server sends "." decimals). Expected figures come from data/readings.tsv.
 <Collection("MelveNix")>
 Public Class PrincipalYConsultasTests
