@@ -382,7 +382,7 @@ Public Class EnergiaDiariaTests
             Assert.Equal("Horas de consumo: 08:00 - 18:00", f.gvGND.ViewCaption)
             Assert.Equal(esperado.Skip(32).Take(40).Sum, Kwh(Grafico(f).Titles(1).Text), 0)
 
-            ' The day before, through the date editor's button.
+            ' The next day, set in the date editor.
             f.dteFecha.DateTime = DIA.AddDays(1)
             Assert.Equal(DiaDe(DIA.AddDays(1), 1).Select(Function(x) Math.Round(x, 4)).ToArray, Reales(f))
         Finally

@@ -429,7 +429,7 @@ Public Class OtrosTests
         End Using
     End Sub
 
-    ' ---- O13, O15, O16 ----
+    ' ---- O13-O16 ----
 
     <Fact>
     Public Sub O13_ReiniciarLaComunicacion()
