@@ -60,7 +60,7 @@ Public Class ConsultasTests
     End Function
 
     Private Shared Function Puntos(ByVal c As DevExpress.XtraCharts.ChartControl, ByVal sSerie As String) As List(Of Double)
-        Return c.Series(sSerie).Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).Select(Function(p) CDbl(p.Values(0))).ToList
+        Return c.Series(sSerie).Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).Select(Function(p) p.Values(0)).ToList
     End Function
 
     ' Chooses the customer and then the meter or group named sNombre in the list, as a user does.
@@ -266,7 +266,7 @@ Public Class ConsultasTests
 
     ' Value of a chart point by its date.
     Private Shared Function Valor(ByVal c As DevExpress.XtraCharts.ChartControl, ByVal sSerie As String, ByVal t As Date) As Double
-        Return CDbl(c.Series(sSerie).Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).Single(Function(p) p.DateTimeArgument = t).Values(0))
+        Return c.Series(sSerie).Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).Single(Function(p) p.DateTimeArgument = t).Values(0)
     End Function
 
     <Fact>
