@@ -50,8 +50,7 @@ Public Class PrincipalYConsultasTests
     ' Picks an entry of the meter and group list as a user does (the popup closed).
     Private Sub Elegir(ByVal sNombre As String)
         Dim dt As DataTable = fMainForm.lstMedidores.DataSource
-        Dim i As Integer = dt.Rows.IndexOf(dt.Select("NombreMedicion='" & sNombre & "'")(0))
-        fMainForm.lstMedidores.SelectedIndex = i
+        fMainForm.lstMedidores.SelectedIndex = dt.Rows.IndexOf(dt.Select("NombreMedicion='" & sNombre & "'")(0))
         Assert.Equal(sNombre, fMainForm.SELECCION("NombreMedicion"))
     End Sub
 
