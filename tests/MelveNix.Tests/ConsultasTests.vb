@@ -15,16 +15,16 @@ Public Class ConsultasTests
             mLecturas = File.ReadAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "readings.tsv")) _
                 .Where(Function(l) Char.IsDigit(l(0))).Select(Function(l) l.Split(ControlChars.Tab)).ToList
         End If
-        Dim a As String = dDesde.ToString("yyyy-MM-dd HH:mm"), b As String = dHasta.ToString("yyyy-MM-dd HH:mm")
-        Return mLecturas.Where(Function(c) c(0) = iDev.ToString AndAlso String.CompareOrdinal(c(1), a) >= 0 AndAlso String.CompareOrdinal(c(1), b) < 0) _
+        Dim sDesde As String = dDesde.ToString("yyyy-MM-dd HH:mm"), sHasta As String = dHasta.ToString("yyyy-MM-dd HH:mm")
+        Return mLecturas.Where(Function(c) c(0) = iDev.ToString AndAlso String.CompareOrdinal(c(1), sDesde) >= 0 AndAlso String.CompareOrdinal(c(1), sHasta) < 0) _
             .Sum(Function(c) Double.Parse(c(iCol), CultureInfo.InvariantCulture))
     End Function
 
     ' kWh of each quarter-hour of a meter in [dDesde, dHasta).
     Private Shared Function Cuartos(ByVal iDev As Integer, ByVal dDesde As Date, ByVal dHasta As Date) As List(Of KeyValuePair(Of Date, Double))
         Suma(iDev, dDesde, dDesde)
-        Dim a As String = dDesde.ToString("yyyy-MM-dd HH:mm"), b As String = dHasta.ToString("yyyy-MM-dd HH:mm")
-        Return mLecturas.Where(Function(c) c(0) = iDev.ToString AndAlso String.CompareOrdinal(c(1), a) >= 0 AndAlso String.CompareOrdinal(c(1), b) < 0) _
+        Dim sDesde As String = dDesde.ToString("yyyy-MM-dd HH:mm"), sHasta As String = dHasta.ToString("yyyy-MM-dd HH:mm")
+        Return mLecturas.Where(Function(c) c(0) = iDev.ToString AndAlso String.CompareOrdinal(c(1), sDesde) >= 0 AndAlso String.CompareOrdinal(c(1), sHasta) < 0) _
             .Select(Function(c) New KeyValuePair(Of Date, Double)(Date.ParseExact(c(1), "yyyy-MM-dd HH:mm", CultureInfo.InvariantCulture), Double.Parse(c(2), CultureInfo.InvariantCulture))).ToList
     End Function
 

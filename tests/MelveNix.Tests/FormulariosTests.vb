@@ -23,11 +23,11 @@ Public Class FormulariosTests
             ' The wait for the link has no button: its caller takes any end short of the link for a timeout.
             Dim iBotones As Integer = -1
             AlAbrirse(Of WAIT_InicializandoVinculacion)(Sub(w) iBotones = w.Controls.OfType(Of DevExpress.XtraEditors.SimpleButton).Count)
-            Dim frmX As DevExpress.XtraEditors.XtraForm = GRA_PAC(sKey, 1, "Potencia activa", fMainForm)
+            Dim frmGrafico As DevExpress.XtraEditors.XtraForm = GRA_PAC(sKey, 1, "Potencia activa", fMainForm)
 
             Assert.Equal(0, iBotones)
             Assert.True(cllFormsAbiertos.Contains(sKey))
-            Assert.False(frmX.IsDisposed)
+            Assert.False(frmGrafico.IsDisposed)
             Assert.True(CType(cllPidiendo_Medidas_Vinculaciones("1"), clsPidiendoMedidas_Vinculaciones).VinculadoOK)
             Assert.True(cllPidiendo_Medidores.Contains("1"))
             ' The link pushes the device's recent readings on the open channel.

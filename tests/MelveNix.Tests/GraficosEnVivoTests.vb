@@ -355,10 +355,10 @@ Public Class EnergiaDiariaTests
             Dim sCO2 = Text.RegularExpressions.Regex.Match(Grafico(f).Titles(0).Text, "^" & DIA.ToString(FMT_DIA_Y_FECHA) & " .*: ([\d.,]+) kg$").Groups(1).Value
             Assert.Equal(0.25 * esperado.Sum, Double.Parse(sCO2, Globalization.NumberStyles.Number), 0)
             ' Line 3's saving against the model costs its kWh at the day's price per kWh (line 2's EUR over its kWh).
-            Dim n = Function(iTitulo As Integer, i As Integer, g As Integer) Double.Parse(Text.RegularExpressions.Regex.Matches(Grafico(f).Titles(iTitulo).Text, "([\d.,]+) kWh \(([\d.,]+) EUR\)")(i).Groups(g).Value, Globalization.NumberStyles.Number)
-            Assert.Equal(n(2, 1, 1) * n(1, 0, 2) / esperado.Sum, n(2, 1, 2), 1)
+            Dim Numero = Function(iTitulo As Integer, i As Integer, iGrupo As Integer) Double.Parse(Text.RegularExpressions.Regex.Matches(Grafico(f).Titles(iTitulo).Text, "([\d.,]+) kWh \(([\d.,]+) EUR\)")(i).Groups(iGrupo).Value, Globalization.NumberStyles.Number)
+            Assert.Equal(Numero(2, 1, 1) * Numero(1, 0, 2) / esperado.Sum, Numero(2, 1, 2), 1)
             ' Its daily mean over one whole day is the day's total.
-            Assert.Equal({n(1, 0, 1), n(1, 0, 2)}, {n(2, 0, 1), n(2, 0, 2)})
+            Assert.Equal({Numero(1, 0, 1), Numero(1, 0, 2)}, {Numero(2, 0, 1), Numero(2, 0, 2)})
             ' Hovering the 12:00 bar shows its quarter-hour and model, then its mean power, kWh and CO2.
             Dim ch = Grafico(f), iX As Integer = 0
             Do Until f.lblSeleccion.Text.StartsWith("Horas: 12:00") OrElse iX = ch.Width
