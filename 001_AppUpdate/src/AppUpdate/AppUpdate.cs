@@ -220,11 +220,11 @@ namespace AppUpdate
                         Destino = Path.Combine(sRutaAPP, destino_particular);
                         DestinoUPDATES = Path.Combine(DestinoUPDATES, destino_particular);
                     }
-                    string destino2 = Path.Combine(Destino, sArchivo);
-                    string destino3 = Path.Combine(DestinoUPDATES, sArchivo);
+                    string RutaFicheroLocal = Path.Combine(Destino, sArchivo);
+                    string RutaFicheroActualizado = Path.Combine(DestinoUPDATES, sArchivo);
 
-                    if (!RutaDentroDe(sRutaAPP, Destino) || !RutaDentroDe(sRutaAPP, destino2) ||
-                        !RutaDentroDe(sRutaUPDATES, DestinoUPDATES) || !RutaDentroDe(sRutaUPDATES, destino3))
+                    if (!RutaDentroDe(sRutaAPP, Destino) || !RutaDentroDe(sRutaAPP, RutaFicheroLocal) ||
+                        !RutaDentroDe(sRutaUPDATES, DestinoUPDATES) || !RutaDentroDe(sRutaUPDATES, RutaFicheroActualizado))
                         continue;
 
 
@@ -232,8 +232,8 @@ namespace AppUpdate
                     FileInfo FicheroEquivalenteLocalInfo;
                     FileInfo FicheroEquivalenteActualizadoInfo;
 
-                    FicheroEquivalenteLocalInfo = new FileInfo(destino2);
-                    FicheroEquivalenteActualizadoInfo = new FileInfo(destino3);
+                    FicheroEquivalenteLocalInfo = new FileInfo(RutaFicheroLocal);
+                    FicheroEquivalenteActualizadoInfo = new FileInfo(RutaFicheroActualizado);
 
                     string Version_Local = GetVersion(FicheroEquivalenteLocalInfo);
                     long versionLocal = 0;
@@ -273,29 +273,29 @@ namespace AppUpdate
                                 if (FicheroEquivalenteActualizadoInfo.Exists)
                                 {
                                     correcto = false;
-                                    string Version_Actualizado2 = GetVersion(FicheroEquivalenteActualizadoInfo);
+                                    string Version_Actualizado = GetVersion(FicheroEquivalenteActualizadoInfo);
                                     long versionActualizado = 0;
-                                    if (Version_Actualizado2 == "Unknown")
+                                    if (Version_Actualizado == "Unknown")
                                     {
                                         if (FicheroEquivalenteActualizadoInfo.Length != lArchivoTamaño)
                                             correcto = true;
                                     }
                                     else
                                     {
-                                        versionActualizado = VersionALong(Version_Actualizado2);
+                                        versionActualizado = VersionALong(Version_Actualizado);
                                     }
                                     
-                                    if (versionServidor > versionActualizado || (Version_Actualizado2 == "Unknown") && (correcto != false))
+                                    if (versionServidor > versionActualizado || (Version_Actualizado == "Unknown") && (correcto != false))
                                     {
                                         FicheroEquivalenteActualizadoInfo.Delete();
-                                        DescargarArchivo(sArchivo, cAppConfig.Usuario, Destino, DestinoUPDATES, iIDProgramaOrigen, destino3, lArchivoTamaño);
+                                        DescargarArchivo(sArchivo, cAppConfig.Usuario, Destino, DestinoUPDATES, iIDProgramaOrigen, RutaFicheroActualizado, lArchivoTamaño);
                                     }
                                 }
                                 else
                                 {
                                     //Nota: No chequea el tamaño del fichero a actualizar, porque si no existe y se necesita se descarga...
                                     //Basta con descargarlo.
-                                    DescargarArchivo(sArchivo, cAppConfig.Usuario, Destino, DestinoUPDATES, iIDProgramaOrigen, destino3, lArchivoTamaño);
+                                    DescargarArchivo(sArchivo, cAppConfig.Usuario, Destino, DestinoUPDATES, iIDProgramaOrigen, RutaFicheroActualizado, lArchivoTamaño);
                                 }
 
                             }
@@ -306,29 +306,29 @@ namespace AppUpdate
                             if (FicheroEquivalenteActualizadoInfo.Exists)
                             {
                                 correcto = false;
-                                string Version_Actualizado2 = GetVersion(FicheroEquivalenteActualizadoInfo);
+                                string Version_Actualizado = GetVersion(FicheroEquivalenteActualizadoInfo);
                                 long versionActualizado = 0;
-                                if (Version_Actualizado2 == "Unknown")
+                                if (Version_Actualizado == "Unknown")
                                 {
                                     if (FicheroEquivalenteActualizadoInfo.Length != lArchivoTamaño)
                                         correcto = true;
                                 }
                                 else
                                 {
-                                    versionActualizado = VersionALong(Version_Actualizado2);
+                                    versionActualizado = VersionALong(Version_Actualizado);
                                 }
                                 
-                                if (versionServidor > versionActualizado || (Version_Actualizado2 == "Unknown") && (correcto != false))
+                                if (versionServidor > versionActualizado || (Version_Actualizado == "Unknown") && (correcto != false))
                                 {
                                     FicheroEquivalenteActualizadoInfo.Delete();
-                                    DescargarArchivo(sArchivo, cAppConfig.Usuario, Destino, DestinoUPDATES, iIDProgramaOrigen, destino3, lArchivoTamaño);
+                                    DescargarArchivo(sArchivo, cAppConfig.Usuario, Destino, DestinoUPDATES, iIDProgramaOrigen, RutaFicheroActualizado, lArchivoTamaño);
                                 }
                             }
                             else
                             {
                                 //Nota: No chequea el tamaño del fichero a actualizar, porque si no existe y se necesita se descarga...
                                 //Basta con descargarlo.
-                                DescargarArchivo(sArchivo, cAppConfig.Usuario, Destino, DestinoUPDATES, iIDProgramaOrigen, destino3, lArchivoTamaño);
+                                DescargarArchivo(sArchivo, cAppConfig.Usuario, Destino, DestinoUPDATES, iIDProgramaOrigen, RutaFicheroActualizado, lArchivoTamaño);
                             }
                         }
                     }
@@ -450,17 +450,17 @@ namespace AppUpdate
             {
                 if (ArchivoNoActualizador(File.Name))
                 {
-                    string Device = Destino + "\\" + File.Name;
-                    if (System.IO.File.Exists(Device))
-                        System.IO.File.Delete(Device);
-                    File.MoveTo(Device);
+                    string DestinoPath = Destino + "\\" + File.Name;
+                    if (System.IO.File.Exists(DestinoPath))
+                        System.IO.File.Delete(DestinoPath);
+                    File.MoveTo(DestinoPath);
                 }
                 else
                 {
-                    string Device = Destino + "\\act_" + File.Name;
-                    if (System.IO.File.Exists(Device))
-                        System.IO.File.Delete(Device);
-                    File.MoveTo(Device); 
+                    string DestinoPath = Destino + "\\act_" + File.Name;
+                    if (System.IO.File.Exists(DestinoPath))
+                        System.IO.File.Delete(DestinoPath);
+                    File.MoveTo(DestinoPath); 
                 }
             }
             foreach (DirectoryInfo Dir in Src.GetDirectories())
@@ -534,7 +534,7 @@ namespace AppUpdate
                                       string sRutaUPDATES_temp,
                                       int iIDProgramaOrigen,
                                       string fileNameActualizado,
-                                      long sBytesArchivo)
+                                      long lBytesArchivo)
         {
 
             IniciarFormulario();
@@ -548,7 +548,7 @@ namespace AppUpdate
             byte[] data;
             string FicheroZIP = fileNameActualizado.Substring(0, fileNameActualizado.LastIndexOf("."))+".zip";
             
-            AgregarALista("Descargando '" + archivo + "' desde el servidor. (" + sBytesArchivo/1024 + " Kilobytes)");
+            AgregarALista("Descargando '" + archivo + "' desde el servidor. (" + lBytesArchivo/1024 + " Kilobytes)");
             data = remoteService.GetFile(archivo, Usuario,sRutaAPP_temp,iIDProgramaOrigen);
             using (FileStream fs = new FileStream(FicheroZIP, FileMode.Create, FileAccess.Write))
             {
