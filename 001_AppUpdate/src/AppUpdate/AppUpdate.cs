@@ -68,11 +68,9 @@ namespace AppUpdate
         }
         public bool IsNumeric(object Expression)
         {
-            bool isNum;
             double retNum;
 
-            isNum = double.TryParse(Convert.ToString(Expression), System.Globalization.NumberStyles.Any, System.Globalization.NumberFormatInfo.InvariantInfo, out retNum);
-            return isNum;
+            return double.TryParse(Convert.ToString(Expression), System.Globalization.NumberStyles.Any, System.Globalization.NumberFormatInfo.InvariantInfo, out retNum);
         } 
         private void AppUpdate_Load(object sender, System.EventArgs e)
         {
