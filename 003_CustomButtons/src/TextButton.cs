@@ -71,11 +71,11 @@ namespace CustomButtons
 			this.BackColor = System.Drawing.Color.Transparent;
 			this.Name = "TextButton";
 			this.Size = new System.Drawing.Size(66, 18);
-			this.MouseDown += new System.Windows.Forms.MouseEventHandler(this.FadeText_MouseDown);
-			this.MouseMove += new System.Windows.Forms.MouseEventHandler(this.FadeText_MouseMove);
-			this.MouseEnter += new System.EventHandler(this.FadeText_MouseEnter);
-			this.MouseLeave += new System.EventHandler(this.FadeText_MouseLeave);
-			this.MouseUp += new System.Windows.Forms.MouseEventHandler(this.FadeText_MouseUp);
+			this.MouseDown += new System.Windows.Forms.MouseEventHandler(this.TextButton_MouseDown);
+			this.MouseMove += new System.Windows.Forms.MouseEventHandler(this.TextButton_MouseMove);
+			this.MouseEnter += new System.EventHandler(this.TextButton_MouseEnter);
+			this.MouseLeave += new System.EventHandler(this.TextButton_MouseLeave);
+			this.MouseUp += new System.Windows.Forms.MouseEventHandler(this.TextButton_MouseUp);
 			this.ResumeLayout(false);
 		}
 		#endregion
@@ -258,7 +258,7 @@ namespace CustomButtons
 			}
 		}
 
-		private void FadeText_MouseEnter(object sender, System.EventArgs e)
+		private void TextButton_MouseEnter(object sender, System.EventArgs e)
 		{
 			if (!_Hovering)
 			{
@@ -267,7 +267,7 @@ namespace CustomButtons
 			}
 		}
 
-		private void FadeText_MouseLeave(object sender, System.EventArgs e)
+		private void TextButton_MouseLeave(object sender, System.EventArgs e)
 		{
 			if (_Hovering)
 			{
@@ -278,19 +278,19 @@ namespace CustomButtons
 		}
 
 		//we repaint since Down is a state that isn't dependent on opacity
-		private void FadeText_MouseDown(object sender, System.Windows.Forms.MouseEventArgs e)
+		private void TextButton_MouseDown(object sender, System.Windows.Forms.MouseEventArgs e)
 		{
 			_Down = true;
 			Refresh();
 		}
 
-		private void FadeText_MouseUp(object sender, System.Windows.Forms.MouseEventArgs e)
+		private void TextButton_MouseUp(object sender, System.Windows.Forms.MouseEventArgs e)
 		{
 			_Down = false;
 			Refresh();
 		}
 
-		private void FadeText_MouseMove(object sender, System.Windows.Forms.MouseEventArgs e)
+		private void TextButton_MouseMove(object sender, System.Windows.Forms.MouseEventArgs e)
 		{
 			// Catches leaving while a held button keeps the mouse captured. _Down stays set, so
 			// coming back in while still held shows DownText again.
