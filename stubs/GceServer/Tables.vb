@@ -2,7 +2,7 @@
 ' Fiscal closures are derived from the fiscal meter's quarter-hours: a closure per calendar month (dated the 1st of the
 ' next month), one row per tariff period (PERIODO from the period name "P<n>", 0 = total); ABS = counter reading
 ' summed from the first stored quarter-hour; POTEXC = POTMAX above the contracted power of that period.
-' RES_QH_BYIDGROUP (L3): ENERGIA and EXTRA are mean powers (4 x energy, kW) as the client reads them; COSTE, CO2 per QH.
+' RES_QH_BYIDGROUP: ENERGIA and EXTRA are mean powers (4 x energy, kW) as the client reads them; COSTE, CO2 per QH.
 ' QH_DETAILED: power of a quarter-hour = 4 x energy; MAX_ = PMAX; MIN_ = 2 x mean - max (not below 0); phases as live.
 Module Tables
     Private ReadOnly Defs As New Dictionary(Of String, Func(Of Req, String))(StringComparer.OrdinalIgnoreCase)
