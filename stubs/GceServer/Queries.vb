@@ -266,8 +266,8 @@ Module Queries
         Dim g = Gid(q), rows As New List(Of Object())
         For Each p In Periods(q)
             For Each lv In p.GroupBy(Function(x) Calc.LevelAt(g, x.T).Item1).Where(Function(x) x.Key IsNot Nothing)
-                Dim gnd1 = lv.Sum(Function(x) If(x.EA > 0, x.COST * Math.Max(0, x.EA - Calc.LevelTo(lv.Key)) / x.EA, 0))
-                rows.Add(If(withColor, New Object() {p.Key, lv.Key!IDLEVEL, gnd1}, New Object() {p.Key, lv.Key!IDLEVEL, lv.Sum(Function(x) x.COST), gnd1, lv.First.PER}))
+                Dim gndCost = lv.Sum(Function(x) If(x.EA > 0, x.COST * Math.Max(0, x.EA - Calc.LevelTo(lv.Key)) / x.EA, 0))
+                rows.Add(If(withColor, New Object() {p.Key, lv.Key!IDLEVEL, gndCost}, New Object() {p.Key, lv.Key!IDLEVEL, lv.Sum(Function(x) x.COST), gndCost, lv.First.PER}))
             Next
         Next
         Dim levels = String.Join(";", Db.Rows("levels", "IDGROUP", g).Select(Function(r) r!IDLEVEL & "=" & Wire.V(r!DESC).Replace("=", "-") & If(withColor, CStr(r!COLOR), "")))
@@ -375,8 +375,8 @@ Module Queries
     Function AlertEvents(a As DataRow, from As Date, [to] As Date) As List(Of Object())
         Dim res As New List(Of Object())
         If CStr(a!ENABLED) <> "1" AndAlso CStr(a!ENABLED) <> "-1" Then Return res
-        Dim a0 = Handlers.Max(from.Date, Db.ParseDate(a!DATEINI)), b0 = [to].Date, fin = Db.ParseDate(a!DATEFIN)
-        If fin < b0 Then b0 = fin
+        Dim firstDay = Handlers.Max(from.Date, Db.ParseDate(a!DATEINI)), lastDay = [to].Date, fin = Db.ParseDate(a!DATEFIN)
+        If fin < lastDay Then lastDay = fin
         Dim hi = CInt(Val(a!HOURINI)), hf = CInt(Val(a!HOURFIN)), above = CStr(a!EXCESS) = "1", lim = Db.Num(a!VALUE), var = CStr(a!VARIABLE).ToUpper
         Dim skip = Db.Rows("alertdays", "IDALERT", a!IDALERT).Select(Function(r) Calc.Ymd(Db.ParseDate(r!DAY))).ToList
         Dim run As New List(Of Calc.Q)
@@ -387,7 +387,7 @@ Module Queries
                         End If
                         run.Clear()
                     End Sub
-        For Each x In Calc.GrpQh(a!IDGROUP, a0, b0.AddDays(1))
+        For Each x In Calc.GrpQh(a!IDGROUP, firstDay, lastDay.AddDays(1))
             Dim hm = x.T.Hour * 100 + x.T.Minute
             Dim inHours = If(hi <= hf, hm >= hi AndAlso hm <= hf, hm >= hi OrElse hm <= hf)
             Dim ok = inHours AndAlso CStr(a!DAYS).Contains(Letters(x.T.DayOfWeek)) AndAlso Not skip.Contains(Calc.Ymd(x.T))

@@ -124,8 +124,8 @@ Module Tables
     ' ---- PUE ----
     ''' <summary>PUE of a span = energy of group GEN / energy of group SUB.</summary>
     Function Pue(p As DataRow, from As Date, [to] As Date) As Double
-        Dim sub1 = Calc.GrpQh(p!SUB, from, [to]).Sum(Function(x) x.EA)
-        Return If(sub1 > 0, Calc.GrpQh(p!GEN, from, [to]).Sum(Function(x) x.EA) / sub1, 0)
+        Dim subEnergy = Calc.GrpQh(p!SUB, from, [to]).Sum(Function(x) x.EA)
+        Return If(subEnergy > 0, Calc.GrpQh(p!GEN, from, [to]).Sum(Function(x) x.EA) / subEnergy, 0)
     End Function
 
     Function PueTable(q As Req) As String
@@ -196,9 +196,9 @@ Module Tables
             Dim before = Calc.DevQh(dev, first, from)
             For Each pn In {0}.Concat(qs.Select(Function(x) PeriodNo(x.PER)).Distinct.OrderBy(Function(x) x))
                 Dim sel = Function(l As List(Of Calc.Q)) l.Where(Function(x) pn = 0 OrElse PeriodNo(x.PER) = pn).ToList
-                Dim a = sel(qs), b0 = sel(before), pmax = a.Max(Function(x) x.PMAX), pc = Db.Num(f("P" & Math.Max(1, Math.Min(6, pn))))
+                Dim a = sel(qs), prior = sel(before), pmax = a.Max(Function(x) x.PMAX), pc = Db.Num(f("P" & Math.Max(1, Math.Min(6, pn))))
                 rows.Add({Db.ParseDate(f!START_BILLING), [to], f!REE_CODPARTICIPANTE, from, [to], f!CUPS, pn, a.Sum(Function(x) x.EA),
-                          b0.Sum(Function(x) x.EA) + a.Sum(Function(x) x.EA), a.Sum(Function(x) x.ER), b0.Sum(Function(x) x.ER) + a.Sum(Function(x) x.ER), 0, 0, pmax, Math.Max(0, pmax - pc)})
+                          prior.Sum(Function(x) x.EA) + a.Sum(Function(x) x.EA), a.Sum(Function(x) x.ER), prior.Sum(Function(x) x.ER) + a.Sum(Function(x) x.ER), 0, 0, pmax, Math.Max(0, pmax - pc)})
             Next
         End If
         Return PA(name, "INICIOFACTURACION/DateTime;FECHALECTURA/DateTime;CODPARTICIPANTE/String;FECHAINICIO/DateTime;FECHAFIN/DateTime;CUPS/String;PERIODO/Int32;ACTIVA_INC/Double;ACTIVA_ABS/Double;REACTIVAIND_INC/Double;REACTIVAIND_ABS/Double;REACTIVACAP_INC/Double;REACTIVACAP_ABS/Double;POTMAX/Double;POTEXC/Double", rows)
