@@ -131,12 +131,12 @@ Module WebApi
                 Dim from = Db.ParseDate(q("dateFrom")), [to] = Db.ParseDate(q("dateTo"))
                 body = Db.Rows("qhalertdefs", "CustomerID", cust).SelectMany(Function(a) QhAlerts(a, from, [to])).OrderBy(Function(r) CDate(r("From"))).ToList
             Case "fiscal_basicdataofdevice"
-                Dim dev = Calc.Devices(CInt(Val(q("GroupID")))).Select(Function(r) Tables.Fiscal(r!IDDEV)).FirstOrDefault(Function(f) f IsNot Nothing)
-                If dev Is Nothing Then body = New Dictionary(Of String, Object) : Return 200
-                body = Row("CUPS", dev!CUPS, "LecturaHoraria", CStr(dev!HOURLY) = "1", "LecturaCuartohoraria", CStr(dev!QH) = "1", "Telefono", dev!PHONE,
-                           "DireccionDeEnlace", dev!LINK, "PuntoDeMedida", dev!POINT, "Clave", dev!PASS, "CodigoDeParticipante", CInt(Val(dev!REE_CODPARTICIPANTE)),
-                           "PotenciaContratada_P1", Db.Num(dev!P1), "PotenciaContratada_P2", Db.Num(dev!P2), "PotenciaContratada_P3", Db.Num(dev!P3),
-                           "PotenciaContratada_P4", Db.Num(dev!P4), "PotenciaContratada_P5", Db.Num(dev!P5), "PotenciaContratada_P6", Db.Num(dev!P6))
+                Dim fiscal = Calc.Devices(CInt(Val(q("GroupID")))).Select(Function(r) Tables.Fiscal(r!IDDEV)).FirstOrDefault(Function(f) f IsNot Nothing)
+                If fiscal Is Nothing Then body = New Dictionary(Of String, Object) : Return 200
+                body = Row("CUPS", fiscal!CUPS, "LecturaHoraria", CStr(fiscal!HOURLY) = "1", "LecturaCuartohoraria", CStr(fiscal!QH) = "1", "Telefono", fiscal!PHONE,
+                           "DireccionDeEnlace", fiscal!LINK, "PuntoDeMedida", fiscal!POINT, "Clave", fiscal!PASS, "CodigoDeParticipante", CInt(Val(fiscal!REE_CODPARTICIPANTE)),
+                           "PotenciaContratada_P1", Db.Num(fiscal!P1), "PotenciaContratada_P2", Db.Num(fiscal!P2), "PotenciaContratada_P3", Db.Num(fiscal!P3),
+                           "PotenciaContratada_P4", Db.Num(fiscal!P4), "PotenciaContratada_P5", Db.Num(fiscal!P5), "PotenciaContratada_P6", Db.Num(fiscal!P6))
             Case Else : body = New With {.Message = "No HTTP resource was found that matches the request URI."} : Return 404
         End Select
         Return 200
