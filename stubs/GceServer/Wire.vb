@@ -47,7 +47,7 @@ Module Wire
     ''' <summary>A table straight from data rows, columns as named in the header (typed headers "COL/Type" allowed).</summary>
     Function FromRows(name As String, header As String, rows As IEnumerable(Of DataRow), Optional trailer As String = "") As String
         Dim cols = header.Split(";"c).Select(Function(h) h.Split("/"c)(0)).ToArray
-        Return Tbl(name, header, rows.Select(Function(r) cols.Select(Function(c) CObj(r(c))).ToArray), trailer)
+        Return Tbl(name, header, rows.Select(Function(r) cols.Select(Function(c) r(c)).ToArray), trailer)
     End Function
 
     ''' <summary>key=value answer from pairs: Kv("LOG", "OK", "COMMID", 3) gives LOG=OK;COMMID=3.</summary>
