@@ -490,9 +490,8 @@ Namespace DevExpress.XtraBars
                 If grp Is Nothing Then Continue For
                 If items.Count > 0 Then items.Add(New ToolStripSeparator())
                 For Each gi As GalleryItem In grp.Items
-                    Dim it As GalleryItem = gi
-                    Dim mi As New ToolStripMenuItem(it.Caption, it.Image) With {.ToolTipText = it.Hint}
-                    AddHandler mi.Click, Sub() RaiseEvent GalleryItemClick(Me, New GalleryItemClickEventArgs(it, Gallery))
+                    Dim mi As New ToolStripMenuItem(gi.Caption, gi.Image) With {.ToolTipText = gi.Hint}
+                    AddHandler mi.Click, Sub() RaiseEvent GalleryItemClick(Me, New GalleryItemClickEventArgs(gi, Gallery))
                     items.Add(mi)
                 Next
             Next

@@ -192,8 +192,7 @@ Namespace DevExpress.XtraEditors.Repository
         Friend Function FindRow(fieldName As String, value As Object) As Integer
             If value Is Nothing OrElse IsDBNull(value) Then Return -1
             For i = 0 To Rows.Count - 1
-                Dim v = GetFieldValue(Rows(i), fieldName)
-                If Object.Equals(v, value) Then Return i
+                If Object.Equals(GetFieldValue(Rows(i), fieldName), value) Then Return i
             Next
             Dim s = Convert.ToString(value)
             For i = 0 To Rows.Count - 1

@@ -991,8 +991,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             End If
             If CustomDrawCellEvent IsNot Nothing Then
                 Dim info As New GridCellInfo(c, GetRowCellValue(h, c), New AppearanceObject With {.Font = e.CellStyle.Font})
-                Dim args As New RowCellCustomDrawEventArgs(info)
-                RaiseEvent CustomDrawCell(Me, args)
+                RaiseEvent CustomDrawCell(Me, New RowCellCustomDrawEventArgs(info))
                 ApplyAppearance(info.Appearance, e.CellStyle)
             End If
         End Sub

@@ -112,7 +112,6 @@ Namespace DevExpress.XtraTab
             MyBase.OnSelectedIndexChanged(e)
             Dim cur As XtraTabPage = SelectedTabPage
             If cur Is _prev Then Return
-            Dim prev As XtraTabPage = _prev
             _prev = cur
             RaiseEvent SelectedPageChanged(Me, New TabPageChangedEventArgs())
         End Sub

@@ -125,8 +125,7 @@ Namespace DevExpress.XtraWizard
         End Sub
 
         Private Sub MoveTo(stepBy As Integer)
-            Dim cur As BaseWizardPage = SelectedPage
-            Dim idx As Integer = Pages.IndexOf(cur) + stepBy
+            Dim idx As Integer = Pages.IndexOf(SelectedPage) + stepBy
             If idx < 0 OrElse idx >= Pages.Count Then Return
             Dim target As BaseWizardPage = Pages(idx)
             Dim dir As Direction = If(stepBy > 0, Direction.Forward, Direction.Backward)
