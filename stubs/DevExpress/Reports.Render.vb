@@ -315,7 +315,7 @@ Namespace DevExpress.XtraReports.UI
             Dim a As Integer = c.TextAlignment
             Using sf As New StringFormat()
                 sf.Alignment = If((a And &H444) <> 0, StringAlignment.Far, If((a And &H222) <> 0, StringAlignment.Center, StringAlignment.Near))
-                sf.LineAlignment = If(a >= 256, StringAlignment.Far, If(a >= 16, StringAlignment.Center, StringAlignment.Near))
+                sf.LineAlignment = If(a >= TextAlignment.BottomLeft, StringAlignment.Far, If(a >= TextAlignment.MiddleLeft, StringAlignment.Center, StringAlignment.Near))
                 If Not c.WordWrap Then sf.FormatFlags = StringFormatFlags.NoWrap
                 sf.Trimming = StringTrimming.Character
                 Using b As New SolidBrush(fore)
