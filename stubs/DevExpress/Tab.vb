@@ -45,7 +45,7 @@ Namespace DevExpress.XtraTab
 
         ' Every page in its order, shown or hidden.
         Private ReadOnly _all As New List(Of XtraTabPage)
-        Private _hiding As Boolean
+        Private _movingPage As Boolean
         Private _prev As XtraTabPage
 
         Public Event SelectedPageChanged As TabPageChangedEventHandler
@@ -68,7 +68,7 @@ Namespace DevExpress.XtraTab
         Protected Overrides Sub OnControlAdded(e As ControlEventArgs)
             MyBase.OnControlAdded(e)
             Dim p = TryCast(e.Control, XtraTabPage)
-            If p Is Nothing OrElse _hiding Then Return
+            If p Is Nothing OrElse _movingPage Then Return
             If Not _all.Contains(p) Then _all.Add(p)
             p.Owner = Me
             ' Sized at once (Mono waits for the next layout), so the anchors of the controls added next hold.
@@ -80,7 +80,7 @@ Namespace DevExpress.XtraTab
         Protected Overrides Sub OnControlRemoved(e As ControlEventArgs)
             MyBase.OnControlRemoved(e)
             Dim p = TryCast(e.Control, XtraTabPage)
-            If p Is Nothing OrElse _hiding Then Return
+            If p Is Nothing OrElse _movingPage Then Return
             _all.Remove(p)
             p.Owner = Nothing
         End Sub
@@ -89,7 +89,7 @@ Namespace DevExpress.XtraTab
         Friend Sub ShowPage(p As XtraTabPage)
             Dim shown As Boolean = TabPages.Contains(p)
             If shown = p.PageVisible Then Return
-            _hiding = True
+            _movingPage = True
             Try
                 If p.PageVisible Then
                     Dim idx As Integer = _all.Take(_all.IndexOf(p)).Count(Function(q) TabPages.Contains(q))
@@ -98,7 +98,7 @@ Namespace DevExpress.XtraTab
                     TabPages.Remove(p)
                 End If
             Finally
-                _hiding = False
+                _movingPage = False
             End Try
         End Sub
 
