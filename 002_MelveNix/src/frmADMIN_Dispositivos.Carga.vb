@@ -394,7 +394,7 @@ Partial Public Class frmADMIN_Dispositivos
       ' ranges grid is cleared.
       If grvTarifas.SelectedRowsCount > 0 Then
         Dim iRow As Integer
-        iRow = CInt(grvTarifas.GetSelectedRows(0))
+        iRow = grvTarifas.GetSelectedRows(0)
         GRIDTARIFAS_CargaRangoDesdeFILA(iRow)
 
       Else
