@@ -490,12 +490,12 @@ SinNiveles:
                 sCmd = ADMIN_GET_AnexaTabla(DT, NombreTabla, Campos, CamposDescripcion)
                 sCmd = sCmd.Trim
                 ' The header is rewritten from "TABLE=MODELDATES;" to "TABLEMODELDATES=". The
-                ' trailing Chr(127) record end and the ENDTABLE marker are cut off in the next
+                ' trailing MYSQL_FinRegistro record end and the ENDTABLE marker are cut off in the next
                 ' step.
                 sCmd = sCmd.Replace("TABLE=" & NombreTabla & ";", "TABLE" & NombreTabla & "=")
 
                 '-- Dos últimos registros: apropiado final de tabla y eliminación de cambio de linea
-                sCmd = sCmd.Replace(";" & Chr(127) & ";ENDTABLE=" & NombreTabla, "")
+                sCmd = sCmd.Replace(";" & MYSQL_FinRegistro & ";ENDTABLE=" & NombreTabla, "")
 
                 '-- Eliminación de horas cero en las fechas: en el importador las elimina
                 sCmd = sCmd.Replace(" 0:00:00", "")
@@ -619,7 +619,7 @@ SinNiveles:
                 sCmd = sCmd.Replace("TABLE=" & NombreTabla & ";", "TABLE" & NombreTabla & "=")
 
                 '-- Dos últimos registros: apropiado final de tabla y eliminación de cambio de linea
-                sCmd = sCmd.Replace(";" & Chr(127) & ";ENDTABLE=" & NombreTabla, "")
+                sCmd = sCmd.Replace(";" & MYSQL_FinRegistro & ";ENDTABLE=" & NombreTabla, "")
 
                 '-- Formateo de la hora. Hay que quitarle los segundos a la hora
                 '-- Suponemos que viene en el formato: HH:MM:SS. Solo habria que truncar los dos ultimos digitos.
