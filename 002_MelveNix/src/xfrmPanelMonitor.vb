@@ -96,10 +96,10 @@ Public Class xfrmPanelMonitor
         End If
     End Sub
     Private Sub bbiEstablecerNombrePanel_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiEstablecerNombrePanel.ItemClick
-        Dim sNombreProductos As String = InputBox(My.Resources.UserMessages.INPUT_NuevoPanel_TXT, My.Resources.UserMessages.INPUT_NuevoPanel_CAPTION).Trim()
+        Dim sNombrePanel As String = InputBox(My.Resources.UserMessages.INPUT_NuevoPanel_TXT, My.Resources.UserMessages.INPUT_NuevoPanel_CAPTION).Trim()
         ' A blank or cancelled input leaves the title unchanged.
-        If sNombreProductos <> "" Then
-            Me.Text = CONST_InicioPanel & " " & sNombreProductos
+        If sNombrePanel <> "" Then
+            Me.Text = CONST_InicioPanel & " " & sNombrePanel
         End If
     End Sub
     Private Sub bbiCopiarVentana_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiCopiarVentana.ItemClick
