@@ -118,16 +118,14 @@ Public Class usrADMIN_SelectorAgrupacionYDispositivo
 
     Public ReadOnly Property Column_Agrupacion As String
         Get
-            Dim s_column_agrupacion As String = sAgrupacion
-            Return s_column_agrupacion
+            Return sAgrupacion
         End Get
     End Property
 
 
     Public ReadOnly Property Column_Dispositivo As String
         Get
-            Dim s_column_dispositivo As String = sDispositivo
-            Return s_column_dispositivo
+            Return sDispositivo
         End Get
     End Property
 
