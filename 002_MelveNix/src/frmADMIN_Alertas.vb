@@ -97,10 +97,10 @@ Public Class frmADMIN_Alertas
                             ' fields are clipped.
                             Dim Separador01 As String = ";" & MYSQL_FinRegistro & ";" & MYSQL_InicioRegistro & ";"
                             Separador = Chr(129)
-                            Dim s001 As String = sDatos.Replace(Separador01, Separador)
-                            s001 = s001.Substring(2)
-                            s001 = s001.Substring(0, s001.Length - 3)
-                            aDatos = s001.Split(Separador)
+                            Dim sRegistros As String = sDatos.Replace(Separador01, Separador)
+                            sRegistros = sRegistros.Substring(2)
+                            sRegistros = sRegistros.Substring(0, sRegistros.Length - 3)
+                            aDatos = sRegistros.Split(Separador)
 
                             If aDatos.Length > 0 Then
                                 Dim aCampos As String()
@@ -315,10 +315,10 @@ Public Class frmADMIN_Alertas
 
                             Dim Separador01 As String = ";" & MYSQL_FinRegistro & ";" & MYSQL_InicioRegistro & ";"
                             Separador = Chr(129)
-                            Dim s001 As String = sDatos.Replace(Separador01, Separador)
-                            s001 = s001.Substring(2)
-                            s001 = s001.Substring(0, s001.Length - 3)
-                            aDatos = s001.Split(Separador)
+                            Dim sRegistros As String = sDatos.Replace(Separador01, Separador)
+                            sRegistros = sRegistros.Substring(2)
+                            sRegistros = sRegistros.Substring(0, sRegistros.Length - 3)
+                            aDatos = sRegistros.Split(Separador)
 
                             lstExcepciones.Items.Clear()
                             If aDatos.Length > 0 Then
@@ -390,10 +390,10 @@ Public Class frmADMIN_Alertas
 
                         Dim Separador01 As String = ";" & MYSQL_FinRegistro & ";" & MYSQL_InicioRegistro & ";"
                         Separador = Chr(129)
-                        Dim s001 As String = sDatos.Replace(Separador01, Separador)
-                        s001 = s001.Substring(2)
-                        s001 = s001.Substring(0, s001.Length - 3)
-                        aDatos = s001.Split(Separador)
+                        Dim sRegistros As String = sDatos.Replace(Separador01, Separador)
+                        sRegistros = sRegistros.Substring(2)
+                        sRegistros = sRegistros.Substring(0, sRegistros.Length - 3)
+                        aDatos = sRegistros.Split(Separador)
 
                         If aDatos.Length > 0 Then
                             Dim aCampos As String()
