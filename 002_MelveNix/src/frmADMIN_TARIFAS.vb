@@ -377,9 +377,9 @@ Public Class frmADMIN_TARIFAS
         If (e.RowHandle >= 0) Then
             ' TEMPLATE is hidden but still readable by display text. Template rows get the same
             ' gradient as the lblPlantilla legend.
-            Dim category As String = View.GetRowCellDisplayText(e.RowHandle, View.Columns("TEMPLATE"))
+            Dim sPlantilla As String = View.GetRowCellDisplayText(e.RowHandle, View.Columns("TEMPLATE"))
 
-            If CBool(category) Then
+            If CBool(sPlantilla) Then
                 e.Appearance.BackColor = DEGRADADO_ELEMENTOS_PLANTILLA_1
                 e.Appearance.BackColor2 = DEGRADADO_ELEMENTOS_PLANTILLA_2
             End If
