@@ -341,7 +341,7 @@ Partial Public Class frmADMIN_Modelo
 
 #Region " Editvaluechanged Nivel Por Defecto "
 
-    Private Sub LookUpEdit1_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lueNivelPorDefecto.EditValueChanged
+    Private Sub lueNivelPorDefecto_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lueNivelPorDefecto.EditValueChanged
         ' During loading the repaint is skipped.
         If bCargandoDatos = False Then
             RepintaDatos()
