@@ -453,7 +453,6 @@ SinNiveles:
     Private Function STR_Fechas() As String
         Dim DT As DataTable
         Dim sSql As String
-        Dim sRtdo As String
         Dim sCmd As String
         Dim sCad As String
 
@@ -510,12 +509,11 @@ SinNiveles:
                 '-- Se realiza un remplazo previo de la cadena ";CHR(ASC(";"))"; por ESTA cadena. y despues ya estas dos.
                 '-- hacemos un cambio encadenado: ";$$EOR$$;$$BOR$$;" por $$EOR$$
                 '-- en el siguiente remplazo queremos quitar esta accion.
-                sRtdo = sCmd.Replace(";" & MYSQL_FinRegistro & ";" & MYSQL_InicioRegistro & ";", MYSQL_FinRegistro)
+                sCmd = sCmd.Replace(";" & MYSQL_FinRegistro & ";" & MYSQL_InicioRegistro & ";", MYSQL_FinRegistro)
 
                 ' Once the record markers are collapsed, every remaining ";" inside the table
                 ' becomes a tab. The table section then holds no ";", which separates sections in
                 ' the outer command.
-                sCmd = sRtdo
 
                 '-- Se sustituyen los remplazos necesarios
                 sCmd = sCmd.Replace(";", vbTab)
@@ -536,7 +534,6 @@ SinNiveles:
     Private Function STR_Horas() As String
         Dim DT As DataTable
         Dim sCmd As String
-        Dim sRtdo As String
 
         Dim DR As DataRow
         Dim HoraDesde, HoraHasta As DateTime
@@ -639,8 +636,7 @@ SinNiveles:
                 ' Each ";end;begin;" pair between records collapses into one end marker. That
                 ' leaves the rows as a single run with no ";" around the record boundaries before
                 ' the next replacement.
-                sRtdo = sCmd.Replace(sFinRegistro, sNovaFinRegistro)
-                sCmd = sRtdo
+                sCmd = sCmd.Replace(sFinRegistro, sNovaFinRegistro)
 
                 '-- Se sustituyen los remplazos necesarios
                 sCmd = sCmd.Replace(";", vbTab)
