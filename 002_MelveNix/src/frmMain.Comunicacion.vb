@@ -65,24 +65,24 @@ Partial Public Class frmMain
                         sRecibido = COMM_Recepcion.Trim()
 
                         If sRecibido <> "" Then
-                            Dim bGoSAMPLE As Boolean
+                            Dim bEsPaqueteADM As Boolean
 
-                            bGoSAMPLE = False
+                            bEsPaqueteADM = False
                             ' ADM packets are skipped, whether APP=ADM appears as a later field
                             ' after ';' or at the very start.
                             If sRecibido.Contains(";APP=ADM") Then
-                                bGoSAMPLE = True
+                                bEsPaqueteADM = True
                             Else
                                 ' The length check keeps Substring(0, 7) from throwing on short
                                 ' packets.
                                 If sRecibido.Length >= 7 Then
                                     If (sRecibido.Substring(0, 7) = "APP=ADM") Then
-                                        bGoSAMPLE = True
+                                        bEsPaqueteADM = True
                                     End If
                                 End If
                             End If
 
-                            If Not (bGoSAMPLE = True) Then
+                            If Not (bEsPaqueteADM = True) Then
                                 ' DAYQH table packets are dropped here and never reach
                                 ' ProcesaPaquete.
                                 If COMM_Recepcion.Contains("TABLE=DAYQH") Then
@@ -475,11 +475,11 @@ Partial Public Class frmMain
                 sRecibido = sPaquete
             End If
 
-            Dim sTEMPXX As String
-            sTEMPXX = sRecibido.ToString
+            Dim sRespuestaEnUnaLinea As String
+            sRespuestaEnUnaLinea = sRecibido.ToString
             ' Line breaks are removed so the reply is logged on one line.
-            sTEMPXX = sTEMPXX.Replace(System.Environment.NewLine, "")
-            DBG_MSG(True, "frmMain", "CL_IAM", "", "", String.Format("Respuesta: '{0}'", sTEMPXX))
+            sRespuestaEnUnaLinea = sRespuestaEnUnaLinea.Replace(System.Environment.NewLine, "")
+            DBG_MSG(True, "frmMain", "CL_IAM", "", "", String.Format("Respuesta: '{0}'", sRespuestaEnUnaLinea))
         Catch ex As Exception
             fMainForm.Cursor = Cursors.Default
 

@@ -13,7 +13,7 @@ Partial Module mdlComunicacion
 
         If fMainForm.tcpCliente.Connected Then
             Dim fc As Integer
-            Dim lpl As String
+            Dim sRegistros As String
             Dim tblName As String
             Dim FieldsName As String
             Dim strHead As String
@@ -61,33 +61,33 @@ Partial Module mdlComunicacion
             If Response.Length > fc Then
                 If Response.Substring(0, strHead.Length) = strHead And Response.Substring(Response.Length - strFoot.Length, strFoot.Length) = strFoot Then
                     'quitamos el head y el foot
-                    lpl = Response.Substring(strHead.Length)
-                    lpl = lpl.Substring(0, lpl.Length - strFoot.Length)
+                    sRegistros = Response.Substring(strHead.Length)
+                    sRegistros = sRegistros.Substring(0, sRegistros.Length - strFoot.Length)
 
                     Dim Ipos As Integer
                     ' The record-start marker and everything before it are dropped. When the
-                    ' marker is missing, or sits at index 0, lpl is kept whole.
-                    Ipos = lpl.IndexOf(COMM_InicioRegistros_Marcador)
+                    ' marker is missing, or sits at index 0, sRegistros is kept whole.
+                    Ipos = sRegistros.IndexOf(COMM_InicioRegistros_Marcador)
                     If Ipos > 0 Then
                         Try
-                            lpl = lpl.Substring(Ipos + COMM_InicioRegistros_Marcador.Length)
+                            sRegistros = sRegistros.Substring(Ipos + COMM_InicioRegistros_Marcador.Length)
                         Catch ex As Exception
                             DBG_Excepcion(True, "mdlComunicacion", "COMM_GET_PideModulosPorIDCliente", "1", "", "")
-                            lpl = ""
+                            sRegistros = ""
                         End Try
                     End If
 
                     ' Drops one trailing separator so Split does not leave a final empty piece.
                     ' The two-character comparison can only match when MYSQL_FinRegistro is one
                     ' character long.
-                    If lpl.Substring(lpl.Length - 2) = ";" & MYSQL_FinRegistro Then
-                        lpl = lpl.Substring(0, lpl.Length - 2)
+                    If sRegistros.Substring(sRegistros.Length - 2) = ";" & MYSQL_FinRegistro Then
+                        sRegistros = sRegistros.Substring(0, sRegistros.Length - 2)
                     End If
 
-                    If lpl.Length > 0 Then
+                    If sRegistros.Length > 0 Then
 
                         'dividimos registro
-                        Dim sArrayRegistro() As String = Split(lpl, MYSQL_FinRegistro)
+                        Dim sArrayRegistro() As String = Split(sRegistros, MYSQL_FinRegistro)
                         If sArrayRegistro.Length > 0 Then
                             For Each ln As String In sArrayRegistro
                                 ' Empty pieces from consecutive separators are skipped rather than
@@ -144,7 +144,7 @@ Partial Module mdlComunicacion
 
         If IDAgrupacion > 0 And fMainForm.tcpCliente.Connected Then
             Dim fc As Integer
-            Dim lpl As String
+            Dim sRegistros As String
             Dim tblName As String
             Dim FieldsName As String
             Dim strHead As String
@@ -220,28 +220,28 @@ Partial Module mdlComunicacion
             If Response.Length > fc Then
                 If Response.Substring(0, strHead.Length) = strHead And Response.Contains(strFoot) Then
                     'quitamos el head y el foot
-                    lpl = Response.Substring(strHead.Length)
-                    lpl = lpl.Substring(0, lpl.Length - strFoot.Length)
+                    sRegistros = Response.Substring(strHead.Length)
+                    sRegistros = sRegistros.Substring(0, sRegistros.Length - strFoot.Length)
 
                     Dim Ipos As Integer
-                    Ipos = lpl.IndexOf(COMM_InicioRegistros_Marcador)
+                    Ipos = sRegistros.IndexOf(COMM_InicioRegistros_Marcador)
                     If Ipos > 0 Then
                         Try
-                            lpl = lpl.Substring(Ipos + COMM_InicioRegistros_Marcador.Length)
+                            sRegistros = sRegistros.Substring(Ipos + COMM_InicioRegistros_Marcador.Length)
                         Catch ex As Exception
                             DBG_Excepcion(True, "mdlComunicacion", "COMM_GET_PideALERTAS", "1", "", "")
-                            lpl = ""
+                            sRegistros = ""
                         End Try
                     End If
 
-                    If lpl.Substring(lpl.Length - 2) = ";" & MYSQL_FinRegistro Then
-                        lpl = lpl.Substring(0, lpl.Length - 2)
+                    If sRegistros.Substring(sRegistros.Length - 2) = ";" & MYSQL_FinRegistro Then
+                        sRegistros = sRegistros.Substring(0, sRegistros.Length - 2)
                     End If
 
-                    If lpl.Length > 0 Then
+                    If sRegistros.Length > 0 Then
 
                         'dividimos registro
-                        Dim sArrayRegistro() As String = Split(lpl, MYSQL_FinRegistro)
+                        Dim sArrayRegistro() As String = Split(sRegistros, MYSQL_FinRegistro)
                         If sArrayRegistro.Length > 0 Then
                             For Each ln As String In sArrayRegistro
                                 If ln <> "" Then
@@ -340,7 +340,7 @@ Partial Module mdlComunicacion
 
         If IDAgrupacion > 0 Then
             Dim fc As Integer
-            Dim lpl As String
+            Dim sRegistros As String
             Dim FieldsName As String
             Dim strHead As String
             Dim strFoot As String
@@ -402,28 +402,28 @@ Partial Module mdlComunicacion
             If Response.Length > fc Then
                 If Response.Substring(0, strHead.Length) = strHead And Response.Substring(Response.Length - strFoot.Length, strFoot.Length) = strFoot Then
                     'quitamos el head y el foot
-                    lpl = Response.Substring(strHead.Length)
-                    lpl = lpl.Substring(0, lpl.Length - strFoot.Length)
+                    sRegistros = Response.Substring(strHead.Length)
+                    sRegistros = sRegistros.Substring(0, sRegistros.Length - strFoot.Length)
 
                     Dim Ipos As Integer
-                    Ipos = lpl.IndexOf(COMM_InicioRegistros_Marcador)
+                    Ipos = sRegistros.IndexOf(COMM_InicioRegistros_Marcador)
                     If Ipos > 0 Then
                         Try
-                            lpl = lpl.Substring(Ipos + COMM_InicioRegistros_Marcador.Length)
+                            sRegistros = sRegistros.Substring(Ipos + COMM_InicioRegistros_Marcador.Length)
                         Catch ex As Exception
                             DBG_Excepcion(True, "mdlComunicacion", "COMM_GET_PideMEDIDAS", "1", "", "")
-                            lpl = ""
+                            sRegistros = ""
                         End Try
                     End If
 
-                    If lpl.Substring(lpl.Length - 2) = ";" & MYSQL_FinRegistro Then
-                        lpl = lpl.Substring(0, lpl.Length - 2)
+                    If sRegistros.Substring(sRegistros.Length - 2) = ";" & MYSQL_FinRegistro Then
+                        sRegistros = sRegistros.Substring(0, sRegistros.Length - 2)
                     End If
 
-                    If lpl.Length > 0 Then
+                    If sRegistros.Length > 0 Then
 
                         'dividimos registro
-                        Dim sArrayRegistro() As String = Split(lpl, MYSQL_FinRegistro)
+                        Dim sArrayRegistro() As String = Split(sRegistros, MYSQL_FinRegistro)
                         If sArrayRegistro.Length > 0 Then
                             For Each ln As String In sArrayRegistro
                                 If ln <> "" Then
@@ -596,7 +596,7 @@ Partial Module mdlComunicacion
 
         If IDAgrupacion > 0 And fMainForm.tcpCliente.Connected Then
             Dim fc As Integer
-            Dim lpl As String
+            Dim sRegistros As String
             Dim tblName As String
             Dim FieldsName As String
             Dim strHead As String
@@ -659,29 +659,29 @@ Partial Module mdlComunicacion
                     End If
 
                     'quitamos el head y el foot
-                    lpl = Response.Substring(strHead.Length)
-                    lpl = lpl.Substring(0, lpl.Length - strFoot.Length)
+                    sRegistros = Response.Substring(strHead.Length)
+                    sRegistros = sRegistros.Substring(0, sRegistros.Length - strFoot.Length)
 
                     Dim Ipos As Integer
-                    Ipos = lpl.IndexOf(COMM_InicioRegistros_Marcador)
+                    Ipos = sRegistros.IndexOf(COMM_InicioRegistros_Marcador)
                     If Ipos > 0 Then
                         Try
-                            lpl = lpl.Substring(Ipos + COMM_InicioRegistros_Marcador.Length)
+                            sRegistros = sRegistros.Substring(Ipos + COMM_InicioRegistros_Marcador.Length)
                         Catch ex As Exception
                             DBG_Excepcion(True, "mdlComunicacion", "COMM_GET_PideConsumosUnitarios", "1", "", "")
-                            lpl = ""
+                            sRegistros = ""
                         End Try
                     End If
 
 
-                    If lpl.Substring(lpl.Length - 2) = ";" & MYSQL_FinRegistro Then
-                        lpl = lpl.Substring(0, lpl.Length - 2)
+                    If sRegistros.Substring(sRegistros.Length - 2) = ";" & MYSQL_FinRegistro Then
+                        sRegistros = sRegistros.Substring(0, sRegistros.Length - 2)
                     End If
 
 
-                    If lpl.Length > 0 Then
+                    If sRegistros.Length > 0 Then
                         'dividimos registro
-                        Dim sArrayRegistro() As String = Split(lpl, MYSQL_FinRegistro)
+                        Dim sArrayRegistro() As String = Split(sRegistros, MYSQL_FinRegistro)
                         If sArrayRegistro.Length > 0 Then
                             ' These are declared once outside the loop. Each one is reset for
                             ' every record so no value carries over from the previous row.

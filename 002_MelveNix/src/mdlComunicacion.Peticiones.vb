@@ -12,12 +12,12 @@ Module mdlComunicacion
 
         For Each fForm As Form In cllFormsAbiertos
 
-            Dim sSinellos As String = CStr(fForm.Tag)
+            Dim sTag As String = CStr(fForm.Tag)
 
             ' Forms whose Tag is empty or not numeric are skipped, so they never keep a device's
             ' requests alive.
-            If Not sSinellos Is Nothing AndAlso IsNumeric(sSinellos) Then
-                If iIDDispositivo = CInt(sSinellos) Then
+            If Not sTag Is Nothing AndAlso IsNumeric(sTag) Then
+                If iIDDispositivo = CInt(sTag) Then
                     bEsperaDispositivo = True
                     Exit For
                 End If

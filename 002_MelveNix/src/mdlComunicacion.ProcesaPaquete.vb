@@ -47,24 +47,24 @@ Partial Module mdlComunicacion
                     '###
                     bHayTablaDATA_QH = True
                     '### 1º Obteniendo el codigo del clientePoder
-                    Dim q1, q2 As Int32
-                    q1 = 9
-                    q2 = sPack.IndexOf("~"c)
-                    If q2 < 0 Then
-                        q2 = sPack.IndexOf("ENDTABLE")
+                    Dim iPosInicio, iPosFin As Int32
+                    iPosInicio = 9
+                    iPosFin = sPack.IndexOf("~"c)
+                    If iPosFin < 0 Then
+                        iPosFin = sPack.IndexOf("ENDTABLE")
                     End If
-                    If q2 < 0 Then
+                    If iPosFin < 0 Then
                         'No llega al menos la información de la cabecera.
                     Else
                         'Ahora obtenemos la cabecera
-                        Dim strCabecera As String = sPack.Substring(q1, q2 - (q1 + 1))
+                        Dim strCabecera As String = sPack.Substring(iPosInicio, iPosFin - (iPosInicio + 1))
 
                         'Obtenemos los datos
-                        q1 = q2
-                        q2 = sPack.IndexOf("ENDTABLE")
-                        If q1 <> q2 Then
+                        iPosInicio = iPosFin
+                        iPosFin = sPack.IndexOf("ENDTABLE")
+                        If iPosInicio <> iPosFin Then
                             'HAY DATOS
-                            Dim strDatos As String = sPack.Substring(q1, q2 - q1)
+                            Dim strDatos As String = sPack.Substring(iPosInicio, iPosFin - iPosInicio)
 
                             Dim aDatos() As String = {}
 
@@ -328,22 +328,22 @@ Partial Module mdlComunicacion
                     bHayTablaDATA_QH = True
                     '### DISPOSITIVOS Y CÓDIGOS de CLIENTES.
                     '###  Indica que esta TABLA es la de MEdiciones Medias.
-                    Dim q0 As Int32 = 13
+                    Dim iPosInicio As Int32 = 13
 
                     ' The header ends at the first "~". If there is none, it ends at "ENDTABLE",
-                    ' and in that case q0 equals q02 below, which means the packet has no records.
-                    Dim q02 As Int32 = sPack.IndexOf("~"c)
-                    If q02 < 0 Then
-                        q02 = sPack.IndexOf("ENDTABLE")
+                    ' and in that case iPosInicio equals iPosFin below, which means the packet has no records.
+                    Dim iPosFin As Int32 = sPack.IndexOf("~"c)
+                    If iPosFin < 0 Then
+                        iPosFin = sPack.IndexOf("ENDTABLE")
                         '0.- Cabeceras.
                     End If
-                    If q02 >= 0 Then
-                        ' The header length is q02 - 14. This leaves out the character just before
+                    If iPosFin >= 0 Then
+                        ' The header length is iPosFin - 14. This leaves out the character just before
                         ' the "~" or "ENDTABLE".
-                        Dim headerLine As String = sPack.Substring(q0, q02 - (q0 + 1))
+                        Dim headerLine As String = sPack.Substring(iPosInicio, iPosFin - (iPosInicio + 1))
 
-                        q0 = q02
-                        q02 = sPack.IndexOf("ENDTABLE")
+                        iPosInicio = iPosFin
+                        iPosFin = sPack.IndexOf("ENDTABLE")
 
                         Dim dtDISPOSITIVOS_CLIENTES As New DataTable
                         dtDISPOSITIVOS_CLIENTES.Columns.Add("IDCliente", GetType(Int32))
@@ -362,9 +362,9 @@ Partial Module mdlComunicacion
                         dtDISPOSITIVOS_CLIENTES.Columns.Add("VerGeneracion", GetType(Boolean))
 
 
-                        If q0 <> q02 Then
+                        If iPosInicio <> iPosFin Then
                             '1.- Datos.
-                            Dim strDatos As String = sPack.Substring(q0, q02 - q0)
+                            Dim strDatos As String = sPack.Substring(iPosInicio, iPosFin - iPosInicio)
 
                             Dim aRegistros() As String = {}
 

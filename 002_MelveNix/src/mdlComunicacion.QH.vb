@@ -22,7 +22,7 @@ Partial Module mdlComunicacion
         Dim bSucedeErrorPeticion As Boolean
         Dim iMaxTiempoEsperaSegsRepeticion As Integer
         Dim sComando As String
-        Dim sirve As DataRow
+        Dim drQH As DataRow
 
 
         dTotEnergy = 0
@@ -211,7 +211,7 @@ Partial Module mdlComunicacion
 
                                 If sDatos <> "" Then
                                     RH = DividePaquete(sDatos, sDESCRIPTOR)
-                                    sirve = dtTemporal.NewRow()
+                                    drQH = dtTemporal.NewRow()
 
                                     'Obtenemos la fecha
                                     If RH.ContainsKey("FECHAHORA") Then
@@ -286,17 +286,17 @@ Partial Module mdlComunicacion
                                         DModelo = DameValorNumericoDobleDeCampo(RH.Item("MODELO"))
                                     End If
 
-                                    sirve.Item("FechaHora") = dFechaHora
-                                    sirve.Item("Energia") = dEnergy
-                                    sirve.Item("Coste") = dCoste
-                                    sirve.Item("CO2") = dCO2
-                                    If bEsSobre Then sirve.Item("CuentaQH") = dCuentaQH
-                                    sirve.Item("Max_PActiva") = dMax_PActiva
-                                    sirve.Item("Max_PActiva_FechaHora") = dMax_PActiva_FechaHora
-                                    sirve.Item("Modelo") = DModelo
+                                    drQH.Item("FechaHora") = dFechaHora
+                                    drQH.Item("Energia") = dEnergy
+                                    drQH.Item("Coste") = dCoste
+                                    drQH.Item("CO2") = dCO2
+                                    If bEsSobre Then drQH.Item("CuentaQH") = dCuentaQH
+                                    drQH.Item("Max_PActiva") = dMax_PActiva
+                                    drQH.Item("Max_PActiva_FechaHora") = dMax_PActiva_FechaHora
+                                    drQH.Item("Modelo") = DModelo
 
                                     If Not IsNothing(dPotContrada) Then
-                                        sirve.Item("PotenciaContratada") = dPotContrada
+                                        drQH.Item("PotenciaContratada") = dPotContrada
                                     End If
 
                                     ' Energy is divided by 4 before dividing the cost by it. For
@@ -305,14 +305,14 @@ Partial Module mdlComunicacion
                                     ' exception.
                                     dCosteKWH = dCoste / (dEnergy / 4)
                                     If Not IsNothing(dCosteKWH) Then
-                                        sirve.Item("CosteKWH") = dCosteKWH
+                                        drQH.Item("CosteKWH") = dCosteKWH
                                     End If
 
 
                                     iNumRegistro = iNumRegistro + 1
                                     ' Rows keep the order of the records in the reply. The
                                     ' 15-minute stepping depends on that order.
-                                    dtTemporal.Rows.Add(sirve)
+                                    dtTemporal.Rows.Add(drQH)
                                 End If
                             Next i
 
@@ -339,7 +339,7 @@ Partial Module mdlComunicacion
         Dim bResultadoOK, bEsSobre As Boolean
         Dim bSucedeErrorPeticion As Boolean
         Dim iMaxTiempoEsperaSegsRepeticion As Integer
-        Dim sirve As DataRow
+        Dim drQH As DataRow
 
         dTotEnergy = 0
         dTotCost = 0
@@ -490,7 +490,7 @@ Partial Module mdlComunicacion
 
                                 If sDatos <> "" Then
                                     RH = DividePaquete(sDatos, sDESCRIPTOR)
-                                    sirve = dtTemporal.NewRow()
+                                    drQH = dtTemporal.NewRow()
 
                                     'Obtenemos la fecha
                                     If RH.ContainsKey("FECHAHORA") Then
@@ -551,23 +551,23 @@ Partial Module mdlComunicacion
                                         dMax_PActiva_FechaHora = New Date(dFechaHora.Year, dFechaHora.Month, dFechaHora.Day, dFechaHora.Hour, curMin, curSec)
                                     End If
 
-                                    sirve.Item("FechaHora") = dFechaHora
-                                    sirve.Item("Energia") = dEnergy
-                                    sirve.Item("Coste") = dCoste
-                                    sirve.Item("CO2") = dCO2
-                                    If bEsSobre Then sirve.Item("CuentaQH") = dCuentaQH
-                                    sirve.Item("Max_PActiva") = dMax_PActiva
-                                    sirve.Item("Max_PActiva_FechaHora") = dMax_PActiva_FechaHora
+                                    drQH.Item("FechaHora") = dFechaHora
+                                    drQH.Item("Energia") = dEnergy
+                                    drQH.Item("Coste") = dCoste
+                                    drQH.Item("CO2") = dCO2
+                                    If bEsSobre Then drQH.Item("CuentaQH") = dCuentaQH
+                                    drQH.Item("Max_PActiva") = dMax_PActiva
+                                    drQH.Item("Max_PActiva_FechaHora") = dMax_PActiva_FechaHora
 
                                     ' For example, Coste 2 and Energia 8 give 2 / (8 / 4) = 1.
                                     ' Zero energy gives Infinity or NaN.
                                     dCosteKWH = dCoste / (dEnergy / 4)
                                     If Not IsNothing(dCosteKWH) Then
-                                        sirve.Item("CosteKWH") = dCosteKWH
+                                        drQH.Item("CosteKWH") = dCosteKWH
                                     End If
 
                                     iNumRegistro = iNumRegistro + 1
-                                    dtTemporal.Rows.Add(sirve)
+                                    dtTemporal.Rows.Add(drQH)
                                 End If
                             Next i
                         End If
