@@ -142,7 +142,7 @@ Module WebAPI
                 Dim sRespuesta As String = oReader.ReadToEnd()
 
                 ' Access_token from this object goes into the Bearer header of every later call.
-                TOKEN = JsonConvert.DeserializeObject(Of modTOKEN)(sRespuesta.ToString())
+                TOKEN = JsonConvert.DeserializeObject(Of modTOKEN)(sRespuesta)
             End If
 
         Catch ex As Exception
@@ -376,7 +376,7 @@ Module WebAPI
             sResp = oStreamReader.ReadToEnd()
 
             ' A bad or empty reply throws, and the Catch leaves the result False.
-            Dim cAlive As modAlive = JsonConvert.DeserializeObject(Of modAlive)(sResp.ToString())
+            Dim cAlive As modAlive = JsonConvert.DeserializeObject(Of modAlive)(sResp)
             bRetorno = cAlive.Alive
 
             If Not bRetorno Then

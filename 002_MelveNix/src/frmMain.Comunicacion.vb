@@ -476,7 +476,7 @@ Partial Public Class frmMain
             End If
 
             Dim sRespuestaEnUnaLinea As String
-            sRespuestaEnUnaLinea = sRecibido.ToString
+            sRespuestaEnUnaLinea = sRecibido
             ' Line breaks are removed so the reply is logged on one line.
             sRespuestaEnUnaLinea = sRespuestaEnUnaLinea.Replace(System.Environment.NewLine, "")
             DBG_MSG(True, "frmMain", "CL_IAM", "", "", String.Format("Respuesta: '{0}'", sRespuestaEnUnaLinea))

@@ -45,7 +45,7 @@ Partial Module mdlComunicacion
             End If
         End If
 
-        res_mysql = res_mysql.ToString.Trim
+        res_mysql = res_mysql.Trim
         ' The reply must be longer than "UPDATED=" itself. "UPDATED=42;..." returns 42, while a
         ' bare "UPDATED=" or a non-numeric id returns -1.
         If res_mysql.Length > 8 Then

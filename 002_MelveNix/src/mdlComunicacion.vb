@@ -238,7 +238,7 @@ Partial Module mdlComunicacion
                                             If Not DatoCadena Is Nothing Then DatoCampo = CDate(DatoCadena)
                                         Case Else
                                             If DatoCadena Is Nothing Then DatoCadena = ""
-                                            DatoCampo = DatoCadena.ToString()
+                                            DatoCampo = DatoCadena
                                     End Select
 
                                     RegistroDT(NombreDeCampo) = DatoCampo

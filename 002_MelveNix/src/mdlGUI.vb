@@ -20,7 +20,7 @@ Module mdlGUI
     ''' </summary>
     Public Function HexStrToColor(ByVal sHex As String) As Drawing.Color
         Dim oColor As Drawing.Color = Color.Black
-        Dim sHexNumber As String = sHex.ToString().Trim
+        Dim sHexNumber As String = sHex.Trim
         If (sHexNumber.Length > 0) Then
             If sHexNumber.Substring(0, 1) = "#" Then
                 sHexNumber = sHexNumber.Substring(1)
