@@ -76,16 +76,12 @@ Module mdlBD
         Return dt1Tabla
     End Function
     Public Function CrearTablaFranjas_ParaColeccion(ByVal sIDAgrupacion As String, ByVal bAñadirAColeccion As Boolean, ByVal bConModelo As Boolean) As DataTable
-        Dim dt1Tabla As DataTable = CrearTablaFranjas_ParaColeccion(bConModelo)
-
-        Return dt1Tabla
+        Return CrearTablaFranjas_ParaColeccion(bConModelo)
     End Function
     'Devuelve DataTable para guaradar los datos  - SOLO MODELO - PARA COLECCION
     Public Function CrearTablaFranjas_ParaColeccion(ByVal sIDAgrupacion As String, ByVal bConModelo As Boolean) As DataTable
         'True es por defecto en la rutina original
-        Dim dt1Tabla As DataTable = CrearTablaFranjas_ParaColeccion(sIDAgrupacion, True, bConModelo)
-
-        Return dt1Tabla
+        Return CrearTablaFranjas_ParaColeccion(sIDAgrupacion, True, bConModelo)
     End Function
 
 #Region "Manipular datos de BBDD"

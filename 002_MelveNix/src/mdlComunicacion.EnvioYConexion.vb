@@ -159,7 +159,6 @@ Partial Module mdlComunicacion
                 If tcp.Connected Then
                     sAEnviar = sAEnviar & COMM_Fin
                     COMM_GET_Recepcion = ""
-                    Dim sResultado As String
                     Dim iTIME_Tiempo As Integer = 0
                     Dim bConf_enviada As Boolean = False
                     Dim sBUFF_Transf As String = ""
@@ -178,8 +177,7 @@ Partial Module mdlComunicacion
                         tcp.Send(sAEnviar)
                         ' Reading stops at the first newline, so anything the server sends after
                         ' it is not returned.
-                        sResultado = tcp.Stream.Read(Environment.NewLine)
-                        sRespuesta = sResultado
+                        sRespuesta = tcp.Stream.Read(Environment.NewLine)
                     Catch ex As Exception
                         DBG_Excepcion(True, "mdlComunicacion", "COMM_GET_Envio_SINCRONO", "1", , ex.Message)
                         If bConf_enviada Then
