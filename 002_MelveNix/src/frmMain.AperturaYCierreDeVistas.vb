@@ -23,7 +23,7 @@ Imports System.Drawing.Drawing2D
 Partial Public Class frmMain
     Inherits DevExpress.XtraBars.Ribbon.RibbonForm
 
-#Region "Funcionalidad 3: Gestión de vistas (disposiciones): Eliminación de la Vista en curso"
+#Region "Gestión de vistas (disposiciones): Eliminación de la Vista en curso"
 
     Private Sub bbiOrgVentana_Eliminar_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiOrgVentana_Eliminar.ItemClick
         Dim i_IDDisposicion As Integer
