@@ -789,7 +789,7 @@ Module mdlADMIN_Comunicaciones
             iTotalFields += 1
         Next
         sResponse &= sTemp
-        ' CDate(Nothing) gives the default Date, 1 January of year 1. Year = 1 is then used at 709
+        ' CDate(Nothing) gives the default Date, 1 January of year 1. Year = 1 is then used below
         ' as the "nothing seen yet" state.
         FechaHoraAnterior = CDate(Nothing)
         MaxPActivaFechaHoraAnterior = CDate(Nothing)
