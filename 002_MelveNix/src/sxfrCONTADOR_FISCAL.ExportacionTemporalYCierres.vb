@@ -40,12 +40,12 @@ Partial Public Class sxfrCONTADOR_FISCAL
             Try
                 My.Computer.FileSystem.CreateDirectory(sCarpeta)
             Catch ex As Exception
-                Dim sCarpe2 As String = Application.StartupPath & "\EXPORT"
-                Dim sDetalle As String = String.Format("No se ha podido crear usar la carpeta '{0}' como ruta de exportación. Se utilizará la ruta por defecto '{1}'", sCarpeta, sCarpe2)
-                If Not My.Computer.FileSystem.DirectoryExists(sCarpe2) Then
+                Dim sCarpetaPorDefecto As String = Application.StartupPath & "\EXPORT"
+                Dim sDetalle As String = String.Format("No se ha podido crear usar la carpeta '{0}' como ruta de exportación. Se utilizará la ruta por defecto '{1}'", sCarpeta, sCarpetaPorDefecto)
+                If Not My.Computer.FileSystem.DirectoryExists(sCarpetaPorDefecto) Then
                     Try
-                        My.Computer.FileSystem.CreateDirectory(sCarpe2)
-                        sCarpeta = sCarpe2
+                        My.Computer.FileSystem.CreateDirectory(sCarpetaPorDefecto)
+                        sCarpeta = sCarpetaPorDefecto
                         txtGuardarRutaExportacion.Text = sCarpeta
                         cAppConfig.SaveMe()
                         Beep()
@@ -59,7 +59,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
                         bNoExportar = True
                     End Try
                 Else
-                    sCarpeta = sCarpe2
+                    sCarpeta = sCarpetaPorDefecto
                     txtGuardarRutaExportacion.Text = sCarpeta
                     cAppConfig.SaveMe()
                     Beep()
@@ -165,7 +165,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
                                 ' and an earlier file of that name is deleted.
                                 sNombreFichero = String.Format(sPatron, sPART, sDESDE, sHASTA, sCORRELATIVO)
                                 If My.Computer.FileSystem.FileExists(sNombreFichero) Then My.Computer.FileSystem.DeleteFile(sNombreFichero)
-                                Dim sHOLA As String = "NACIONAL" 'CambioHorario
+                                Dim sZona As String = "NACIONAL" 'CambioHorario
 
                                 For Each drvCURVA As DataRowView In dvCurvas
                                     DIA_TEMPO = CDate(drvCURVA.Item("FECHAHORA"))
@@ -199,15 +199,15 @@ Partial Public Class sxfrCONTADOR_FISCAL
                                         dFecha_Hora = CDate(drvCURVA.Item("FECHAHORA"))
                                     End If
 
-                                    Dim dInicioVerano As Date = DiaVerano_INICIO(sHOLA, dFecha_Hora)
-                                    Dim dFinVerano As Date = DiaVerano_FIN(sHOLA, dFecha_Hora)
+                                    Dim dInicioVerano As Date = DiaVerano_INICIO(sZona, dFecha_Hora)
+                                    Dim dFinVerano As Date = DiaVerano_FIN(sZona, dFecha_Hora)
                                     Dim lInvierno_Verano As Integer = 0
 
                                     ' Invierno_Verano is 1 on every summer day, 0 on every winter
                                     ' day, except up to hour 2 on the two change days. On the day
                                     ' summer ends it stays 1, and on the day summer starts it
                                     ' stays 0.
-                                    If TipoDia_InviernoVerano(sHOLA, dFecha_Hora) = "INVIERNO" Then
+                                    If TipoDia_InviernoVerano(sZona, dFecha_Hora) = "INVIERNO" Then
                                         If dFecha_Hora.Date = dFinVerano And dFecha_Hora.Hour <= 2 Then
                                             lInvierno_Verano = 1
                                         Else

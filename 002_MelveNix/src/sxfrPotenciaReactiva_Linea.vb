@@ -354,11 +354,11 @@ Public Class sxfrPotenciaReactiva_Linea
                                         Next
 
 
-                                        ' Despite its name, this is the lower cutoff: the newest
+                                        ' The lower cutoff: the newest
                                         ' added time minus the window. For example, newest
                                         ' 12:00:00 with iMinutos = 5 gives 11:55:00, and every
                                         ' earlier point is trimmed.
-                                        Dim dFechaMAX As Date = dFechaInicio.AddMinutes(0 - iMinutos)
+                                        Dim dFechaCorte As Date = dFechaInicio.AddMinutes(0 - iMinutos)
                                         Dim iQuitar As Integer = 0
                                         ' The old points are counted and then removed from index
                                         ' 0, which assumes the series is in ascending time order.
@@ -366,7 +366,7 @@ Public Class sxfrPotenciaReactiva_Linea
                                         ' by FechaHoraReal.
                                         For Each p As SeriesPoint In Serie.Points
 
-                                            If p.DateTimeArgument < dFechaMAX Then
+                                            If p.DateTimeArgument < dFechaCorte Then
                                                 iQuitar += 1
                                             End If
                                         Next
@@ -379,7 +379,7 @@ Public Class sxfrPotenciaReactiva_Linea
                                             Serie.Points.RemoveRange(0, iQuitar)
                                             ' The X range is reset only when points were trimmed,
                                             ' with a 5-second margin past the newest point.
-                                            AxisXRange.SetMinMaxValues(dFechaMAX, dFechaInicio.AddSeconds(5))
+                                            AxisXRange.SetMinMaxValues(dFechaCorte, dFechaInicio.AddSeconds(5))
                                         End If
 
 

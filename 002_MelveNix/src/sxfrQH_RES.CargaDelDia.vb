@@ -429,9 +429,8 @@ Partial Public Class sxfrQH_RES
                     Catch ex As Exception
 
                     End Try
-                    ' sHasta holds the lower limit and sDesde the upper, despite their names.
-                    sHasta = N2USA(dDesde.ToString("0.000"))
-                    sDesde = N2USA(dHasta.ToString("0.000"))
+                    sDesde = N2USA(dDesde.ToString("0.000"))
+                    sHasta = N2USA(dHasta.ToString("0.000"))
 
                     cColor1 = HexStrToColor(sColor)
                     cColor2 = AclaraColor(cColor1, 40)
@@ -447,8 +446,8 @@ Partial Public Class sxfrQH_RES
 
                     stpStrip = New Strip()
                     stpStrip.BeginInit()
-                    stpStrip.MinLimit.AxisValueSerializable = sHasta
-                    stpStrip.MaxLimit.AxisValueSerializable = sDesde
+                    stpStrip.MinLimit.AxisValueSerializable = sDesde
+                    stpStrip.MaxLimit.AxisValueSerializable = sHasta
                     stpStrip.ShowInLegend = False
                     ' Strip names are 0, 1, 2… in sorted band order.
                     stpStrip.Name = ii.ToString

@@ -11,11 +11,11 @@ Partial Public Class sxfrQH_RES
     Inherits DevExpress.XtraEditors.XtraForm
 
     Private Sub txtGND_Desde_LostFocus(sender As Object, e As EventArgs) Handles txtGND_Desde.LostFocus
-        Dim dHastaOld As Integer
+        Dim dDesdeNew As Integer
         If Not IsNothing(CDate(txtGND_Desde.Text)) Then
-            dHastaOld = QH_Desde_Hora(CDate(txtGND_Desde.Text))
+            dDesdeNew = QH_Desde_Hora(CDate(txtGND_Desde.Text))
             ' Only the minimum changes and the current maximum is kept.
-            rtcHoras.EditValue = New TrackBarRange(dHastaOld, rtcHoras.Value.Maximum)
+            rtcHoras.EditValue = New TrackBarRange(dDesdeNew, rtcHoras.Value.Maximum)
         End If
     End Sub
 

@@ -53,15 +53,15 @@ Partial Public Class sxfrQH_RES
 
                 'Hay datos, obtenemos la referencia a la curva
                 If dtQH.Rows.Count > 0 Then
-                    Dim dC97 As Object
+                    Dim oCosteEnergia As Object
                     Dim nElem As Double
                     ' Compute returns DBNull when no row has Coste>0. The check below turns that
                     ' into 0, and a negative result is also clamped to 0.
-                    dC97 = dtQH.Compute("SUM(Coste)/SUM(Energia)", "Coste>0")
+                    oCosteEnergia = dtQH.Compute("SUM(Coste)/SUM(Energia)", "Coste>0")
 
                     nElem = 0
-                    If Not IsDBNull(dC97) Then
-                        nElem = CDbl(dC97)
+                    If Not IsDBNull(oCosteEnergia) Then
+                        nElem = CDbl(oCosteEnergia)
                     End If
                     If nElem < 0 Then nElem = 0
                     ' The price per kWh is taken only over quarters with positive cost. Energia is
