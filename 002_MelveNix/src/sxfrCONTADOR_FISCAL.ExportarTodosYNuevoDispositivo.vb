@@ -222,7 +222,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
 
     Private Sub chkTEMPORAL_XML_SoloCierres_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkXML_ExportarCurvas.CheckedChanged
         ' Saved to the configuration on every change.
-        cAppConfig.EXPORT_XMLExportarCurvas = CBool(chkXML_ExportarCurvas.Checked)
+        cAppConfig.EXPORT_XMLExportarCurvas = chkXML_ExportarCurvas.Checked
         cAppConfig.SaveMe()
 
     End Sub

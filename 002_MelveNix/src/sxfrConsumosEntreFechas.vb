@@ -202,11 +202,11 @@ Public Class sxfrConsumosEntreFechas
                 ' still above 15000. For example, 20000 kWh shows as 20 MWh, 30000000 kWh as 30
                 ' GWh, and exactly 15000 stays in kWh. Negative values are never scaled.
                 If xKWSuperAcumulado > 15000 Then
-                    xKWSuperAcumulado = CDbl(xKWSuperAcumulado / 1000)
+                    xKWSuperAcumulado = xKWSuperAcumulado / 1000
                     sKW = xKWSuperAcumulado.ToString(FMT_FormatoNumeroUSA_2DEC) + " MWh"
 
                     If xKWSuperAcumulado > 15000 Then
-                        xKWSuperAcumulado = CDbl(xKWSuperAcumulado / 1000)
+                        xKWSuperAcumulado = xKWSuperAcumulado / 1000
                         sKW = xKWSuperAcumulado.ToString(FMT_FormatoNumeroUSA_2DEC) + " GWh"
                     End If
                 Else
@@ -217,11 +217,11 @@ Public Class sxfrConsumosEntreFechas
             If xImporteMedio <> 0 Then sImporteMedio = String.Format(FMT_FormatString_Moneda, xImporteMedio)
             If xKWMedio <> 0 Then
                 If xKWMedio > 15000 Then
-                    xKWMedio = CDbl(xKWMedio / 1000)
+                    xKWMedio = xKWMedio / 1000
                     sKWMedio = xKWMedio.ToString(FMT_FormatoNumeroUSA_2DEC) + " MWh"
 
                     If xKWMedio > 15000 Then
-                        xKWMedio = CDbl(xKWMedio / 1000)
+                        xKWMedio = xKWMedio / 1000
                         sKWMedio = xKWMedio.ToString(FMT_FormatoNumeroUSA_2DEC) + " GWh"
                     End If
                 Else

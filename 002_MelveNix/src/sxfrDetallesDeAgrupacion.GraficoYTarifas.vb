@@ -392,7 +392,7 @@ Partial Public Class sxfrDetallesDeAgrupacion
                 oStrip.MinLimit.AxisValueSerializable = sKDesde
                 oStrip.MaxLimit.AxisValueSerializable = sKHasta
                 oStrip.ShowInLegend = True
-                oStrip.LegendText = UnidadFormateada(CDbl(dKHasta), 2, "PAC")
+                oStrip.LegendText = UnidadFormateada(dKHasta, 2, "PAC")
                 ' The strip name is its position in the sorted order.
                 oStrip.Name = iStripIndex.ToString
                 oStrip.Color = cColorClaro

@@ -505,7 +505,7 @@ Public Class sxfrEvolucionConsumo
                     iTojo = iMaximo - iMinimo
                     ' Each probe sits 62% of the way into the remaining gap. For a gap from 100 to
                     ' 300 the probe is at 100 + 124 = 224.
-                    Dim iPos As Integer = iMinimo + CInt(Fix((Convert.ToDouble(iTojo) * 0.62) + 0.5))
+                    Dim iPos As Integer = iMinimo + CInt(Fix((iTojo * 0.62) + 0.5))
                     ' Runtime hit testing is switched on only around CalcHitInfo.
                     ChartControl.RuntimeHitTesting = True
                     Dim ci As ChartHitInfo = ChartControl.CalcHitInfo(New Point(e.HitInfo.HitPoint.X, iPos))

@@ -373,7 +373,7 @@ Public Class sxfrMinimosYMaximos
                     ' 200, the first probe is 0 + Fix(200 * 0.62 + 0.5) = 124. A hit on another
                     ' series moves y2 down to the probe, and anything else moves y1 up. The loop
                     ' stops once the span reaches 1 or the series is hit.
-                    Dim y As Integer = y1 + CInt(Fix(Convert.ToDouble(halfDistance) * 0.62 + 0.5))
+                    Dim y As Integer = y1 + CInt(Fix(halfDistance * 0.62 + 0.5))
                     ' CalcHitInfo needs runtime hit testing, which is switched off again right
                     ' after the call.
                     Me.ChartControl.RuntimeHitTesting = True
@@ -434,7 +434,7 @@ Public Class sxfrMinimosYMaximos
                     ' Same 62% probe as the month chart. With y1 = 0 and y2 = 200, the first probe
                     ' is at 124. A hit on another series narrows from below and a miss narrows
                     ' from above.
-                    Dim y As Integer = y1 + CInt(Fix(Convert.ToDouble(halfDistance) * 0.62 + 0.5))
+                    Dim y As Integer = y1 + CInt(Fix(halfDistance * 0.62 + 0.5))
                     Me.ChartControl.RuntimeHitTesting = True
                     Dim hi As DevExpress.XtraCharts.ChartHitInfo = Me.ChartControl_Dia.CalcHitInfo(New System.Drawing.Point(e.HitInfo.HitPoint.X, y))
                     Me.ChartControl.RuntimeHitTesting = False

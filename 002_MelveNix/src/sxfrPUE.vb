@@ -639,7 +639,7 @@ Public Class sxfrPUE
                     While iDif > 1
                         iContCruces += 1
                         iDif = iAltura - iY
-                        Dim iCentro As Integer = iY + CInt(Fix(CDbl(iDif) * 0.62 + 0.5))
+                        Dim iCentro As Integer = iY + CInt(Fix(iDif * 0.62 + 0.5))
 
                         ' Runtime hit testing is switched on only around this single CalcHitInfo
                         ' call.

@@ -454,7 +454,7 @@ Public Class sxfrPotenciaActiva_Linea
             If serie1.Points.Count > 0 Then
                 ' The marker and both titles always follow the last point in the series, not the
                 ' last row of the table.
-                Dim datalabelsDate As Date = CDate(serie1.Points(serie1.Points.Count - 1).DateTimeArgument)
+                Dim datalabelsDate As Date = serie1.Points(serie1.Points.Count - 1).DateTimeArgument
                 Dim datalabelsValue As Double = CDbl(serie1.Points(serie1.Points.Count - 1).Values(0))
 
                 Me.ChartControl.SuspendLayout()

@@ -40,7 +40,7 @@ Public Class sxfrPotenciaReactiva_Linea
             Caption = Text
         End Get
         Set(ByVal value As String)
-            Text = CStr(value)
+            Text = value
         End Set
     End Property
     ''' <summary>

@@ -600,7 +600,7 @@ Public Class sxfrQH_Prediccion
         ' 0.
         If TypeName(dtQH) = "DataTable" Then
             '-- Debería recorrer el DatatableQH completo
-            For Each r As DataRow In CType(dtQH, DataTable).Rows
+            For Each r As DataRow In dtQH.Rows
                 ' All rows are summed, including the zero rows added for a no-data week.
                 dKW = dKW + r.Item("Energia")
             Next
@@ -834,7 +834,7 @@ Public Class sxfrQH_Prediccion
         Dim dFechaFin As Date = dFecha.AddMinutes(60)
 
         With Me.ChartControl.Series!Prediccion
-            For Each p As SeriesPoint In CType(.Points, SeriesPointCollection)
+            For Each p As SeriesPoint In .Points
                 Dim d As Date = p.DateTimeArgument
                 ' The first point that falls inside the hour is used. With quarter-hour points
                 ' that is the first of up to four.

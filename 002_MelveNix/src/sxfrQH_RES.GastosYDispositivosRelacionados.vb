@@ -136,7 +136,7 @@ Partial Public Class sxfrQH_RES
                             dInstancias = CDbl(FilasGastos(0)("KWNivel") * FilasGastos.Length)
                             If dInstancias <> 0 Then
                                 ' Pasa valores de QH a hora.
-                                dInstancias = CDbl(dInstancias / 4) ' 96 QH --> 24 H
+                                dInstancias = dInstancias / 4 ' 96 QH --> 24 H
                                 ' One price per kWh is applied to every level.
                                 dGasto = dInstancias * dCosteKWH
                             End If

@@ -320,15 +320,15 @@ Public Class sxfrTension3Fases
 
                                     If IsNumeric(dr.Item(sCampoTFA)) Then dValor = CDbl(dr.Item(sCampoTFA))
                                     ' Añadir el punto. Se redibuja después de completarlo con todas las medidas.
-                                    TFA_Serie.Points.Add(New SeriesPoint(dFechaHora, CDbl(dValor)))
+                                    TFA_Serie.Points.Add(New SeriesPoint(dFechaHora, dValor))
 
                                     If IsNumeric(dr.Item(sCampoTFB)) Then dValor = CDbl(dr.Item(sCampoTFB))
                                     ' Añadir el punto. Se redibuja después de completarlo con todas las medidas.
-                                    TFB_Serie.Points.Add(New SeriesPoint(dFechaHora, CDbl(dValor)))
+                                    TFB_Serie.Points.Add(New SeriesPoint(dFechaHora, dValor))
 
                                     If IsNumeric(dr.Item(sCampoTFC)) Then dValor = CDbl(dr.Item(sCampoTFC))
                                     ' Añadir el punto. Se redibuja después de completarlo con todas las medidas.
-                                    TFC_Serie.Points.Add(New SeriesPoint(dFechaHora, CDbl(dValor)))
+                                    TFC_Serie.Points.Add(New SeriesPoint(dFechaHora, dValor))
 
                                     bPintado = True
                                 End If
@@ -394,13 +394,13 @@ Public Class sxfrTension3Fases
                                         maxDate = dFechaHora
 
                                         If IsNumeric(dr.Item(sCampoTFA)) Then dTFA = CDbl(dr.Item(sCampoTFA))
-                                        TFA_Serie.Points.Add(New SeriesPoint(dFechaHora, CDbl(dTFA)))
+                                        TFA_Serie.Points.Add(New SeriesPoint(dFechaHora, dTFA))
 
                                         If IsNumeric(dr.Item(sCampoTFB)) Then dTFB = CDbl(dr.Item(sCampoTFB))
-                                        TFB_Serie.Points.Add(New SeriesPoint(dFechaHora, CDbl(dTFB)))
+                                        TFB_Serie.Points.Add(New SeriesPoint(dFechaHora, dTFB))
 
                                         If IsNumeric(dr.Item(sCampoTFC)) Then dTFC = CDbl(dr.Item(sCampoTFC))
-                                        TFC_Serie.Points.Add(New SeriesPoint(dFechaHora, CDbl(dTFC)))
+                                        TFC_Serie.Points.Add(New SeriesPoint(dFechaHora, dTFC))
 
                                         bPintado = True
                                     End If
