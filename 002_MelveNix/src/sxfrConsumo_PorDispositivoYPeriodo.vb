@@ -278,7 +278,7 @@ Public Class sxfrConsumo_PorDispositivoYPeriodo
                                     Dim dFecha As Date
                                     Dim rEXISTE() As DataRow
                                     Dim sWHERE As String
-                                    Dim cc As String
+                                    Dim sColumnaGasto As String
 
                                     For Each rResumen In dtConsumos.Rows
                                         iNewPeriodo = False
@@ -301,10 +301,10 @@ Public Class sxfrConsumo_PorDispositivoYPeriodo
                                             ' A period name that is not among the summary periods
                                             ' has no column here. The assignment then throws and
                                             ' the whole block ends in its catch.
-                                            cc = "GastoEn_" & rResumen("NombrePeriodo").ToString
+                                            sColumnaGasto = "GastoEn_" & rResumen("NombrePeriodo").ToString
                                             ' A second row for the same date and period overwrites
                                             ' the first cost; the costs are not added together.
-                                            rNewDiaYPeriodo(cc) = rResumen("Coste")
+                                            rNewDiaYPeriodo(sColumnaGasto) = rResumen("Coste")
 
                                             If iNewPeriodo = True Then
                                                 rNewDiaYPeriodo("Fecha") = dFecha

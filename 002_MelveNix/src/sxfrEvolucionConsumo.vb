@@ -493,19 +493,19 @@ Public Class sxfrEvolucionConsumo
                 ' The search runs between the pointer and one chart edge, and narrows until the
                 ' gap is at most one pixel or the series is hit.
                 Dim iMaximo As Integer = ChartControl.Height
-                Dim iTojo As Integer
+                Dim iDistancia As Integer
                 If e.HitInfo.InSeries Then
                     iMaximo = e.HitInfo.HitPoint.Y
                 Else
                     iMinimo = e.HitInfo.HitPoint.Y
                 End If
-                iTojo = iMaximo - iMinimo
-                Do While iTojo > 1
+                iDistancia = iMaximo - iMinimo
+                Do While iDistancia > 1
                     iCont += 1
-                    iTojo = iMaximo - iMinimo
+                    iDistancia = iMaximo - iMinimo
                     ' Each probe sits 62% of the way into the remaining gap. For a gap from 100 to
                     ' 300 the probe is at 100 + 124 = 224.
-                    Dim iPos As Integer = iMinimo + CInt(Fix((iTojo * 0.62) + 0.5))
+                    Dim iPos As Integer = iMinimo + CInt(Fix((iDistancia * 0.62) + 0.5))
                     ' Runtime hit testing is switched on only around CalcHitInfo.
                     ChartControl.RuntimeHitTesting = True
                     Dim ci As ChartHitInfo = ChartControl.CalcHitInfo(New Point(e.HitInfo.HitPoint.X, iPos))

@@ -404,8 +404,8 @@ Partial Public Class sxfrQH_RES
         ElseIf sName = "Real" Then
             Dim dT As DataTable = _Franjas
 
-            Dim iHoraUESchn_Consumida As Boolean = True
-            Dim colorHoraUESchn As Color = Color.Gray
+            Dim bBarraGris As Boolean = True
+            Dim colorBarra As Color = Color.Gray
             Dim dValor As Double = 0
 
             ' Without franjas, Real bars are gray. With franjas, they take the quarter's colour,
@@ -414,8 +414,8 @@ Partial Public Class sxfrQH_RES
                 Dim dDiagram As XYDiagram = CType(ChartControl.Diagram, XYDiagram)
                 If Not dDiagram Is Nothing Then
 
-                    colorHoraUESchn = colorActual
-                    iHoraUESchn_Consumida = False
+                    colorBarra = colorActual
+                    bBarraGris = False
                     Try
                         dValor = e.SeriesPoint.Values(1)
                     Catch ex As Exception
@@ -431,15 +431,15 @@ Partial Public Class sxfrQH_RES
             If dValor > 0 Then
                 If bModelo Then
 
-                    If iHoraUESchn_Consumida Then
-                        colorGND = colorHoraUESchn
-                        color1 = OscureceColor(OscureceColor(colorHoraUESchn))
+                    If bBarraGris Then
+                        colorGND = colorBarra
+                        color1 = OscureceColor(OscureceColor(colorBarra))
                     Else
 
-                        color1 = colorHoraUESchn
-                        colorGND = OscureceColor(OscureceColor(colorHoraUESchn))
+                        color1 = colorBarra
+                        colorGND = OscureceColor(OscureceColor(colorBarra))
                     End If
-                    colorBorde = OscureceColor(colorHoraUESchn)
+                    colorBorde = OscureceColor(colorBarra)
                     bdrawOpt = TryCast(e.SeriesDrawOptions, BarDrawOptions)
                     bdrawOpt.FillStyle.FillMode = FillMode.Gradient
 
@@ -448,7 +448,7 @@ Partial Public Class sxfrQH_RES
                     If bForaZoom Then
                         FillOptExceso.Color2 = Color.FromArgb(iAlphaFuera, FillOptExceso.Color2)
                     End If
-                    If iHoraUESchn_Consumida Then
+                    If bBarraGris Then
                         FillOptExceso.GradientMode = RectangleGradientMode.LeftToRight
                     Else
                         FillOptExceso.GradientMode = RectangleGradientMode.LeftToRight
