@@ -108,9 +108,9 @@ Public Class sxfrADMIN_AlertasQH
     End Sub
 #End Region
 
-#Region " Carga de la ventana (sxfrAlertasQH_Load) "
+#Region " Carga de la ventana (sxfrADMIN_AlertasQH_Load) "
 
-    Private Sub sxfrAlertasQH_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub sxfrADMIN_AlertasQH_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Llamada a las diferentes tareas al cargar la ventana
 

@@ -702,7 +702,7 @@ Public Class sxfrAE_DesviacionesPorAgrupacion
         mdlGUI.CHARTCONTROL_ColoresEnTitulosYTextos(ChartControl)
     End Sub
 
-    Private Sub sxfrMedidas_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub sxfrAE_DesviacionesPorAgrupacion_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim ColorTextoSeleccionado As Color = fMainForm.lnkTituloColor.ForeColor
         ' These two skins override the title colour taken from the main form.
         If SKIN_ACTUAL = "Office 2010 Black" Then

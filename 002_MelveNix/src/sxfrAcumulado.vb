@@ -142,7 +142,7 @@ Public Class sxfrAcumulado
             ChartControl.Series("Actual").Points.Clear()
         End If
     End Sub
-    Private Sub sxfrPotenciaActiva_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+    Private Sub sxfrAcumulado_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         Dim i As Integer
         Dim dHoy As Date
         Dim sDia As String

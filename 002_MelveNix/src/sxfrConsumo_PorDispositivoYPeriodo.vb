@@ -345,7 +345,7 @@ Public Class sxfrConsumo_PorDispositivoYPeriodo
     Private Sub Form_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Call fMainForm.Ribbon_VentanaConsulta()
     End Sub
-    Private Sub sxfrConsumosMensuales_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub sxfrConsumo_PorDispositivoYPeriodo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Call PonToolTipPanelesMultimonitor(ToolTipController1, fbMDI)
         Call PonToolFadeButton(ToolTipController1, btnAyuda, lblAyuda_Caption.Text, lblAyuda_Text.Text)
         ' This overwrites the id given to the constructor, so Key must be set before the form
@@ -391,7 +391,7 @@ Public Class sxfrConsumo_PorDispositivoYPeriodo
             m_IDCliente = Value
         End Set
     End Property
-    Private Sub sxfrMedidas_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub sxfrConsumo_PorDispositivoYPeriodo_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim cMyColor, cMyColor_TEXT As Color
         cMyColor = fMainForm.lnkTituloColor.ForeColor
         ' These two skins override the caption colour taken from the main form.

@@ -381,7 +381,7 @@ Public Class sxfrConsumosMensuales
     End Property
 
     '+ Pintar
-    Private Sub sxfrMedidas_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub sxfrConsumosMensuales_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim C As System.Drawing.Color = fMainForm.lnkTituloColor.ForeColor
         ' These skins override the caption colour taken from the main form.
         If SKIN_ACTUAL = "Office 2010 Black" Then

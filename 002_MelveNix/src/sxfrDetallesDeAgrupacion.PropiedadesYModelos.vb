@@ -86,7 +86,7 @@ Partial Public Class sxfrDetallesDeAgrupacion
         End If
     End Sub
 
-    Private Sub sxfrPotenciaActiva_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub sxfrDetallesDeAgrupacion_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim iAño As Integer
         mdlGUI.PonToolTipPanelesMultimonitor(ToolTipController1, fbMDI)
         mdlGUI.PonToolFadeButton(ToolTipController1, btnAyuda, lblAyuda_Caption.Text, lblAyuda_Text.Text)

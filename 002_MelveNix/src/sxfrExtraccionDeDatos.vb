@@ -552,7 +552,7 @@ Public Class sxfrExtraccionDeDatos
         pgbProgreso.Visible = Not bEnabled
     End Sub
 
-    Private Sub sxfrMedidas_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub sxfrExtraccionDeDatos_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim sngColor As Color
         Dim sngColorForm As Color
 

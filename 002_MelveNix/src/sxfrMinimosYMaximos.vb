@@ -206,7 +206,7 @@ Public Class sxfrMinimosYMaximos
         InitializeComponent()
     End Sub
 
-    Private Sub sxfrPotenciaActiva_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub sxfrMinimosYMaximos_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim bMensual As Boolean
         Dim dFecha As Date
 

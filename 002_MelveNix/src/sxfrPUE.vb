@@ -529,7 +529,7 @@ Public Class sxfrPUE
 
 
     End Sub
-    Private Sub sxfrEvolucionConsumo_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
+    Private Sub sxfrPUE_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
 
         'ToolTipMultimonitor
         PonToolTipPanelesMultimonitor(ToolTipController1, fbMDI)
