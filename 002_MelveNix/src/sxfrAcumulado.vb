@@ -1389,22 +1389,18 @@ Public Class sxfrAcumulado
     ''' constructor or CInt throws.
     ''' </summary>
     Public Function DameFecha() As DateTime
-        Dim dDevolver As Date
         Dim iMes As Integer
         Dim iAño As Integer
         iMes = cmbMes.SelectedIndex + 1
         iAño = CInt(speAño.Text)
-        dDevolver = New DateTime(iAño, iMes, 1)
-        Return dDevolver
+        Return New DateTime(iAño, iMes, 1)
     End Function
     Public Function DameFechaComparacion() As DateTime
-        Dim dDevolver As Date
         Dim iMes As Integer
         Dim iAño As Integer
         iMes = cmbMes_Comparacion.SelectedIndex + 1
         iAño = CInt(speAño_Comparacion.Text)
-        dDevolver = New DateTime(iAño, iMes, 1)
-        Return dDevolver
+        Return New DateTime(iAño, iMes, 1)
     End Function
     Public Property IDCliente() As Integer
         Get

@@ -402,9 +402,7 @@ Public Class sxfrQH_LineaBase_Semanal
                     ' which starts at 1.
                     If dMaximo_Grafico <> 0 Then
 
-                        Dim dMax As Double
-                        dMax = dMaximo_Grafico
-                        CType(ChartControl.Diagram, XYDiagram).SecondaryAxesY.Item(0).Range.MaxValue = dMax
+                        CType(ChartControl.Diagram, XYDiagram).SecondaryAxesY.Item(0).Range.MaxValue = dMaximo_Grafico
                     End If
 
 

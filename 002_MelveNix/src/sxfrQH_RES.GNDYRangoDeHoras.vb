@@ -616,7 +616,6 @@ Partial Public Class sxfrQH_RES
         '----------------------------------------------------
         Dim iWidth95Horas As Integer = 840
         Dim dRatio_Previo As Integer
-        Dim iDummy As Integer
         '----------------------------------------------------
 
         'Medida total, incluida la scrollbar
@@ -642,8 +641,7 @@ Partial Public Class sxfrQH_RES
         ' For the same 1230 width, this gives 12 - 12 = 0, so the slider width is 1230 + 5 = 1235.
         ' Narrower plots add more, for example width 300 gives 300 + 18.
         dRatio_Previo = 12 - dRatio_Previo
-        iDummy = dRatio_Previo + 5
-        iWidth = rect.Width + (iDummy)
+        iWidth = rect.Width + (dRatio_Previo + 5)
 
     End Sub
 

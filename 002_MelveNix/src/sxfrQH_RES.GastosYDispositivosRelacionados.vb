@@ -50,10 +50,7 @@ Partial Public Class sxfrQH_RES
     End Sub
 
     Private Sub dteFecha_MouseDoubleClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles dteFecha.MouseDoubleClick
-        Dim dteNew As Date
-
-        dteNew = dteFecha.DateTime
-        CargarDia(dteNew)
+        CargarDia(dteFecha.DateTime)
     End Sub
 
     Private Sub gvGND_CustomDrawCell(sender As Object, e As DevExpress.XtraGrid.Views.[Base].RowCellCustomDrawEventArgs) Handles gvGND.CustomDrawCell

@@ -319,7 +319,6 @@ Partial Public Class sxfrQH_RES
         Dim colorAreaGND As Color = Color.Black
 
         Dim sDate As DateTime
-        Dim sd As Series
         Dim bdrawOpt As BarDrawOptions
         Dim FillOpt As RectangleGradientFillOptions
         Dim FillOptExceso As RectangleGradientFillOptions
@@ -328,9 +327,7 @@ Partial Public Class sxfrQH_RES
 
         Dim iAlphaFuera As Integer = 70
 
-        sd = e.Series
-
-        sName = sd.Name
+        sName = e.Series.Name
 
         sDate = e.SeriesPoint.DateTimeArgument
         indexQH = QH_Desde_Hora(sDate)

@@ -125,10 +125,6 @@ Partial Public Class sxfrQH_RES
         rtcHoras.EditValue = New DevExpress.XtraEditors.Repository.TrackBarRange(0, 95)
         lblSeleccion.Text = ""
         lblSeleccion2.Text = ""
-        Dim sep = 12
-        Dim Width = Me.Width - sep
-        Dim H_Real = splitFondo.Panel2.Height - dteFecha.Top + 30
-        Dim H_Punt = splitFondo.Panel2.Height - H_Real
         RecolocaSelectorHoras()
         ChartControl.Location = New Point(4, 3)
 
