@@ -304,7 +304,7 @@ Partial Public Class sxfrQH_RES
                     Dim dtGND_Calculado As DataTable = Me.dtGND.Clone
 
                     Dim dHoraHasta As Date
-                    Dim Dummy As Date
+                    Dim dAux As Date
                     Dim dHoraDesde As Date
 
                     Dim dCurrent As DateTime = Me.dteFecha.DateTime
@@ -322,9 +322,9 @@ Partial Public Class sxfrQH_RES
                     ' Same range rules as in SeriesVisibles: a "to" time of 00:00 means the next
                     ' midnight, and a reversed range is swapped.
                     If dHoraHasta < dHoraDesde Then
-                        Dummy = dHoraDesde
+                        dAux = dHoraDesde
                         dHoraDesde = dHoraHasta
-                        dHoraHasta = Dummy
+                        dHoraHasta = dAux
                     End If
 
                     Dim sDia2 As String
@@ -362,23 +362,23 @@ Partial Public Class sxfrQH_RES
                         Dim dTotalExceso As Double = 0
                         Dim dTotalCosteExceso As Double = 0
 
-                        Dim dExcesoConsumo As Double
-                        Dim dExceso As Double
+                        Dim dEnergia As Double
+                        Dim dModelo As Double
 
                         Dim dtTotalCalculo As DataTable = Me.dtQH.Clone
 
                         For Each dr_GND As DataRow In rowGNDSelect
                             iQHs = iQHs + 1
 
-                            dExcesoConsumo = 0
+                            dEnergia = 0
                             ' Values that are not numeric, including DBNull, count as 0.
-                            If IsNumeric(dr_GND.Item("Energia")) Then dExcesoConsumo = dr_GND.Item("Energia")
-                            dExceso = 0
-                            If IsNumeric(dr_GND.Item("Modelo")) Then dExceso = dr_GND.Item("Modelo")
+                            If IsNumeric(dr_GND.Item("Energia")) Then dEnergia = dr_GND.Item("Energia")
+                            dModelo = 0
+                            If IsNumeric(dr_GND.Item("Modelo")) Then dModelo = dr_GND.Item("Modelo")
                             ' Only quarter hours where Energia is below Modelo add to the total,
                             ' and they add Modelo minus Energia.
-                            If dExcesoConsumo < dExceso Then
-                                dTotalExceso = dTotalExceso + (dExceso - dExcesoConsumo)
+                            If dEnergia < dModelo Then
+                                dTotalExceso = dTotalExceso + (dModelo - dEnergia)
                             End If
 
                             dtTotalCalculo.ImportRow(dr_GND)

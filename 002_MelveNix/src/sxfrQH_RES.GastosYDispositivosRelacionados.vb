@@ -108,7 +108,7 @@ Partial Public Class sxfrQH_RES
                     sConsumoXModelo = "<color=black><u>" & My.Resources.UserMessages.DATA_QH_PronosticoDeConsumoPorModelo & ":</u></color>"
                     Dim dInstancias As Double
                     Dim dCostes As Double = 0
-                    Dim dImporte As Double = 0
+                    Dim dConsumos As Double = 0
                     Dim idNivel As Integer
                     Dim FilasGastos() As DataRow
                     Dim iLenText As Integer = 25
@@ -184,8 +184,8 @@ Partial Public Class sxfrQH_RES
                         ' The line is chart title markup coloured with the darkened level colour.
                         ' The kWh value is right-aligned in 11 characters and the cost in 12.
                         sConsumoXModelo += String.Format(Environment.NewLine & "<color=#{0}>{1}{2} kWh  {3} " & FMT_Moneda_Simbolo & "</color>", sColor, sNormal, sKWH, sCoste)
-                        ' dImporte adds up kWh, not money, and the total line prints it in kWh.
-                        dImporte += dInstancias
+                        ' The kWh are summed for the total line.
+                        dConsumos += dInstancias
                         dCostes += dGasto            ' Acumula coste
                     Next
 
@@ -193,7 +193,7 @@ Partial Public Class sxfrQH_RES
 
                     ' Si es más corto, lo extiende con blancos
                     If sNormal.Length < iLenText - 2 Then sNormal += Space(iLenText - 2 - sNormal.Length)
-                    sKWH = Format(dImporte, DecimalesSegunValor(0))
+                    sKWH = Format(dConsumos, DecimalesSegunValor(0))
                     If sKWH.Length < 11 Then sKWH = Space(11 - sKWH.Length) & sKWH
 
                     sCoste = Format(dCostes, DecimalesEuros(10))
@@ -281,7 +281,7 @@ Partial Public Class sxfrQH_RES
                                         ByVal IDDispositivo As Integer)
         Dim sLeyenda As String
         Dim sUnidad As String
-        Dim iCuenta As Integer
+        Dim iNumeroDecimales As Integer
 
         Cursor = Cursors.WaitCursor
         ' With no readings, the cloned series are removed and the bar series is hidden.
@@ -297,16 +297,16 @@ Partial Public Class sxfrQH_RES
             ' Carga
             sLeyenda = ""
             sUnidad = ""
-            iCuenta = 0
+            iNumeroDecimales = 0
             ' The placeholder has no name, unit or decimals, so the legend and unit stay empty.
             If IDDispositivo > 0 Then
                 sLeyenda = lueRelacionarCon.GetColumnValue("Nombre").ToString()
                 sUnidad = lueRelacionarCon.GetColumnValue("IDTipoUnidad").ToString()
                 If IsNumeric(lueRelacionarCon.GetColumnValue("NumeroDecimales")) Then _
-                    iCuenta = CInt(lueRelacionarCon.GetColumnValue("NumeroDecimales"))
+                    iNumeroDecimales = CInt(lueRelacionarCon.GetColumnValue("NumeroDecimales"))
             End If
 
-            SERIES_DR_CargarDatosDT(dt, sLeyenda, sUnidad, iCuenta)
+            SERIES_DR_CargarDatosDT(dt, sLeyenda, sUnidad, iNumeroDecimales)
         End If
         Cursor = Cursors.Default
     End Sub

@@ -54,20 +54,20 @@ Partial Public Class sxfrQH_RES
                 'Hay datos, obtenemos la referencia a la curva
                 If dtQH.Rows.Count > 0 Then
                     Dim oCosteEnergia As Object
-                    Dim nElem As Double
+                    Dim dPrecioKWH As Double
                     ' Compute returns DBNull when no row has Coste>0. The check below turns that
                     ' into 0, and a negative result is also clamped to 0.
                     oCosteEnergia = dtQH.Compute("SUM(Coste)/SUM(Energia)", "Coste>0")
 
-                    nElem = 0
+                    dPrecioKWH = 0
                     If Not IsDBNull(oCosteEnergia) Then
-                        nElem = CDbl(oCosteEnergia)
+                        dPrecioKWH = CDbl(oCosteEnergia)
                     End If
-                    If nElem < 0 Then nElem = 0
+                    If dPrecioKWH < 0 Then dPrecioKWH = 0
                     ' The price per kWh is taken only over quarters with positive cost. Energia is
                     ' the quarter's mean power (kW), so its kWh are Energia / 4.
-                    nElem = nElem * 4
-                    dCosteKWH = nElem
+                    dPrecioKWH = dPrecioKWH * 4
+                    dCosteKWH = dPrecioKWH
                 End If
 
                 'Recalculador el tope de Gasto
