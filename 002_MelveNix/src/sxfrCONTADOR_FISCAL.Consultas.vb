@@ -33,7 +33,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
     Private Function Consultar_Temporal_ObtenerDatos(ByVal iIDDispositivo As Integer, ByRef dtCierre As DataTable, ByRef dtCurvas As DataTable) As Boolean
         Consultar_Temporal_ObtenerDatos = False
         If iIDDispositivo > 0 Then
-            Dim bHORAS As Boolean
+            Dim bQH As Boolean
             Dim dDesdeDia As Date
             Dim dHastaDia As Date
             Dim iNumDias As Integer
@@ -53,13 +53,13 @@ Partial Public Class sxfrCONTADOR_FISCAL
 
             dHastaDia = dDesdeDia.AddDays(iNumDias)
 
-            bHORAS = False
+            bQH = False
 
 
             ' S/ si es H. ó Q.H.
             Me.Cursor = Cursors.WaitCursor
             If rgpTEMPORAL_PeriodoHorario.EditValue = "QH" Then
-                bHORAS = True
+                bQH = True
             End If
             dtCierre = GET_CFISC_Dispositivo_DesdeHasta(iIDDispositivo, dDesdeDia, dHastaDia, "CIERRE", "")
 
@@ -76,9 +76,8 @@ Partial Public Class sxfrCONTADOR_FISCAL
 
                 ' CURVAS
                 cTipoCurva = "CURVAS"
-                ' The mapping is inverted from the flag's name: "QH" selects "CURVAS", and any
-                ' other value selects "CURVAS_H".
-                If Not bHORAS Then
+                ' "QH" selects "CURVAS", and any other value selects "CURVAS_H".
+                If Not bQH Then
                     cTipoCurva = "CURVAS_H"
                 End If
 
@@ -110,7 +109,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
 
     Private Sub Consultar_Temporal(ByVal iIDDispositivo As Integer)
         If iIDDispositivo > 0 Then
-            Dim bHORAS As Boolean
+            Dim bQH As Boolean
             Dim dtCierre As DataTable
             Dim dtCurvas As DataTable
 
@@ -118,9 +117,9 @@ Partial Public Class sxfrCONTADOR_FISCAL
 
 
             ' S/ si es H. ó Q.H.
-            bHORAS = False
+            bQH = False
             If rgpTEMPORAL_PeriodoHorario.EditValue = "QH" Then
-                bHORAS = True
+                bQH = True
             End If
 
             grdTEMPORAL_Cierre.DataSource = Nothing
@@ -191,14 +190,14 @@ Partial Public Class sxfrCONTADOR_FISCAL
         If iIDDispositivo > 0 Then
             Dim dIDFISCAL As Date
 
-            Dim bHORAS As Boolean
+            Dim bQH As Boolean
             Dim dtCierre As DataTable
             Dim dt As DataTable
             Dim cCurvas As String
 
             dIDFISCAL = CierreSeleccionado()
 
-            bHORAS = False
+            bQH = False
 
             '0 = Todos
             If iIDDispositivo >= 0 Then
@@ -207,7 +206,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
 
                 ' S/ si es H. ó Q.H.
                 If rgpPeriodoHorario.EditValue = "QH" Then
-                    bHORAS = True
+                    bQH = True
                 End If
 
                 ' CIERRES ( ¿Horas /Quince minutos? ) POR EL PERIODO
@@ -255,7 +254,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
                         cCurvas = cBD_curvas
                         ' Same mapping as in the temporal query: "QH" reads "CURVAS", and anything
                         ' else reads "CURVAS_H".
-                        If Not bHORAS Then
+                        If Not bQH Then
                             cCurvas = cBD_curvas_h
                         End If
 
