@@ -535,7 +535,7 @@ Public Class sxfrAE_DesviacionesPorAgrupacion
         End If
     End Sub
 
-    Private Sub dteFecha_EditValueChanged(sender As Object, e As EventArgs) Handles dteDesde.EditValueChanged
+    Private Sub dteDesde_EditValueChanged(sender As Object, e As EventArgs) Handles dteDesde.EditValueChanged
         Dim Ff As Date
         Dim Fi As Date = dteDesde.DateTime.Date
         ' Any _Tipo other than "W" is treated as a month.

@@ -208,7 +208,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
         VaciaDatos_TEMPORAL()
     End Sub
 
-    Private Sub rgpTEMPORAL_FormatoFichero_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rgpFormatoFichero.SelectedIndexChanged
+    Private Sub rgpFormatoFichero_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rgpFormatoFichero.SelectedIndexChanged
         ' The format choice is saved to the configuration at once. The curves option applies to
         ' XML only, so it is disabled while P1 is chosen.
         cAppConfig.EXPORT_P1 = (rgpFormatoFichero.EditValue = "P1")
@@ -220,7 +220,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
         End If
     End Sub
 
-    Private Sub chkTEMPORAL_XML_SoloCierres_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkXML_ExportarCurvas.CheckedChanged
+    Private Sub chkXML_ExportarCurvas_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkXML_ExportarCurvas.CheckedChanged
         ' Saved to the configuration on every change.
         cAppConfig.EXPORT_XMLExportarCurvas = chkXML_ExportarCurvas.Checked
         cAppConfig.SaveMe()

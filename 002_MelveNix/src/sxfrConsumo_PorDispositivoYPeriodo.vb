@@ -380,7 +380,7 @@ Public Class sxfrConsumo_PorDispositivoYPeriodo
     ''' Focus moves to the grid as soon as the spin editor gets it, keeping the keyboard off the
     ''' editor.
     ''' </summary>
-    Private Sub speAño_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles speNumDias.GotFocus
+    Private Sub speNumDias_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles speNumDias.GotFocus
         grdConsumos.Focus()
     End Sub
     Public Property IDCliente As Integer

@@ -386,7 +386,7 @@ Partial Public Class sxfrDetallesDeAgrupacion
         grpModelo.Visible = True
     End Sub
 
-    Private Sub sbdMOD_Ocultar_Click(sender As Object, e As EventArgs) Handles sbdMOD_Volver.Click
+    Private Sub sbdMOD_Volver_Click(sender As Object, e As EventArgs) Handles sbdMOD_Volver.Click
         grpModelo.Hide()
     End Sub
 
