@@ -7,8 +7,7 @@ Partial Public Class sxfrDetallesDeAgrupacion
     Private Sub btnAyuda_Click(sender As Object, e As EventArgs) Handles btnAyuda.Click
         Dim superTip1 As DevExpress.Utils.SuperToolTip = Me.ToolTipController1.GetSuperTip(Me.btnAyuda)
         Dim titleItem1 As DevExpress.Utils.ToolTipTitleItem = superTip1.Items(0)
-        Dim textoTip As String = sTip
-        Me.ToolTipController1.ShowHint(textoTip, sTip_Caption)
+        Me.ToolTipController1.ShowHint(sTip, sTip_Caption)
     End Sub
 
     Private m_IDCliente As Integer = 0
