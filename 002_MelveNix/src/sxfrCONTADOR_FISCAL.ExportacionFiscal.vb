@@ -40,12 +40,12 @@ Partial Public Class sxfrCONTADOR_FISCAL
 
         Dim sw As StreamWriter
 
-        Dim bOK As Boolean
+        Dim bNoExportar As Boolean
 
         ' The return value is the folder actually used, or empty when the export must be aborted
         ' or nothing was written. Callers cannot tell those two empty cases apart.
         ExportarDatosFiscales_España = ""        '-> Devuelve vacío si ha habido algún problema crítico debido al cual hay que abortar
-        bOK = False
+        bNoExportar = False
         ' DoEvents lets the form repaint before the folder checks and file writes, which may show
         ' message boxes.
         System.Windows.Forms.Application.DoEvents()                 '-> Dar la oportunidad de repintar
@@ -89,9 +89,9 @@ Partial Public Class sxfrCONTADOR_FISCAL
                         '-> No se ha podido crear la carpeta en la ruta de exportación indicada ni en la carpeta por defecto. Retornar con fallo
                         Beep()
                         XtraMessageBox.Show("No se ha podido crear la carpeta en la ruta de exportación ni en la ruta por defecto. Debe seleccionar otra carpeta para la exportación de ficheros", MSG_Caption, MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                        ' Here bOK set to True means that neither folder could be created, so the
-                        ' check below returns empty before anything is written.
-                        bOK = True
+                        ' Neither folder could be created, so the check below returns empty
+                        ' before anything is written.
+                        bNoExportar = True
                     End Try
                 Else
                     '-> La carpeta de exportación indicada en AppConfig no existe y no se ha podido crear. Como la carpeta EXPORT ya existe, usar la carpeta por defecto
@@ -105,7 +105,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
                 End If
             End Try
         End If
-        If bOK Then Return ""
+        If bNoExportar Then Return ""
 
         bCabeceras = False
         sFicheroSalida = ""
