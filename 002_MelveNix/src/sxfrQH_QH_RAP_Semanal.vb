@@ -669,44 +669,44 @@ Public Class sxfrQH_QH_RAP_Semanal
     End Sub
 
     ''' <summary>
-    ''' dTotalHoras counts days of 96 rows (quarter-hours), so the average is per day. For
+    ''' dTotalDias counts days of 96 rows (quarter-hours), so the average is per day. For
     ''' example, 672 rows totalling 1344 kWh give 192 kWh. With no rows, 0/0 is NaN.
-    ''' bConsumoMedioMostrable then stays True, and that selects the placeholder text instead of a
+    ''' bSinConsumoMedio then stays True, and that selects the placeholder text instead of a
     ''' number.
     ''' </summary>
     Private Sub CargaConsumos(ByVal bDatosACero As Boolean)
 
         Dim dConsumoGastado As Double = 0
         Dim dDia As DateTime = dteFecha.DateTime.Date
-        Dim dTotalHoras As Double = 0
+        Dim dTotalDias As Double = 0
         Dim sDecimale_MediaCons As String = DecimalesSegunValor(0)
 
         Dim sLinea3 As String
 
-        Dim bConsumoMedioMostrable As Boolean = True
+        Dim bSinConsumoMedio As Boolean = True
 
         If Not bDatosACero Then
 
             '-- CALCULAMOS MEDIA SOLO PARA LA HORA ACTIVADA, SI ES NECESARIO
-            Dim dTotalHoras_Real As Double = 0.0
-            Call ObtenerConsumos(dConsumoGastado, dTotalHoras_Real)
+            Dim dTotalQHs As Double = 0.0
+            Call ObtenerConsumos(dConsumoGastado, dTotalQHs)
 
             If Variable = TipoVariable.CosenoPHI Then
 
-                If dTotalHoras_Real > 0 Then dConsumoGastado /= dTotalHoras_Real
+                If dTotalQHs > 0 Then dConsumoGastado /= dTotalQHs
                 sLinea3 = String.Format(TXT_QH_RAP_Linea2, TXT_PHIMedio, dConsumoGastado.ToString(DecimalesSegunValor(dConsumoGastado)), _Unidad.Trim)
                 Me.ChartControl.Titles(1).Text = sLinea3
                 Me.ChartControl.Titles(2).Text = ("")
 
             Else
 
-                dTotalHoras = dTotalHoras_Real / 96
+                dTotalDias = dTotalQHs / 96
 
-                Dim dMediaDeConsumo As Double = dConsumoGastado / dTotalHoras
+                Dim dMediaDeConsumo As Double = dConsumoGastado / dTotalDias
                 Dim sMedia As String = ""
-                If Not Double.IsNaN(dMediaDeConsumo) Then bConsumoMedioMostrable = False : sMedia = dMediaDeConsumo.ToString(sDecimale_MediaCons)
+                If Not Double.IsNaN(dMediaDeConsumo) Then bSinConsumoMedio = False : sMedia = dMediaDeConsumo.ToString(sDecimale_MediaCons)
                 '20120518: SE PIERDE LA PRIMERA SERIE, LOS PORCENTAJES. COMPRUEBO ESTO PARA MOSTRAR EL CONSUMO OU SI NO SE PUEDE estoy*
-                If bConsumoMedioMostrable Then
+                If bSinConsumoMedio Then
                     sLinea3 = TXT_QH_RAP_Linea3_A0
                 Else
                     sLinea3 = String.Format(TXT_QH_RAP_Linea3, sMedia, _Unidad.Trim)
