@@ -527,16 +527,16 @@ Public Class sxfrADMIN_AlertasQH
 
     Private Sub grvDefinicionAlertas_CustomUnboundColumnData(sender As Object, e As DevExpress.XtraGrid.Views.Base.CustomColumnDataEventArgs) Handles grvDefinicionAlertas.CustomUnboundColumnData
         If e.Column.FieldName.Equals("colUpper_IMG") And e.IsGetData Then
-            Dim temp As Object = grvDefinicionAlertas.GetRowCellValue(e.ListSourceRowIndex, "Upper")
+            Dim oValorCelda As Object = grvDefinicionAlertas.GetRowCellValue(e.ListSourceRowIndex, "Upper")
 
-            Dim realTemp As Integer = 1
+            Dim iIndiceImagen As Integer = 1
             ' Only an explicit False picks image 0, the down arrow. True, Nothing or DBNull pick
             ' image 1, the up arrow, matching the key order in imlGrid.
-            If (Not IsDBNull(temp)) AndAlso temp IsNot Nothing AndAlso Not temp Then
-                realTemp = 0
+            If (Not IsDBNull(oValorCelda)) AndAlso oValorCelda IsNot Nothing AndAlso Not oValorCelda Then
+                iIndiceImagen = 0
             End If
 
-            e.Value = imlGrid.Images(realTemp)
+            e.Value = imlGrid.Images(iIndiceImagen)
         End If
 
     End Sub
