@@ -112,7 +112,7 @@ Public Class frmADMIN_AlertasQH_Wizard
         DoDragDrop(Me, DragDropEffects.Move)
     End Sub
 
-    Private Sub sxfrAlertasQH_Load(sender As Object, e As System.EventArgs) Handles Me.Load
+    Private Sub frmADMIN_AlertasQH_Wizard_Load(sender As Object, e As System.EventArgs) Handles Me.Load
 
         '**************************************************************'
         ' COMBOBOX Y LOOKUPS CON REPOSITORIOS                          |'
