@@ -282,7 +282,7 @@ Module WebAPI
 
         'Petición
         Dim sRespuesta As String = ""
-        ' Any failure is swallowed and "" is returned, the same as an empty reply.
+        ' Any failure returns Nothing, so it can be told apart from an empty reply.
         Try
 
             Using requestStream = request.GetRequestStream()
@@ -302,6 +302,7 @@ Module WebAPI
 
 
         Catch ex As Exception
+            sRespuesta = Nothing
         End Try
 
         'Retomamos

@@ -45,7 +45,7 @@ Module WebAPI_AlertasQH
     End Function
     ''' <summary>
     ''' After trimming and upper-casing, anything other than "PUT" becomes POST: " put " gives PUT,
-    ''' "patch" gives POST. Returns "" on failure.
+    ''' "patch" gives POST. Returns Nothing on failure.
     ''' </summary>
     Public Function WebAPI_PP_ENERGYALERTS_AlertDefinitions(ByVal cAlerta As modENERGYALERTS_PP_AlertDefinition, ByVal method As String) As String
         Dim sRespuesta As String
