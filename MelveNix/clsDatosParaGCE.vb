@@ -55,7 +55,7 @@ Public Class clsDatosParaGCE
             Return _CosenoPHI
         End Get
         Set(ByVal value As Double)
-            If value < 0 Then
+            If value < -1 Then
                 value = -1
             ElseIf value > 1 Then
                 value = 1
