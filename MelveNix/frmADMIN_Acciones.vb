@@ -15,7 +15,7 @@ Public Class frmADMIN_Acciones
         Dim Paq As String = ""
         Dim Res2 As String = ""
         Dim idAccion As Integer = IIf(IsNumeric(txtIDAccion.Text) = True, CInt(txtIDAccion.Text), 0)
-        Dim idCliente As Integer = IIf(IsNumeric(txtIDCliente.Text) = True, CInt(txtIDCliente.Text), 0)
+        Dim idCliente As Integer = If(IsNumeric(txtIDCliente.Text) = True, CInt(txtIDCliente.Text), 0)
         Dim Descripcion As String = txtDescripcion.Text
         Dim SMS_Destino As String = CreaTXT_desde_lista(lstSMS_Telefonos)
         Dim SMS_Titulo As String = txtSMS_Titulo.Text
@@ -119,8 +119,8 @@ Public Class frmADMIN_Acciones
                             Res.Columns.Add("Descripcion", System.Type.GetType("System.String"))
 
                             ' Each record is split on ";" and only its first two cells are used. A
-                            ' record that fails conversion ends the loop through the empty Catch,
-                            ' keeping the rows added before it.
+                            ' record that fails conversion ends the loop with a message, keeping the
+                            ' rows added before it.
                             For Each sCeldas In ParamList
                                 Dato = sCeldas.Split(CChar(";"))
                                 Fila = Res.NewRow
@@ -129,6 +129,7 @@ Public Class frmADMIN_Acciones
                                 Res.Rows.Add(Fila)
                             Next
                         Catch ex As Exception
+                            XtraMessageBox.Show(ex.Message, "Atención", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End Try
                     End If
                 ElseIf x_inicio = x_fin Then
@@ -219,7 +220,7 @@ Public Class frmADMIN_Acciones
                     End If
                 ElseIf x_inicio = x_fin Then
                     txtIDAccion.Text = ""
-                    txtIDCliente.Text = ""
+                    txtIDCliente.Text = iIDCliente.ToString
                     txtDescripcion.Text = ""
 
                     txtSMS_Telefono.Text = ""
