@@ -160,10 +160,18 @@ Public Class frmADMIN_Admin
 
                 Me.Close()
             Else
+                Beep()
+                XtraMessageBox.Show("No se han podido modificar los datos del Usuario", MSG_Caption, MessageBoxButtons.OK, MessageBoxIcon.Error)
+
                 'Carga las propiedades del administrador
                 Call GET_Admin(iIDAdmin)
             End If
+        Else
+            Beep()
+            XtraMessageBox.Show("No se han podido modificar los datos del Usuario", MSG_Caption, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
+
+        Return bOK
     End Function
 
     ''' <summary>
@@ -195,8 +203,7 @@ Public Class frmADMIN_Admin
         If txtClaveAnterior.Text <> "" Then
             If txtClaveAnterior.Text = sClaveAnterior Then
                 If txtClaveNueva.Text = txtClaveRepetida.Text Then
-                    Call SET_Admin(iIDAdmin)
-                    Call Bloquear(True)
+                    If SET_Admin(iIDAdmin) Then Call Bloquear(True)
                 Else
                     Beep()
                     XtraMessageBox.Show("La 'Nueva clave' y la 'Clave repetida' no coinciden", MSG_Caption, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -211,8 +218,7 @@ Public Class frmADMIN_Admin
             'No hay clave a modificar..
             txtClaveRepetida.Text = ""
 
-            Call SET_Admin(iIDAdmin)
-            Call Bloquear(True)
+            If SET_Admin(iIDAdmin) Then Call Bloquear(True)
         End If
     End Sub
 
