@@ -316,6 +316,7 @@ Public Class frmADMIN_AlertasQH_Wizard
 
     Private Sub lueCliente_EditValueChanged(sender As Object, e As EventArgs) Handles lueCliente.EditValueChanged
         Dim drvDatosTipoCliente As DataRowView = CType(lueCliente.GetSelectedDataRow, DataRowView)
+        If drvDatosTipoCliente Is Nothing Then Exit Sub
         Dim iIDCliente As Integer = CType(drvDatosTipoCliente.Item("CustomerID"), Integer)
         CargaAgrupaciones(iIDCliente)
     End Sub
@@ -496,7 +497,7 @@ Public Class frmADMIN_AlertasQH_Wizard
                     If IsNothing(lueVariable.EditValue) Then
                         e.Cancel = True
                         lueVariable.Focus()
-                    ElseIf Not IsNumeric("0" + sValor) Then
+                    ElseIf sValor = "" OrElse Not IsNumeric(sValor) Then
                         e.Cancel = True
                         txtValor.Focus()
                     End If
