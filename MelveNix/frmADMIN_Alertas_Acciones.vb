@@ -113,6 +113,7 @@ Public Class frmADMIN_Alertas_Acciones
                                         dtNO_Acciones.Rows.Add(drFila_)
                                     Next
                                 Catch ex As Exception
+                                    MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                                 End Try
                             End If
