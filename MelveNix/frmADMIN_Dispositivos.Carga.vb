@@ -35,14 +35,16 @@ Partial Public Class frmADMIN_Dispositivos
     CargarDatos_Dispositivo(IDDispositivo)
   End Sub
   Private Sub CargarDatos_Dispositivo(IDDispositivo As Integer)
-    ' Load errors are swallowed so the cursor is always restored. A failed load leaves the
-    ' previous values on screen without a message.
+    ' Load errors are caught so the cursor is always restored. A failed load shows a warning
+    ' with the error.
     Cursor = Cursors.WaitCursor
 
     Try
       ObtenerDatos_DeDispositivo(IDDispositivo)
 
     Catch ex As Exception
+      DBG_Excepcion(True, "frmADMIN_DISPOSITIVOS", "CargarDatos_Dispositivo", "1", "", "")
+      XtraMessageBox.Show(ex.Message, MSG_Caption, MessageBoxButtons.OK, MessageBoxIcon.Warning)
     End Try
 
     Cursor = Cursors.Default
@@ -606,6 +608,7 @@ Partial Public Class frmADMIN_Dispositivos
 
         frmResult = New frmADMIN_Festivos(sZona, sNombreTarifa)
         frmResult.ShowDialog()
+        frmResult.Dispose()
       End If
 
     End If
@@ -672,6 +675,7 @@ Partial Public Class frmADMIN_Dispositivos
 
 
         frmTAR_RNG.ShowDialog()
+        frmTAR_RNG.Dispose()
 
       End If
 
