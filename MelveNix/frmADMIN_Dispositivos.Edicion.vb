@@ -130,6 +130,7 @@ Partial Public Class frmADMIN_Dispositivos
     Private Sub sbtZONE_Ver_Click(sender As Object, e As EventArgs) Handles sbtZONE_Ver.Click
         Dim fVer As New frmADMIN_ZonasTarifarias_Variables(sZona)
         fVer.ShowDialog()
+        fVer.Dispose()
     End Sub
 
     ''' <summary>
@@ -210,7 +211,9 @@ Partial Public Class frmADMIN_Dispositivos
             ' The selector is reloaded between the two saves so it shows the new description and
             ' host at once.
             Call uAgrYDisp.RecargarDatos_Dispositivos(iIDDispositivo)
-            iResp = Guardar_DatosFiscales()
+            If chkEditContradorFiscal.Checked Then
+                iResp = Guardar_DatosFiscales()
+            End If
             If iResp > 0 Then
                 EstadoBotones(True)
             Else
