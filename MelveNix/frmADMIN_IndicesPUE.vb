@@ -287,7 +287,7 @@ Public Class frmADMIN_IndicesPUE
                                           lueFLD_IDAgrupacion_Subconsumo.EditValue, _
                                           IIf((chkFLD_PorDefecto.Checked = True), 1, 0))
             Catch ex As Exception
-
+                XtraMessageBox.Show(ex.Message, "Atención", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
             End Try
 
             If (nNewIDPUE > 0) Then
