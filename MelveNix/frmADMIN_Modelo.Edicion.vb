@@ -339,11 +339,22 @@ SinNiveles:
 
 
         If XtraMessageBox.Show("¿Desea guardar los cambios?", MSG_Caption, MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
-            Guardar()
-            ' HayCambios is set and the form closes once the user confirms, whatever Guardar
-            ' returns.
-            _HayCambios = True
-            Salir()
+            Dim dtHoras As DataTable = TryCast(grdRangoHoras.DataSource, DataTable)
+            Dim dtAntes As DataTable = Nothing
+            If Not dtHoras Is Nothing Then dtAntes = dtHoras.Copy
+            ' HayCambios is set and the form closes only when Guardar succeeds.
+            If Guardar() Then
+                _HayCambios = True
+                Salir()
+            Else
+                If Not dtAntes Is Nothing Then
+                    For i As Integer = 0 To dtHoras.Rows.Count - 1
+                        If dtHoras.Rows(i).RowState <> DataRowState.Deleted Then dtHoras.Rows(i).Item("HoraHasta") = dtAntes.Rows(i).Item("HoraHasta")
+                    Next
+                End If
+                Beep()
+                XtraMessageBox.Show("No se han podido guardar los cambios", MSG_Caption, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            End If
         End If
     End Sub
 
@@ -549,7 +560,7 @@ SinNiveles:
                     HoraDesde = CDate(DR.Item("HoraDesde"))
                     ' This writes back into the rows bound to the grid, so each call moves every
                     ' end a further quarter hour earlier. Guardar calls it once and the form then
-                    ' closes. The grid keeps the end as the first quarter hour after the band, and
+                    ' closes, or the ends are put back if the save fails. The grid keeps the end as the first quarter hour after the band, and
                     ' the server gets the last quarter hour inside it: 09:00 is sent as 08:45. A
                     ' band whose end is not after its start keeps its start as its end, so 10:00
                     ' to 10:00 stays 10:00.
