@@ -125,7 +125,7 @@ Partial Public Class frmADMIN_Modelo
                             sColor = dr("Color")
                             bProductivo = dr("Productivo")
                             If IsNumeric(sColor) Then
-                                oColor = DameColor(Hex(sColor))
+                                oColor = DameColor(CInt(sColor))
                             End If
 
                             QH_Añade(sHoraDESDE, sHoraHASTA, iIDNivel, sNivel, dKWHasta, oColor, bProductivo)
@@ -381,8 +381,8 @@ Partial Public Class frmADMIN_Modelo
         ChartControl.BeginInit()
 
         Dim i As Integer = 0
-        ' The loop runs 97 times, because the 24:00 step reads the "00:00" key a second time.
-        Do While dRangoHora <= dFin
+        ' The loop runs 96 times, one step per quarter from 00:00 to 23:45.
+        Do While dRangoHora < dFin
             i += 1
             Dim str As String = dRangoHora.ToString("HH:mm")
             ' Every point is placed on the fixed day 0001-01-02, whatever dHOY is.
