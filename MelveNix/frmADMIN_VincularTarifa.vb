@@ -119,7 +119,9 @@ Public Class frmADMIN_VincularTarifa
 
     Private Sub dteFechaDeVinculo_EditValueChanged(sender As System.Object, e As System.EventArgs) Handles dteFechaDeVinculo.EditValueChanged
         ' Drops the time part, matching the date-only value set in the constructor.
-        _Fecha = dteFechaDeVinculo.DateTime.Date
+        If dteFechaDeVinculo.EditValue IsNot Nothing Then
+            _Fecha = dteFechaDeVinculo.DateTime.Date
+        End If
     End Sub
 
     Private Sub grdTarifas_Click(sender As System.Object, e As System.EventArgs) Handles grdTarifas.Click
@@ -130,7 +132,7 @@ Public Class frmADMIN_VincularTarifa
         If grvTarifas.SelectedRowsCount > 0 Then
             ' IDTarifa is set only here, when the focused row changes.
             _IDTarifa = grvTarifas.GetFocusedDataRow.Item("IDRATE")
-            If IsDate(dteFechaDeVinculo.DateTime.Date) Then
+            If dteFechaDeVinculo.EditValue IsNot Nothing Then
                 _Fecha = dteFechaDeVinculo.DateTime.Date
             End If
         End If
