@@ -324,6 +324,10 @@ Partial Public Class frmMain
                 COMM_Desconexion()
                 Me.tcpCliente.Close()
 
+                'Graba la posicion del quick toolbar
+                '===================================
+                Call GuardaQuickToolbar()
+
             Catch ex As Exception
 
             End Try
