@@ -36,7 +36,7 @@ Partial Public Class frmMain
             If COMM_Parte_Recibida.Trim = "" Then
             Else
                 'Comprobar si hay paquetes completos
-                Do While iPosicionFin > 0
+                Do While iPosicionFin >= 0
 
                     ' Errors are caught per packet, so the loop still looks for further packets in
                     ' the buffer.
