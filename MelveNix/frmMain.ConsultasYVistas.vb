@@ -226,6 +226,7 @@ Partial Public Class frmMain
         End If
 
         WAIT_Show()
+        Try
 
         Dim sCLAVE As String
         Dim sAgrupacion As String = "", sTituloMDI As String
@@ -242,7 +243,9 @@ Partial Public Class frmMain
             GRA_ConsumoMensual(sCLAVE, iIDAgrupacion, sTituloMDI, Me)
         End If
 
-        WAIT_Close()
+        Finally
+            WAIT_Close()
+        End Try
     End Sub
 
     Private Sub CNS_EvolucionConsumos()
@@ -351,10 +354,11 @@ Partial Public Class frmMain
         End If
 
         WAIT_Show()
-
-        CNS_EvolucionGND()
-
-        WAIT_Close()
+        Try
+            CNS_EvolucionGND()
+        Finally
+            WAIT_Close()
+        End Try
     End Sub
 
     Private Sub bbiEvolucionConsumo_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiEvolucionConsumo.ItemClick
@@ -364,10 +368,11 @@ Partial Public Class frmMain
         End If
 
         WAIT_Show()
-
-        CNS_EvolucionConsumos()
-
-        WAIT_Close()
+        Try
+            CNS_EvolucionConsumos()
+        Finally
+            WAIT_Close()
+        End Try
     End Sub
 
     Private Sub bbiTendenciaConsumo_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiTendenciaConsumo.ItemClick
@@ -377,10 +382,11 @@ Partial Public Class frmMain
         End If
 
         WAIT_Show()
-
-        CNS_TendenciaConsumo()
-
-        WAIT_Close()
+        Try
+            CNS_TendenciaConsumo()
+        Finally
+            WAIT_Close()
+        End Try
     End Sub
 
 #Disable Warning BC42358 ' Esta llamada no se detiene y se ejecuta en el hilo actual porque la llamada a 'AbrirFormDesdeRibbon' no se ha completado.
@@ -487,7 +493,8 @@ Partial Public Class frmMain
                         dr = dt.NewRow
                         ' The new ID is one above the current maximum, so IDs 1 and 3 give 4. Gaps
                         ' are never reused.
-                        iIDDisposicion = dt.Compute("MAX(IDDisposicion)", "")
+                        Dim oMaxID As Object = dt.Compute("MAX(IDDisposicion)", "")
+                        iIDDisposicion = If(IsDBNull(oMaxID), 0, oMaxID)
                         dr("IDDisposicion") = iIDDisposicion + 1
                         dr("Titulo") = sLastView
 
