@@ -98,7 +98,7 @@ Partial Public Class frmMain
                                 Left = iLeft
                                 Width = iWidth
                                 Height = iHeight
-                                bMaximizarVentanaPrincipal = bMaximizarVentanaPrincipal
+                                bMaximizarVentanaPrincipal = bMaximized
                             End If
                         Else 'CREAR PANELES DE MONITOR
                             Dim panelMonitor As New xfrmPanelMonitor
@@ -390,6 +390,7 @@ Partial Public Class frmMain
                                     End If
 
 
+                                    bMaximizarGrafico = False
                                     If IsNumeric(Ventana("Maximized")) Then
                                         If CInt(Ventana("Maximized")) <> 0 Then
                                             bMaximizarGrafico = True
