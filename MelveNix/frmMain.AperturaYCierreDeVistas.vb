@@ -270,6 +270,7 @@ Partial Public Class frmMain
                     End Try
                 Else
                     WAIT_Show()
+                    Try
                     sEntidad = TituloMDI(sAgrupacion, sTituloDeVentana)
 
                     Select Case sTipo
@@ -359,7 +360,9 @@ Partial Public Class frmMain
 
                     End Select
 
-                    WAIT_Close()
+                    Finally
+                        WAIT_Close()
+                    End Try
                 End If
 
             End If
