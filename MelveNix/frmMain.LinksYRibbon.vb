@@ -148,12 +148,12 @@ Partial Public Class frmMain
                     Dim sPOTENCIAS_P6 As String = ""
                     Dim sFMT As String = "Pot. Contratada {0}: "
 
-                    sPOTENCIAS_P1 = String.Format(sFMT, "P1") + String.Format(dPOTENCIAS_Valor_P1.ToString, FMT_FormatString_Numero)
-                    sPOTENCIAS_P2 = String.Format(sFMT, "P2") + String.Format(dPOTENCIAS_Valor_P2.ToString, FMT_FormatString_Numero)
-                    sPOTENCIAS_P3 = String.Format(sFMT, "P3") + String.Format(dPOTENCIAS_Valor_P3.ToString, FMT_FormatString_Numero)
-                    sPOTENCIAS_P4 = String.Format(sFMT, "P4") + String.Format(dPOTENCIAS_Valor_P4.ToString, FMT_FormatString_Numero)
-                    sPOTENCIAS_P5 = String.Format(sFMT, "P5") + String.Format(dPOTENCIAS_Valor_P5.ToString, FMT_FormatString_Numero)
-                    sPOTENCIAS_P6 = String.Format(sFMT, "P6") + String.Format(dPOTENCIAS_Valor_P6.ToString, FMT_FormatString_Numero)
+                    sPOTENCIAS_P1 = String.Format(sFMT, "P1") + String.Format(FMT_FormatString_Numero, dPOTENCIAS_Valor_P1)
+                    sPOTENCIAS_P2 = String.Format(sFMT, "P2") + String.Format(FMT_FormatString_Numero, dPOTENCIAS_Valor_P2)
+                    sPOTENCIAS_P3 = String.Format(sFMT, "P3") + String.Format(FMT_FormatString_Numero, dPOTENCIAS_Valor_P3)
+                    sPOTENCIAS_P4 = String.Format(sFMT, "P4") + String.Format(FMT_FormatString_Numero, dPOTENCIAS_Valor_P4)
+                    sPOTENCIAS_P5 = String.Format(sFMT, "P5") + String.Format(FMT_FormatString_Numero, dPOTENCIAS_Valor_P5)
+                    sPOTENCIAS_P6 = String.Format(sFMT, "P6") + String.Format(FMT_FormatString_Numero, dPOTENCIAS_Valor_P6)
 
                     ' Only the counts 0, 1, 2, 3 and 6 can come out of the check above, and each
                     ' has its own branch.
@@ -253,7 +253,7 @@ Partial Public Class frmMain
             ' Records which client these links were built for.
             LINKS_CreadosParaID = Me.IDCLIENTE_SELECCIONADO
 
-            scrGRP_Mediciones.Refresh()
+            scrMED_Mediciones.Refresh()
 
         Catch ex As Exception
 
@@ -406,9 +406,9 @@ Partial Public Class frmMain
 
                         End If
 
-                        lblGasto_Productivo.Text = IIf(dGastoProductivo = 0, "-", sTextoGastoProductivo)
-                        lblGasto_NOProductivo.Text = IIf(dGastoNOProductivo = 0, "-", sTextoGastoNOProductivo)
-                        lblGasto_TOTAL.Text = IIf(dGastoTotal = 0, "-", sTextoGastoTotal)
+                        lblGasto_Productivo.Text = sTextoGastoProductivo
+                        lblGasto_NOProductivo.Text = sTextoGastoNOProductivo
+                        lblGasto_TOTAL.Text = sTextoGastoTotal
 
                     End If
                 End If
