@@ -74,7 +74,7 @@ Partial Public Class frmMain
             Next
         Else
             'Colocar los colores de los enlaces
-            For Each xControl As Control In scrGRP_Mediciones.Controls
+            For Each xControl As Control In scrMED_Mediciones.Controls
                 If TypeName(xControl) = "HyperLinkEdit" Then
                     Dim lnk As HyperLinkEdit = DirectCast(xControl, HyperLinkEdit)
                     lnk.ForeColor = lblControlColor.ForeColor
@@ -331,6 +331,7 @@ Partial Public Class frmMain
 
         Dim sTitulo As String = ""
         WAIT_Show()
+        Try
 
         Dim xForm As XtraForm = Nothing
         ' A tag that matches no case opens nothing. The wait dialog is still shown and then
@@ -389,7 +390,9 @@ Partial Public Class frmMain
                 GRA_RAD(sDispositivo, lID_Dispositivo, sTitulo, Me)
         End Select
 
-        WAIT_Close()
+        Finally
+            WAIT_Close()
+        End Try
     End Sub
     Private Sub ll_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
         lblControlColor.Visible = False
