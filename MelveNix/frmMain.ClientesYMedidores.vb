@@ -57,8 +57,11 @@ Partial Public Class frmMain
         If Not fMainForm.EXISTE_CONEXION() Then Exit Sub
 
         WAIT_Show()
-        CNS_ESP_ConsumosPorPeriodoYDia()
-        WAIT_Close()
+        Try
+            CNS_ESP_ConsumosPorPeriodoYDia()
+        Finally
+            WAIT_Close()
+        End Try
     End Sub
 
     Private Sub lueClientes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lueClientes.Click
@@ -128,7 +131,7 @@ Partial Public Class frmMain
                 End If
             End If
         Catch ex As Exception
-
+            DBG_Excepcion(True, "frmMain", "bbtnADMIN_PUE_ItemClick", "2", "", ex.Message)
         End Try
     End Sub
 
@@ -144,8 +147,11 @@ Partial Public Class frmMain
         If Not fMainForm.EXISTE_CONEXION() Then Exit Sub
 
         WAIT_Show()
-        CNS_ESP_ContadorFiscal()
-        WAIT_Close()
+        Try
+            CNS_ESP_ContadorFiscal()
+        Finally
+            WAIT_Close()
+        End Try
     End Sub
 
     Private Sub bbtnADMIN_Tarifas_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbtnADMIN_Tarifas.ItemClick
@@ -161,6 +167,7 @@ Partial Public Class frmMain
                 End If
             End If
         Catch ex As Exception
+            DBG_Excepcion(True, "frmMain", "bbtnADMIN_Tarifas_ItemClick", "1", "", ex.Message)
         End Try
     End Sub
 
@@ -364,8 +371,11 @@ Partial Public Class frmMain
         If Not fMainForm.EXISTE_CONEXION() Then Exit Sub
 
         WAIT_Show()
-        CNS_PUE()
-        WAIT_Close()
+        Try
+            CNS_PUE()
+        Finally
+            WAIT_Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -380,7 +390,10 @@ Partial Public Class frmMain
             Dim s As String = " Dispositivos agrupados"
             e.Cache.FillRectangle(b, e.Bounds)
             ControlPaint.DrawBorder3D(e.Graphics, e.Bounds)
-            e.Cache.DrawString(s, New Font(e.Appearance.Font.Name, 7, FontStyle.Italic), New SolidBrush(Color.Black), e.Bounds, e.Appearance.GetStringFormat)
+            Using f As New Font(e.Appearance.Font.Name, 7, FontStyle.Italic), bt As New SolidBrush(Color.Black)
+                e.Cache.DrawString(s, f, bt, e.Bounds, e.Appearance.GetStringFormat)
+            End Using
+            b.Dispose()
             e.Handled = True
         ElseIf CBool(dr("EsGrupo")) Then
             Dim b As New SolidBrush(Color.FromArgb(224, 251, 254))
@@ -389,7 +402,9 @@ Partial Public Class frmMain
             Dim s As String = Me.lstMedidores.GetItemText(e.Index)
             If (e.State And DrawItemState.Selected) <> 0 Then
                 e.Cache.FillRectangle(bs, e.Bounds)
-                e.Cache.DrawString(s, New Font(e.Appearance.Font.Name, e.Appearance.Font.Size, FontStyle.Regular), New SolidBrush(Color.Black), e.Bounds, e.Appearance.GetStringFormat)
+                Using f As New Font(e.Appearance.Font.Name, e.Appearance.Font.Size, FontStyle.Regular), bt As New SolidBrush(Color.Black)
+                    e.Cache.DrawString(s, f, bt, e.Bounds, e.Appearance.GetStringFormat)
+                End Using
                 e.Handled = True
             Else
                 e.Cache.FillRectangle(b, e.Bounds)
@@ -399,9 +414,13 @@ Partial Public Class frmMain
                 ' The 2 px inset applies only to unselected group rows.
                 r.X += 2
                 r.Width -= 2
-                e.Cache.DrawString(s, New Font(e.Appearance.Font.Name, e.Appearance.Font.Size, FontStyle.Regular), New SolidBrush(Color.Black), r, e.Appearance.GetStringFormat)
+                Using f As New Font(e.Appearance.Font.Name, e.Appearance.Font.Size, FontStyle.Regular), bt As New SolidBrush(Color.Black)
+                    e.Cache.DrawString(s, f, bt, r, e.Appearance.GetStringFormat)
+                End Using
                 e.Handled = True
             End If
+            b.Dispose()
+            bs.Dispose()
         End If
     End Sub
 
