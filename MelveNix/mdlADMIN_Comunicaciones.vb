@@ -2146,9 +2146,10 @@ Module mdlADMIN_Comunicaciones
             sCadenaEsperada &= sMarcadorFinTabla
             iTotalEsperados = sCadenaEsperada.Length
             iPosInicioTabla = sContenidos.IndexOf(sMarcadorInicioTabla)
-            ' When the start marker is missing, IndexOf returns -1. The search then begins at -1
-            ' plus the marker length, and the start test below rejects the reply.
-            iPosFinTabla = sContenidos.IndexOf(sMarcadorFinTabla, iPosInicioTabla + sMarcadorInicioTabla.Length)
+            ' When the start marker is missing, IndexOf returns -1. The end marker is then not
+            ' searched for, and the start test below rejects the reply.
+            iPosFinTabla = -1
+            If iPosInicioTabla >= 0 Then iPosFinTabla = sContenidos.IndexOf(sMarcadorFinTabla, iPosInicioTabla + sMarcadorInicioTabla.Length)
             If (iPosInicioTabla >= 0) And (iPosFinTabla > iPosInicioTabla) Then
                 Dim sTrozoDeTablas As String
                 Dim iPosInicioRegistros As Integer
