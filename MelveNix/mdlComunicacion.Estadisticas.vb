@@ -41,8 +41,8 @@ Partial Module mdlComunicacion
             sPeticion = AnexaAComunicacion(sPeticion, "GET_ANUAL", CStr(CInt(bAnual)))
             ' In .NET custom formats "/" is replaced by the current culture's date separator, so
             ' the text sent depends on regional settings.
-            sPeticion = AnexaAComunicacion(sPeticion, "GET_FROM", dDesde.ToString("yyyy/MM/dd"))
-            sPeticion = AnexaAComunicacion(sPeticion, "GET_BEFORE", dHasta.ToString("yyyy/MM/dd"))
+            sPeticion = AnexaAComunicacion(sPeticion, "GET_FROM", dDesde.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
+            sPeticion = AnexaAComunicacion(sPeticion, "GET_BEFORE", dHasta.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
             'enviar petición
             sRespuesta = COMM_GET_Envio_SINCRONO(sPeticion, OPC_EsperaComunicacion * 2)
 
@@ -100,7 +100,7 @@ Partial Module mdlComunicacion
                         End Try
                     End If
                     'debe terminar con ";(Marca de Fin de Registro)"
-                    If sCabecera.Substring(sCabecera.Length - 2) = ";" & MYSQL_FinRegistro Then
+                    If sCabecera.Length >= 2 AndAlso sCabecera.Substring(sCabecera.Length - 2) = ";" & MYSQL_FinRegistro Then
                         sCabecera = sCabecera.Substring(0, sCabecera.Length - 2)
                     End If
 
@@ -269,8 +269,8 @@ Partial Module mdlComunicacion
             sPeticion = AnexaAComunicacion(sPeticion, "COMMID", PROP_IDComunicacion.ToString)
             sPeticion = AnexaAComunicacion(sPeticion, "IDCUST", cAppConfig.ID.ToString)
             sPeticion = AnexaAComunicacion(sPeticion, "ID", IDAgrupacion.ToString)
-            sPeticion = AnexaAComunicacion(sPeticion, "GET_FROM", dDesde.ToString("yyyy/MM/dd"))
-            sPeticion = AnexaAComunicacion(sPeticion, "GET_BEFORE", dHasta.ToString("yyyy/MM/dd"))
+            sPeticion = AnexaAComunicacion(sPeticion, "GET_FROM", dDesde.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
+            sPeticion = AnexaAComunicacion(sPeticion, "GET_BEFORE", dHasta.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
             'enviar petición
             sRespuesta = COMM_GET_Envio_SINCRONO(sPeticion, OPC_EsperaComunicacion * 6)
 
@@ -356,7 +356,7 @@ Partial Module mdlComunicacion
                         End Try
                     End If
                     'debe terminar con ";(Marca de Fin de Registro)"
-                    If sCabecera.Substring(sCabecera.Length - 2) = ";" & MYSQL_FinRegistro Then
+                    If sCabecera.Length >= 2 AndAlso sCabecera.Substring(sCabecera.Length - 2) = ";" & MYSQL_FinRegistro Then
                         sCabecera = sCabecera.Substring(0, sCabecera.Length - 2)
                     End If
 
@@ -478,8 +478,8 @@ Partial Module mdlComunicacion
             sPeticion = AnexaAComunicacion(sPeticion, "IDCUST", cAppConfig.ID.ToString)
             sPeticion = AnexaAComunicacion(sPeticion, "ID", IDAgrupacion.ToString)
             sPeticion = AnexaAComunicacion(sPeticion, "GET_ANUAL", CStr(CInt(bAnual)))
-            sPeticion = AnexaAComunicacion(sPeticion, "GET_FROM", dDesde.ToString("yyyy/MM/dd"))
-            sPeticion = AnexaAComunicacion(sPeticion, "GET_BEFORE", dHasta.ToString("yyyy/MM/dd"))
+            sPeticion = AnexaAComunicacion(sPeticion, "GET_FROM", dDesde.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
+            sPeticion = AnexaAComunicacion(sPeticion, "GET_BEFORE", dHasta.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
             'enviar petición
             sRespuesta = COMM_GET_Envio_SINCRONO(sPeticion, OPC_EsperaComunicacion * 6)
 
@@ -521,7 +521,7 @@ Partial Module mdlComunicacion
                                     ' A level value carries its colour in its last 6 characters
                                     ' and its name in the rest. For example, "Punta00FF00" gives
                                     ' Nivel "Punta" and Color "00FF00".
-                                    sColor6 = sNivel.Substring(0, sNivel.Length - 6)
+                                    sColor6 = If(sNivel.Length >= 6, sNivel.Substring(0, sNivel.Length - 6), sNivel)
                                     Dim sColorSup As String = ""
                                     Try
                                         sColorSup = sNivel.Substring(sNivel.Length - 6)
@@ -577,7 +577,7 @@ Partial Module mdlComunicacion
                         End Try
                     End If
                     'debe terminar con ";(Marca de Fin de Registro)"
-                    If sCabecera.Substring(sCabecera.Length - 2) = ";" & MYSQL_FinRegistro Then
+                    If sCabecera.Length >= 2 AndAlso sCabecera.Substring(sCabecera.Length - 2) = ";" & MYSQL_FinRegistro Then
                         sCabecera = sCabecera.Substring(0, sCabecera.Length - 2)
                     End If
 
