@@ -58,10 +58,10 @@ Partial Module mdlComunicacion
             ' CInt(True) is -1 in Visual Basic, so GET_ANUAL is sent as "-1" for yearly and "0"
             ' for monthly.
             CadenaComunicacion = AnexaAComunicacion(CadenaComunicacion, "GET_ANUAL", CInt(bAnual).ToString)
-            ' In a custom format "/" is the current culture's date separator, so the text sent
-            ' depends on the machine's regional settings.
-            CadenaComunicacion = AnexaAComunicacion(CadenaComunicacion, "GET_FROM", dDesde.ToString("yyyy/MM/dd"))
-            CadenaComunicacion = AnexaAComunicacion(CadenaComunicacion, "GET_BEFORE", dHasta.ToString("yyyy/MM/dd"))
+            ' The invariant culture is used, so "/" is sent whatever the machine's regional
+            ' settings.
+            CadenaComunicacion = AnexaAComunicacion(CadenaComunicacion, "GET_FROM", dDesde.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
+            CadenaComunicacion = AnexaAComunicacion(CadenaComunicacion, "GET_BEFORE", dHasta.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
 
             ' Waits four times the base timeout, twice that of the unit-consumption calls.
             RespuestaComunicacion = COMM_GET_Envio_SINCRONO(CadenaComunicacion, OPC_EsperaComunicacion * 4)
@@ -303,9 +303,8 @@ Partial Module mdlComunicacion
             CadenaComunicacion = AnexaAComunicacion(CadenaComunicacion, "COMMID", PROP_IDComunicacion.ToString)
             CadenaComunicacion = AnexaAComunicacion(CadenaComunicacion, "IDCUST", cAppConfig.ID.ToString)
             CadenaComunicacion = AnexaAComunicacion(CadenaComunicacion, "ID", IDAgrupacion.ToString)
-            ' Only minutes are sent, so seconds are dropped. "/" and ":" follow the culture's
-            ' separators.
-            CadenaComunicacion = AnexaAComunicacion(CadenaComunicacion, "FH", dFechaHora.ToString("yyyy/MM/dd HH:mm"))
+            ' Only minutes are sent, so seconds are dropped. The invariant culture keeps "/" and ":".
+            CadenaComunicacion = AnexaAComunicacion(CadenaComunicacion, "FH", dFechaHora.ToString("yyyy/MM/dd HH:mm", System.Globalization.CultureInfo.InvariantCulture))
             CadenaComunicacion = AnexaAComunicacion(CadenaComunicacion, "DESCR", sDescripcion)
             ' Values are rounded to three decimals before N2USA, so 12.3456 is sent as 12.346.
             CadenaComunicacion = AnexaAComunicacion(CadenaComunicacion, "IMPORTE", N2USA(dImporte.ToString("0.000")))
