@@ -41,7 +41,7 @@ Partial Module mdlComunicacion
                     Continue For
                 End If
 
-                If sPack.Length >= 9 AndAlso sPack.Substring(0, 9) = "TABLE=DAYQH;" Then
+                If sPack.Length >= 12 AndAlso sPack.Substring(0, 12) = "TABLE=DAYQH;" Then
                     '###
                     '### Aquí haremos lo que sea necesario con el QH
                     '###
@@ -237,7 +237,7 @@ Partial Module mdlComunicacion
                                             If dtMedidas.Rows.Count > 300 Then
                                                 Dim iCuentaBorrar As Int32 = dtMedidas.Rows.Count - 300
                                                 While iCuentaBorrar >= 1
-                                                    dtMedidas.Rows(iCuentaBorrar).Delete()
+                                                    dtMedidas.Rows(iCuentaBorrar - 1).Delete()
                                                     iCuentaBorrar = iCuentaBorrar - 1
                                                 End While
                                             End If
