@@ -154,8 +154,8 @@ Module mdlComunicacion
         sResultado = AnexaAComunicacion(sResultado, "IDCUST", iIDCust.ToString)
         sResultado = AnexaAComunicacion(sResultado, "ID", iIDAgrupacion.ToString)
         ' Both ends carry hours and minutes, for example 2024/01/01 06:15 (illustrative).
-        sResultado = AnexaAComunicacion(sResultado, "FROM", dDesde.ToString("yyyy/MM/dd HH:mm"))
-        sResultado = AnexaAComunicacion(sResultado, "TO", dHasta.ToString("yyyy/MM/dd HH:mm"))
+        sResultado = AnexaAComunicacion(sResultado, "FROM", dDesde.ToString("yyyy/MM/dd HH:mm", System.Globalization.CultureInfo.InvariantCulture))
+        sResultado = AnexaAComunicacion(sResultado, "TO", dHasta.ToString("yyyy/MM/dd HH:mm", System.Globalization.CultureInfo.InvariantCulture))
         sResultado = AnexaAComunicacion(sResultado, "TYPE", sTipo)
         sResultado = AnexaAComunicacion(sResultado, "VAR", sVariable)
 
@@ -175,18 +175,18 @@ Module mdlComunicacion
             sHasta &= " HH:mm"
         Else
             sTipo = "D"
-            ' A start that is not midnight, going by the short time string, also sends its
+            ' A start that is not midnight, going by its hours and minutes, also sends its
             ' minutes. So a 06:15 start sends date plus 06:15, and a midnight start sends the date
             ' alone.
-            If dDesde.ToShortTimeString <> "00:00" Then sDesde &= " HH:mm"
+            If dDesde.Hour <> 0 OrElse dDesde.Minute <> 0 Then sDesde &= " HH:mm"
         End If
 
         sResultado = AnexaAComunicacion("ACTION", "GETQH")
         sResultado = AnexaAComunicacion(sResultado, "COMMID", PROP_IDComunicacion.ToString)
         sResultado = AnexaAComunicacion(sResultado, "IDCUST", iIDCust.ToString)
         sResultado = AnexaAComunicacion(sResultado, "ID", iIDAgrupacion.ToString)
-        sResultado = AnexaAComunicacion(sResultado, "FROM", dDesde.ToString(sDesde))
-        sResultado = AnexaAComunicacion(sResultado, "TO", dHasta.ToString(sHasta))
+        sResultado = AnexaAComunicacion(sResultado, "FROM", dDesde.ToString(sDesde, System.Globalization.CultureInfo.InvariantCulture))
+        sResultado = AnexaAComunicacion(sResultado, "TO", dHasta.ToString(sHasta, System.Globalization.CultureInfo.InvariantCulture))
         sResultado = AnexaAComunicacion(sResultado, "TYPE", sTipo)
 
         Return sResultado & Environment.NewLine
@@ -204,15 +204,15 @@ Module mdlComunicacion
         Else
             sTipo = "D"
             ' Same rule as the per-group builder above. Keep the two in step.
-            If dDesde.ToShortTimeString <> "00:00" Then sDesde &= " HH:mm"
+            If dDesde.Hour <> 0 OrElse dDesde.Minute <> 0 Then sDesde &= " HH:mm"
         End If
 
         sResultado = AnexaAComunicacion("ACTION", "GETQH_BYDEV")
         sResultado = AnexaAComunicacion(sResultado, "COMMID", PROP_IDComunicacion.ToString)
         sResultado = AnexaAComunicacion(sResultado, "IDCUST", iIDCust.ToString)
         sResultado = AnexaAComunicacion(sResultado, "ID", iIDDispositivo.ToString)
-        sResultado = AnexaAComunicacion(sResultado, "FROM", dDesde.ToString(sDesde))
-        sResultado = AnexaAComunicacion(sResultado, "TO", dHasta.ToString(sHasta))
+        sResultado = AnexaAComunicacion(sResultado, "FROM", dDesde.ToString(sDesde, System.Globalization.CultureInfo.InvariantCulture))
+        sResultado = AnexaAComunicacion(sResultado, "TO", dHasta.ToString(sHasta, System.Globalization.CultureInfo.InvariantCulture))
         sResultado = AnexaAComunicacion(sResultado, "TYPE", sTipo)
 
         Return sResultado & Environment.NewLine
@@ -248,8 +248,8 @@ Module mdlComunicacion
         sResultado = AnexaAComunicacion(sResultado, "COMMID", PROP_IDComunicacion.ToString)
         sResultado = AnexaAComunicacion(sResultado, "IDCUST", iIDCust.ToString)
         sResultado = AnexaAComunicacion(sResultado, "ID", iIDAgrupacion.ToString)
-        sResultado = AnexaAComunicacion(sResultado, "FROM", dDesde.ToString(sFormato))
-        sResultado = AnexaAComunicacion(sResultado, "TO", dHasta.ToString(sFormato))
+        sResultado = AnexaAComunicacion(sResultado, "FROM", dDesde.ToString(sFormato, System.Globalization.CultureInfo.InvariantCulture))
+        sResultado = AnexaAComunicacion(sResultado, "TO", dHasta.ToString(sFormato, System.Globalization.CultureInfo.InvariantCulture))
 
         Return sResultado & Environment.NewLine
 
@@ -445,8 +445,8 @@ Module mdlComunicacion
         sResultado = AnexaAComunicacion(sResultado, "COMMID", iCommID)
         sResultado = AnexaAComunicacion(sResultado, "IDCUST", cAppConfig.ID.ToString)
         sResultado = AnexaAComunicacion(sResultado, "ID", iAgrupacion)
-        sResultado = AnexaAComunicacion(sResultado, "FROM", dFrom.ToString("yyyy/MM/dd"))
-        sResultado = AnexaAComunicacion(sResultado, "TO", dTo.ToString("yyyy/MM/dd"))
+        sResultado = AnexaAComunicacion(sResultado, "FROM", dFrom.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
+        sResultado = AnexaAComunicacion(sResultado, "TO", dTo.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
 
         Return sResultado & Environment.NewLine
 
@@ -532,8 +532,8 @@ Module mdlComunicacion
 
         htTemp.Add("IDGROUP", IDAgrupacion.ToString)
         ' FROM carries hours and minutes, while TO is the date only.
-        htTemp.Add("FROM", Desde.ToString(sFormato2))
-        htTemp.Add("TO", Hasta.ToString(sFormato))
+        htTemp.Add("FROM", Desde.ToString(sFormato2, System.Globalization.CultureInfo.InvariantCulture))
+        htTemp.Add("TO", Hasta.ToString(sFormato, System.Globalization.CultureInfo.InvariantCulture))
 
         dtResultado = COMM_GET_PideTABLA("RES_QH_BYIDGROUP", htTemp)
 
@@ -565,6 +565,7 @@ Module mdlComunicacion
         ' empty reply leaves it empty.
         cllDispositivosPorCliente = New Collection
 
+        If Not dtResultado Is Nothing Then
         For Each drDSP As DataRow In dtResultado.Rows
             ' Each row has its own Try. A row that fails conversion, or repeats an IDDEV already
             ' added as a key, is dropped silently and the loop goes on.
@@ -612,6 +613,7 @@ Module mdlComunicacion
             End Try
 
         Next
+        End If
 
         Return dtResultado
 
