@@ -289,7 +289,7 @@ Partial Module mdlComunicacion
 
                 ' Here MAX comes from the text after the end tag, not from a ";MAX=" search as in
                 ' COMM_GET_ObtenerFranjas. The extra +1 skips the separator that follows the tag.
-                sSubStr = sRes.Substring(iI2 + sTagEnd.Length + 1).Trim
+                sSubStr = sRes.Substring(Math.Min(iI2 + sTagEnd.Length + 1, sRes.Length)).Trim
                 Dim hPacket As Hashtable
                 hPacket = New Hashtable
                 hPacket = DividePaquete(sSubStr)
