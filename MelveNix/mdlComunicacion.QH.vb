@@ -154,7 +154,7 @@ Partial Module mdlComunicacion
                 ' the end of a short reply.
                 If (sRespuesta.Length > LongCampos) _
                   AndAlso (sRespuesta.Substring(0, sPreDescriptor.Length) = sPreDescriptor) _
-                  And (sRespuesta.Substring(sRespuesta.Length - sPosDescriptor.Length, sPosDescriptor.Length) = sPosDescriptor) Then
+                  AndAlso (sRespuesta.Substring(sRespuesta.Length - sPosDescriptor.Length, sPosDescriptor.Length) = sPosDescriptor) Then
 
                     Dim iPosVal As Integer
 
@@ -300,10 +300,9 @@ Partial Module mdlComunicacion
                                     End If
 
                                     ' Energy is divided by 4 before dividing the cost by it. For
-                                    ' example, Coste 2 and Energia 8 give 2 / (8 / 4) = 1. With
-                                    ' Double, zero energy gives Infinity or NaN instead of an
-                                    ' exception.
-                                    dCosteKWH = dCoste / (dEnergy / 4)
+                                    ' example, Coste 2 and Energia 8 give 2 / (8 / 4) = 1. Zero
+                                    ' energy gives 0.
+                                    If dEnergy <> 0 Then dCosteKWH = dCoste / (dEnergy / 4) Else dCosteKWH = 0
                                     If Not IsNothing(dCosteKWH) Then
                                         drQH.Item("CosteKWH") = dCosteKWH
                                     End If
@@ -443,7 +442,7 @@ Partial Module mdlComunicacion
                 ' the end of a short reply.
                 If (sRespuesta.Length > LongCampos) _
                   AndAlso (sRespuesta.Substring(0, sPreDescriptor.Length) = sPreDescriptor) _
-                  And (sRespuesta.Substring(sRespuesta.Length - sPosDescriptor.Length, sPosDescriptor.Length) = sPosDescriptor) Then
+                  AndAlso (sRespuesta.Substring(sRespuesta.Length - sPosDescriptor.Length, sPosDescriptor.Length) = sPosDescriptor) Then
 
                     Dim iPosVal As Integer
 
@@ -560,8 +559,8 @@ Partial Module mdlComunicacion
                                     drQH.Item("Max_PActiva_FechaHora") = dMax_PActiva_FechaHora
 
                                     ' For example, Coste 2 and Energia 8 give 2 / (8 / 4) = 1.
-                                    ' Zero energy gives Infinity or NaN.
-                                    dCosteKWH = dCoste / (dEnergy / 4)
+                                    ' Zero energy gives 0.
+                                    If dEnergy <> 0 Then dCosteKWH = dCoste / (dEnergy / 4) Else dCosteKWH = 0
                                     If Not IsNothing(dCosteKWH) Then
                                         drQH.Item("CosteKWH") = dCosteKWH
                                     End If
