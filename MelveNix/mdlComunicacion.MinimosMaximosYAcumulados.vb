@@ -285,9 +285,9 @@ Partial Module mdlComunicacion
         sMensajeEnviar = AnexaAComunicacion(sMensajeEnviar, "IDCUST", cAppConfig.ID.ToString)
         sMensajeEnviar = AnexaAComunicacion(sMensajeEnviar, "ID", IDAgrupacion.ToString)
         sMensajeEnviar = AnexaAComunicacion(sMensajeEnviar, "VAR", sVAR.ToUpper)
-        ' In .NET custom formats "/" is replaced by the current culture's date separator, so the
-        ' day text sent depends on regional settings.
-        sMensajeEnviar = AnexaAComunicacion(sMensajeEnviar, "DAY", dDia.ToString("yyyy/MM/dd"))
+        ' In .NET custom formats "/" is replaced by the culture's date separator, so the invariant
+        ' culture is used to keep the day text independent of regional settings.
+        sMensajeEnviar = AnexaAComunicacion(sMensajeEnviar, "DAY", dDia.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
 
         ' The wait is three times the configured time, both here and on the resend after login.
         sMensajeRecibidoPar2 = COMM_GET_Envio_SINCRONO(sMensajeEnviar, OPC_EsperaComunicacion * 3)
@@ -399,10 +399,10 @@ Partial Module mdlComunicacion
 
                                 dMaximo = 0
                                 If hsRegistro.ContainsKey("MAXIMO") Then
-                                    ' The leading "0" turns an empty field into "0", so a missing
-                                    ' value gives 0. It also means a value starting with a minus
-                                    ' sign, for example "0-3", fails IsNumeric and is stored as 0.
-                                    sAux = "0" & hsRegistro("MAXIMO")
+                                    ' An empty field fails IsNumeric, so a missing value gives 0.
+                                    ' A value starting with a minus sign, for example "-3", is
+                                    ' kept as a negative number.
+                                    sAux = "" & hsRegistro("MAXIMO")
                                     If IsNumeric(sAux) Then
                                         dMaximo = N2Local(sAux)
                                     End If
@@ -410,7 +410,7 @@ Partial Module mdlComunicacion
 
                                 dMinimo = 0
                                 If hsRegistro.ContainsKey("MINIMO") Then
-                                    sAux = "0" & hsRegistro("MINIMO")
+                                    sAux = "" & hsRegistro("MINIMO")
                                     If IsNumeric(sAux) Then
                                         dMinimo = N2Local(sAux)
                                     End If
@@ -459,7 +459,7 @@ Partial Module mdlComunicacion
         sMensajeEnviar = AnexaAComunicacion(sMensajeEnviar, "IDCUST", cAppConfig.ID.ToString)
         sMensajeEnviar = AnexaAComunicacion(sMensajeEnviar, "ID", IDAgrupacion.ToString)
         sMensajeEnviar = AnexaAComunicacion(sMensajeEnviar, "VAR", sVAR.ToUpper)
-        sMensajeEnviar = AnexaAComunicacion(sMensajeEnviar, "DAY", dDia.ToString("yyyy/MM/dd"))
+        sMensajeEnviar = AnexaAComunicacion(sMensajeEnviar, "DAY", dDia.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
 
         sMensajeRecibidoPar2 = COMM_GET_Envio_SINCRONO(sMensajeEnviar, OPC_EsperaComunicacion * 3)
         bLogCorrecto = sMensajeRecibidoPar2.IndexOf("LOG=NOK") < 0
@@ -580,17 +580,17 @@ Partial Module mdlComunicacion
                                         dFechaHora = dDia.Date.AddTicks(dFechaHora.Ticks)
                                     End If
                                 End If
-                                If Not IsNothing(dFechaHora) Then
+                                If dFechaHora <> Nothing Then
                                     dMaximo = 0
                                     If hsRegistro.ContainsKey("MAXIMO") Then
-                                        sAux = "0" & hsRegistro("MAXIMO")
+                                        sAux = "" & hsRegistro("MAXIMO")
                                         If IsNumeric(sAux) Then
                                             dMaximo = N2Local(sAux)
                                         End If
                                     End If
                                     dMinimo = 0
                                     If hsRegistro.ContainsKey("MINIMO") Then
-                                        sAux = "0" & hsRegistro("MINIMO")
+                                        sAux = "" & hsRegistro("MINIMO")
                                         If IsNumeric(sAux) Then
                                             dMinimo = N2Local(sAux)
                                         End If
@@ -638,12 +638,12 @@ Partial Module mdlComunicacion
         sMensajeEnviar = AnexaAComunicacion(sMensajeEnviar, "COMMID", PROP_IDComunicacion.ToString)
         sMensajeEnviar = AnexaAComunicacion(sMensajeEnviar, "IDCUST", cAppConfig.ID.ToString)
         sMensajeEnviar = AnexaAComunicacion(sMensajeEnviar, "ID", IDAgrupacion.ToString)
-        sMensajeEnviar = AnexaAComunicacion(sMensajeEnviar, "DAY", dDia.ToString("yyyy/MM/dd"))
+        sMensajeEnviar = AnexaAComunicacion(sMensajeEnviar, "DAY", dDia.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
 
         ' COMPARE_WITH_DAY is sent only when bComparativa is set, so the short overload's Nothing
         ' date never reaches the server.
         If bComparativa Then
-            sMensajeEnviar = AnexaAComunicacion(sMensajeEnviar, "COMPARE_WITH_DAY", dDiaComparativa.ToString("yyyy/MM/dd"))
+            sMensajeEnviar = AnexaAComunicacion(sMensajeEnviar, "COMPARE_WITH_DAY", dDiaComparativa.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
         End If
 
         Dim dTiempoEnvio As Date = Now
