@@ -105,7 +105,7 @@ Partial Module mdlComunicacion
                 ' The fixed 2 equals the length of ";" & MYSQL_FinRegistro only while that marker
                 ' is a single character. The tail is dropped so the last record does not end in a
                 ' stray separator.
-                If JSONmsg_Retorno.Substring((JSONmsg_Retorno.Length - 2)) = ";" & MYSQL_FinRegistro Then JSONmsg_Retorno = JSONmsg_Retorno.Substring(0, JSONmsg_Retorno.Length - 2)
+                If JSONmsg_Retorno.Length >= 2 AndAlso JSONmsg_Retorno.Substring((JSONmsg_Retorno.Length - 2)) = ";" & MYSQL_FinRegistro Then JSONmsg_Retorno = JSONmsg_Retorno.Substring(0, JSONmsg_Retorno.Length - 2)
                 ' 4): Recorrer registros y dividir cada uno de ellos
                 If JSONmsg_Retorno.Length > 0 Then
                     Dim ArrDatosRegistros() As String
@@ -279,7 +279,7 @@ Partial Module mdlComunicacion
                         JSONmsg_Retorno = ""
                     End Try
                 End If
-                If JSONmsg_Retorno.Substring((JSONmsg_Retorno.Length - 2)) = ";" & MYSQL_FinRegistro Then JSONmsg_Retorno = JSONmsg_Retorno.Substring(0, JSONmsg_Retorno.Length - 2)
+                If JSONmsg_Retorno.Length >= 2 AndAlso JSONmsg_Retorno.Substring((JSONmsg_Retorno.Length - 2)) = ";" & MYSQL_FinRegistro Then JSONmsg_Retorno = JSONmsg_Retorno.Substring(0, JSONmsg_Retorno.Length - 2)
                 ' 4): Recorrer registros y dividir cada uno de ellos
                 If JSONmsg_Retorno.Length > 0 Then
                     Dim ArrDatosRegistros() As String
@@ -375,7 +375,7 @@ Partial Module mdlComunicacion
                         JSONmsg_Retorno = ""
                     End Try
                 End If
-                If JSONmsg_Retorno.Substring((JSONmsg_Retorno.Length - 2)) = ";" & MYSQL_FinRegistro Then JSONmsg_Retorno = JSONmsg_Retorno.Substring(0, JSONmsg_Retorno.Length - 2)
+                If JSONmsg_Retorno.Length >= 2 AndAlso JSONmsg_Retorno.Substring((JSONmsg_Retorno.Length - 2)) = ";" & MYSQL_FinRegistro Then JSONmsg_Retorno = JSONmsg_Retorno.Substring(0, JSONmsg_Retorno.Length - 2)
                 ' 4): Recorrer registros y dividir cada uno de ellos
                 If JSONmsg_Retorno.Length > 0 Then
                     Dim ArrDatosRegistros() As String
@@ -573,7 +573,7 @@ Partial Module mdlComunicacion
                         JSONmsg_Retorno = ""
                     End Try
                 End If
-                If JSONmsg_Retorno.Substring((JSONmsg_Retorno.Length - 2)) = ";" & MYSQL_FinRegistro Then JSONmsg_Retorno = JSONmsg_Retorno.Substring(0, JSONmsg_Retorno.Length - 2)
+                If JSONmsg_Retorno.Length >= 2 AndAlso JSONmsg_Retorno.Substring((JSONmsg_Retorno.Length - 2)) = ";" & MYSQL_FinRegistro Then JSONmsg_Retorno = JSONmsg_Retorno.Substring(0, JSONmsg_Retorno.Length - 2)
                 ' 4): Recorrer registros y dividir cada uno de ellos
                 If JSONmsg_Retorno.Length > 0 Then
                     Dim ArrDatosRegistros() As String
