@@ -36,7 +36,7 @@ Partial Module mdlComunicacion
             sDatos = AnexaAComunicacion(sDatos, "COMMID", PROP_IDComunicacion.ToString)
             sDatos = AnexaAComunicacion(sDatos, "IDCUST", cAppConfig.ID.ToString)
             sDatos = AnexaAComunicacion(sDatos, "ID", IDAgrupacion.ToString)
-            sDatos = AnexaAComunicacion(sDatos, "GET_DATE", dDesde.ToString("yyyy/MM"))
+            sDatos = AnexaAComunicacion(sDatos, "GET_DATE", dDesde.ToString("yyyy/MM", System.Globalization.CultureInfo.InvariantCulture))
 
             sEnvio = COMM_GET_Envio_SINCRONO(sDatos, OPC_EsperaComunicacion * 2)
             ' Trailing CR and LF characters are stripped so that the end-tag comparison below
@@ -218,6 +218,12 @@ Partial Module mdlComunicacion
 
                                     NuevoRow("Energia") = dEnergia
                                     NuevoRow("Coste") = dCoste
+                                    Dim dCO2 As Double = 0
+                                    If H.ContainsKey("CO2") = True Then
+                                        cadena_Numerica = "0" & H.Item("CO2").ToString()
+                                        If IsNumeric(cadena_Numerica) = True Then dCO2 = CDbl(N2Local(cadena_Numerica))
+                                    End If
+                                    NuevoRow("CO2") = dCO2
                                     NuevoRow("Energia_Media") = dEnergia_Media
                                     NuevoRow("Coste_Media") = dCoste_Media
                                     NuevoRow("FH") = dFH
@@ -250,7 +256,7 @@ Partial Module mdlComunicacion
     Public Sub COMM_GET_PideConsumoAnualPrevisto(ByVal IDAgrupacion As Integer, ByVal iAño As Integer, ByRef dProductivo As Double, ByRef dProductivo_kW As Double, ByRef dNOProductivo As Double, ByRef dNOProductivo_kW As Double, ByRef dTOTAL As Double, ByRef dTOTAL_kW As Double, ByRef dCO2 As Double)
 
         Dim sDatos As String = ""
-        sDatos = GET_ConsumoAnualPrevisto(IDAgrupacion, PROP_IDComunicacion, Date.Now.Year)
+        sDatos = GET_ConsumoAnualPrevisto(IDAgrupacion, PROP_IDComunicacion, iAño)
         ' The yearly forecast waits six times the base value. No connection check is made before
         ' sending.
         Dim sEnvio As String = COMM_GET_Envio_SINCRONO(sDatos, OPC_EsperaComunicacion * 6)
@@ -402,11 +408,17 @@ Partial Module mdlComunicacion
                                             End If
                                         End Try
                                     End If
+                                    img.Dispose()
                                 Catch ex As Exception
 
                                 End Try
 
                             Else
+                                If H.Item("ACTION") = "GETLOGOSM" Then
+                                    sFile = sRutaApp & cAppConfig.ID.ToString & "sm" & ".png"
+                                ElseIf H.Item("ACTION") = "GETLOGORPT" Then
+                                    sFile = sRutaApp & cAppConfig.ID.ToString & "rpt" & ".png"
+                                End If
                                 Try
                                     If My.Computer.FileSystem.FileExists(sFile) Then _
                                         My.Computer.FileSystem.DeleteFile(sFile, _
