@@ -180,7 +180,7 @@ Public Class frmADMIN_Alertas
 
                         dt = COMM_DameDT_De_Respuesta(sRespuesta, "ALERT", "", Nothing)
 
-                        If dt.Rows.Count <= 0 Then
+                        If dt Is Nothing OrElse dt.Rows.Count <= 0 Then
                             LimpiarCampos()
                         ElseIf dt.Rows.Count > 0 Then
                             drAlerta = dt.Rows(0)

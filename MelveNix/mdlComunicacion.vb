@@ -251,6 +251,8 @@ Partial Module mdlComunicacion
                 End If
             End If
         Catch ex As Exception
+            DBG_Excepcion(True, "mdlComunicacion", "COMM_DameDT_De_Respuesta", "1", ex.Message, "")
+            dt = Nothing
         End Try
 
         COMM_DameDT_De_Respuesta = dt
@@ -269,7 +271,7 @@ Partial Module mdlComunicacion
 
         sTabla = sRecepcion.Substring(sInicioTabla.Length)
         iINI = sTabla.IndexOf(";~;")
-        If iINI = 0 Then
+        If iINI <= 0 Then
             iINI = sTabla.IndexOf(sFinTabla)
         End If
 
