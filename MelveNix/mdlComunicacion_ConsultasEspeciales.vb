@@ -431,9 +431,10 @@ Module mdlComunicacion_ConsultasEspeciales
                 If htValores.ContainsKey(sVariable) Then
                     ' The leading "0" turns an empty or blank value into "0" and leaves digits
                     ' unchanged. For example, "" gives 0 and "12" gives "012", which is 12. A
-                    ' value starting with a minus sign becomes "0-5", which IsNumeric rejects, so
-                    ' negative values come back as 0.
-                    sDato = "0" & htValores(sVariable).ToString.Trim
+                    ' value starting with a minus sign is kept without the prefix, so "-5" stays
+                    ' negative.
+                    sDato = htValores(sVariable).ToString.Trim
+                    If Not sDato.StartsWith("-") Then sDato = "0" & sDato
                     Dim sValor As String
                     If IsNumeric(sDato) Then
                         sValor = sDato
@@ -613,7 +614,11 @@ Module mdlComunicacion_ConsultasEspeciales
                     Dim iIniRegs As Integer
 
                     'Se extrae el sub-texto referente a la tabla, desde el final de la cabecera hasta el marcador de final de tabla.
-                    iIniRegs = sSubCadenaInicioTabla.Length + sTablaAOrdenar_AHT.Length + 1
+                    If iPosCapFinRCV < 0 Then
+                        iIniRegs = sSubCadenaInicioTabla.Length
+                    Else
+                        iIniRegs = sSubCadenaInicioTabla.Length + sTablaAOrdenar_AHT.Length + 1
+                    End If
                     sSubCadenaTabla = sRespuesta.Substring(iIniRegs)
                     ' Searched again because the cut changed the offsets; the outer check only
                     ' proved that the end marker exists somewhere in the full reply.
