@@ -142,6 +142,11 @@ Module mdlComunicacion_OtrasConsultas
                     sTabla = sTabla.Substring(0, iPosPaquete)
                 End If
 
+                ' An error reply carries no records.
+                If sCadena.StartsWith(";~;") Then
+                    sTabla = ""
+                End If
+
                 'quitamos los blancos de principio y final
                 sTabla = sTabla.Trim
 
@@ -305,6 +310,11 @@ Module mdlComunicacion_OtrasConsultas
 
                 If iPosPaquete > 0 Then
                     sTabla = sTabla.Substring(0, iPosPaquete)
+                End If
+
+                ' An error reply carries no records.
+                If sCadena.StartsWith(";~;") Then
+                    sTabla = ""
                 End If
 
                 'quitamos los blancos de principio y final
