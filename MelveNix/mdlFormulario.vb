@@ -1252,7 +1252,9 @@ Module mdlFormulario
                         ' bitmap instead.
                         bmp = GraficoClipboard_CrearMedidas(fForm)
                         If Not bmp Is Nothing Then
+                            Dim bmpMedidas As Bitmap = bmp
                             bmp = GraficoClipboard_Titulo(bmp, sTexto)
+                            bmpMedidas.Dispose()
                             ' Clipboard.SetImage needs an STA thread, which is the UI thread of a
                             ' Windows Forms application.
                             Clipboard.SetImage(bmp)
@@ -1328,6 +1330,7 @@ Module mdlFormulario
                                     ' is rewound before the Bitmap reads it.
                                     ms.Seek(0, IO.SeekOrigin.Begin)
                                     bmp = New Bitmap(ms)
+                                    Dim bmpGrafico As Bitmap = bmp
                                     Try
                                         ' GDI+ needs ms open while bmp is in use, and this drawing
                                         ' happens before the Finally closes it. The titled result
@@ -1339,6 +1342,7 @@ Module mdlFormulario
                                         DBG_Excepcion(True, "frmMain", "CopiarImagenDeVentanaActiva", "1", , ex.Message)
                                         bmp.Dispose()
                                     End Try
+                                    bmpGrafico.Dispose()
                                 Finally
                                     ms.Close()
                                 End Try
@@ -1620,6 +1624,18 @@ Module mdlFormulario
         txt = MD.lblValue_PotenciaMediaFase.Text
         g.DrawString(txt, fC, bx, x, y, sfC)
 
+        g.Dispose()
+        d.Dispose()
+        fondo.Dispose()
+        pnGris.Dispose()
+        sf.Dispose()
+        sfC.Dispose()
+        fT.Dispose()
+        fP.Dispose()
+        fC.Dispose()
+        fL.Dispose()
+        fL2.Dispose()
+        fTDS.Dispose()
         Return bmp
     End Function
 
@@ -1645,6 +1661,7 @@ Module mdlFormulario
         ' The band covers rows 0 to 20 and the chart starts at row 21. Painting the band after the
         ' chart therefore hides none of it.
         rect = New Rectangle(0, 0, bmpFinal.Width, AnchoRectangulo + 1)
+        b.Dispose()
         b = New SolidBrush(Color.RoyalBlue)
         g.FillRectangle(b, rect)
         ' Width-1 and Height-1 are used because DrawRectangle with a 1-pixel pen includes the
@@ -1667,6 +1684,11 @@ Module mdlFormulario
         y = 1
         g.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         g.DrawString(s, f, bBlanco, x, y, sf)
+        g.Dispose()
+        b.Dispose()
+        pnGris.Dispose()
+        f.Dispose()
+        sf.Dispose()
         Return bmpFinal
     End Function
 
