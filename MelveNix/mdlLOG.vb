@@ -29,13 +29,13 @@ Module mdlLOG
         If OPC_LOGDebug = True Then
             sCadena = "(" & Now.ToString(FMT_FECHA_Y_HORA_Y_SEGUNDO) & ") " & sCadena
 
-            Dim LogWriter As IO.StreamWriter
             Try
-                LogWriter = New IO.StreamWriter(sPathLOG_DEBUG, True, System.Text.Encoding.Default)
-                LogWriter.WriteLine(sCadena)
+                Using LogWriter As New IO.StreamWriter(sPathLOG_DEBUG, True, System.Text.Encoding.Default)
+                    LogWriter.WriteLine(sCadena)
 
-                LogWriter.Flush()        ' update underlying file
-                LogWriter.Close()        ' close the file
+                    LogWriter.Flush()        ' update underlying file
+                    LogWriter.Close()        ' close the file
+                End Using
             Catch ex As Exception
                 DBG_Excepcion(True, "mdlLOG", "LOG_Debug", "1", , ex.Message)
             End Try
@@ -49,13 +49,13 @@ Module mdlLOG
             sCadena = "(" & Now.ToString(FMT_FECHA_Y_HORA_Y_SEGUNDO) & ") " & sCadena & System.Environment.NewLine
             sCadena = sCadena & "----- ----- ----- ----- ----- ----- ----- ----- ----- ----- ----- ----- " & System.Environment.NewLine & System.Environment.NewLine
 
-            Dim LogWriter As IO.StreamWriter
             Try
-                LogWriter = New IO.StreamWriter(sPathLOG_DEBUG_ERROR, True, System.Text.Encoding.Default)
-                LogWriter.WriteLine(sCadena)
+                Using LogWriter As New IO.StreamWriter(sPathLOG_DEBUG_ERROR, True, System.Text.Encoding.Default)
+                    LogWriter.WriteLine(sCadena)
 
-                LogWriter.Flush()        ' update underlying file
-                LogWriter.Close()        ' close the file
+                    LogWriter.Flush()        ' update underlying file
+                    LogWriter.Close()        ' close the file
+                End Using
             Catch ex As Exception
                 DBG_Excepcion(True, "mdlLOG", "LOG_Debug_ERROR", "1", , ex.Message)
             End Try
