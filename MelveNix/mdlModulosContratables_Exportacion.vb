@@ -188,7 +188,12 @@ Module mdlModulosContratables_Exportacion
                         WAIT_Show(My.Resources.UserMessages.EXPORT_IN_PROCESS)
                         bRet = ExportToEx(sNombreFichero, sExt, fMainForm.grvExportar)
                         WAIT_Close()
-                        OpenFile(sNombreFichero)
+                        If bRet = True Then
+                            OpenFile(sNombreFichero)
+                        ElseIf sNombreFichero <> "" Then
+                            Beep()
+                            DevExpress.XtraEditors.XtraMessageBox.Show(fMainForm, My.Resources.UserMessages.MSG_TXT_NoSePuedeExportarAExcell, MSG_Caption, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation)
+                        End If
                     Catch ex As Exception
                     End Try
 
