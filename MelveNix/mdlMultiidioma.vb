@@ -144,5 +144,8 @@ Module mdlMultiidioma
         FMT_FECHA_Y_HORA_Y_SEGUNDO = My.Resources.UserMessages.FMT_FECHA & " " & My.Resources.UserMessages.FMT_HORA & ":ss"
 
         FMT_FECHA_LARGA = My.Resources.UserMessages.FMT_FECHA_LARGA
+
+        FMT_FormatString_FECHA_Y_HORA = "{0:" & FMT_FECHA_Y_HORA & "}"
+        FMT_FormatString_FECHA_Y_HORA_Y_SEGUNDO = "{0:" & FMT_FECHA_Y_HORA_Y_SEGUNDO & "}"
     End Sub
 End Module
