@@ -166,6 +166,7 @@ Module mdlXML
                 'Esto ya no debería ocurrir y además el borrado del fichero es extremadamente
                 'peligroso en "la renovación del SW"
                 My.Computer.FileSystem.DeleteFile(XML_Disposiciones_Fichero, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
+                XML_dsDisposiciones.Reset()
                 ' The file was just deleted, so the retry takes the Else branch and writes a
                 ' default file. Any failure while reading or upgrading therefore discards
                 ' every saved layout.
@@ -186,9 +187,9 @@ Module mdlXML
 
             ' The file was missing at the check above, so append mode just creates it with
             ' this header and the data.
-            Dim streamX As New System.IO.StreamWriter(XML_Disposiciones_Fichero, True, System.Text.Encoding.UTF8)
-            streamX.Write("<?xml version='1.0' encoding='UTF-8' standalone='yes'?>" & System.Environment.NewLine & "" & XML_dsDisposiciones.GetXml())
-            streamX.Close()
+            Using streamX As New System.IO.StreamWriter(XML_Disposiciones_Fichero, True, System.Text.Encoding.UTF8)
+                streamX.Write("<?xml version='1.0' encoding='UTF-8' standalone='yes'?>" & System.Environment.NewLine & "" & XML_dsDisposiciones.GetXml())
+            End Using
 
         End If
 
