@@ -154,9 +154,12 @@ Public Class rptFactura_MX_HM
         '###############################################################################################################
         '             CABECERA de la factura
         '
+        lblINSTALACION.DataBindings.Clear()
         lblINSTALACION.DataBindings.Add(New DevExpress.XtraReports.UI.XRBinding("Text", DataSource, "Instalacion", "Instalación: '{0}'"))
 
+        lblDesde.DataBindings.Clear()
         lblDesde.DataBindings.Add(New DevExpress.XtraReports.UI.XRBinding("Text", DataSource, "Desde", "{0:" & FMT_FECHA & "}"))
+        lblHasta.DataBindings.Clear()
         lblHasta.DataBindings.Add(New DevExpress.XtraReports.UI.XRBinding("Text", DataSource, "Hasta", "{0:" & FMT_FECHA & "}"))
 
 
