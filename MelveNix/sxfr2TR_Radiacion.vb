@@ -118,8 +118,8 @@ Public Class sxfr2TR_Radiacion
         'Inicializar y cargar los datatables
         dtMedidas = COMM_GET_TYR_PideMedidas_Radiacion(_IDDispositivo, New DateTime(1900, 1, 1))
 
-        ' If the first request returns Nothing, dtMedidas stays Nothing and every later timer tick
-        ' exits at once, so the chart stays empty.
+        ' If the first request returns Nothing, dtMedidas stays Nothing and the next timer tick
+        ' repeats this initial load.
         If dtMedidas Is Nothing Then Exit Sub
 
         Dim serie As Series = ChartControl.Series("RAD")
@@ -209,7 +209,10 @@ Public Class sxfr2TR_Radiacion
     ''' </summary>
     Private Sub CargaDatos_Siguientes()
 
-        If dtMedidas Is Nothing Then Exit Sub
+        If dtMedidas Is Nothing Then
+            CargaDatos_Inicial()
+            Exit Sub
+        End If
 
         ' An empty table asks again from 1900, the same starting date as the first load.
         Dim d As DateTime = New DateTime(1900, 1, 1)
