@@ -111,7 +111,7 @@ Public Class sxfr2TR_Temperatura
   Dim iRegistros As Integer = 300
   Private Sub CargaDatos_Inicial()
     ' A start date of 1900-01-01 requests the initial load. dtMedidas is kept as the buffer that
-    ' every later poll extends. If it is Nothing, CargaDatos_Siguientes exits on every tick.
+    ' every later poll extends. If it is Nothing, the next tick of CargaDatos_Siguientes repeats this load.
     dtMedidas = COMM_GET_TYR_PideMedidas_Temperaturas(Me._IDDispositivo, New Date(1900, 1, 1))
 
     If dtMedidas IsNot Nothing Then
@@ -191,7 +191,10 @@ Public Class sxfr2TR_Temperatura
   End Sub
 
   Private Sub CargaDatos_Siguientes()
-    If dtMedidas Is Nothing Then Exit Sub
+    If dtMedidas Is Nothing Then
+      CargaDatos_Inicial()
+      Exit Sub
+    End If
 
     Dim age As New Date(1900, 1, 1)
     If dtMedidas.Rows.Count > 0 Then
@@ -366,7 +369,8 @@ Public Class sxfr2TR_Temperatura
           PintaLineaAlFinal()
 
           Dim maxValue As Double = 0   'Valor máximo del eje Y
-          Dim minValue As Double = -1  'Valor mínimo del eje Y
+          Dim minValue As Double = 0  'Valor mínimo del eje Y
+          Dim bSinLectura As Boolean = True
           Dim dValue As Double = 0  'apoyo para el valor del punto que está rebuscando
 
           For Each dtRowMedida As DataRow In dtMedidas.Rows
@@ -376,9 +380,9 @@ Public Class sxfr2TR_Temperatura
             '' Temperatura 1
             If IsNumeric(dtRowMedida("Temperatura1")) Then
               dValue = CDbl(dtRowMedida("Temperatura1"))
-              ' minValue starts at -1 to mark that no reading has been taken yet. The first
-              ' reading replaces it. maxValue starts at 0, so the maximum never goes below 0.
-              If minValue < 0 Then minValue = dValue
+              ' bSinLectura marks that no reading has been taken yet. The first
+              ' reading replaces minValue. maxValue starts at 0, so the maximum never goes below 0.
+              If bSinLectura Then minValue = dValue : bSinLectura = False
               If dValue > maxValue Then maxValue = dValue
               If dValue < minValue Then minValue = dValue
             End If
@@ -386,7 +390,7 @@ Public Class sxfr2TR_Temperatura
             '' Temperatura 2
             If IsNumeric(dtRowMedida("Temperatura2")) Then
               dValue = CDbl(dtRowMedida("Temperatura2"))
-              If minValue < 0 Then minValue = dValue
+              If bSinLectura Then minValue = dValue : bSinLectura = False
               If dValue > maxValue Then maxValue = dValue
               If dValue < minValue Then minValue = dValue
             End If
@@ -401,9 +405,8 @@ Public Class sxfr2TR_Temperatura
             maxValue = maxValue * 1.1  '+10%
           End If
 
-          ' The minimum is floored at 0 and then lowered by 10%. For example, 20 becomes 18.
-          If minValue < 0 Then minValue = 0
-          minValue = minValue * 0.9 '-10%
+          ' The minimum is lowered by 10% of its size. For example, 20 becomes 18 and -20 becomes -22.
+          minValue = minValue - Math.Abs(minValue) * 0.1 '-10%
 
           AxisYRange.SetMinMaxValues(minValue, maxValue)
 
