@@ -319,6 +319,7 @@ Public Class sxfrADMIN_AlertasQH
             End With
 
         Catch excepts As Exception
+            cDatosAsistenteAlertaQH = Nothing
             DBG_Excepcion(True, "sxfrADMIN_AlertasQH", "ObtenerDatosDelAsistente", "Click", , excepts.Message)
             XtraMessageBox.Show("Ha ocurrido un error en 'sxfrADMIN_AlertasQH.ObtenerDatosDelAsistente()': " & excepts.Message, MSG_Caption, MessageBoxButtons.OK)
         End Try
@@ -342,6 +343,7 @@ Public Class sxfrADMIN_AlertasQH
             If DR = Windows.Forms.DialogResult.OK Then
                 ' Obtenemos los datos
                 ObtenerDatosDelAsistente(fNuevaAlertaSP)
+                If cDatosAsistenteAlertaQH Is Nothing Then Exit Sub
 
                 ' Grabamos
                 Dim strRESULTADO As String = ""
@@ -435,6 +437,10 @@ Public Class sxfrADMIN_AlertasQH
                     If Respuesta = Windows.Forms.DialogResult.OK Then
                         ' Obtenemos los datos
                         ObtenerDatosDelAsistente(fNuevaAlertaSP)
+                        If cDatosAsistenteAlertaQH Is Nothing Then
+                            Cursor = Cursors.Default
+                            Exit Sub
+                        End If
                         ' ObtenerDatosDelAsistente replaces cDatosAsistenteAlertaQH with a new
                         ' object, so the AlertID must be copied back afterwards or the PUT would
                         ' lose the identifier of the edited row.
