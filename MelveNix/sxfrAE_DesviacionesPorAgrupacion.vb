@@ -309,7 +309,7 @@ Public Class sxfrAE_DesviacionesPorAgrupacion
             Dim dPorcentajeGND As Double = 0
             Dim dPorcentajeAhorro As Double = 0
 
-            For Each Row In dConultar.Rows
+            For Each Row In dConultar.Copy.Rows
                 ' The group name is looked up only when the ID changes. It comes from the
                 ' available list, and a missing ID gives an empty name.
                 If IDAgrupacion <> Row("IDAgrupacion") Then
@@ -334,7 +334,7 @@ Public Class sxfrAE_DesviacionesPorAgrupacion
                     dTDesviaciones.Columns.Add("PorcentajeAhorroSobreModelo", GetType(Double))
                 End If
 
-                If Not IsNothing(dTDesviaciones) Then
+                If Not IsNothing(dTDesviaciones) AndAlso Not IsNothing(d) Then
                     Dim R As Integer
                     Dim cGND As String = ""
                     For Each w As DataRow In d.Rows
@@ -618,6 +618,11 @@ Public Class sxfrAE_DesviacionesPorAgrupacion
 
     Private Sub sbtImprimirGrafico_Click(sender As Object, e As EventArgs) Handles sbtImprimirGrafico.Click
         ' A new printing system is created on every click.
+        If pcl IsNot Nothing Then
+            Dim psAnterior As DevExpress.XtraPrinting.PrintingSystem = pcl.PrintingSystem
+            pcl.Dispose()
+            If psAnterior IsNot Nothing Then psAnterior.Dispose()
+        End If
         pcl = New PrintableComponentLink(New DevExpress.XtraPrinting.PrintingSystem())
 
         ChartControl.OptionsPrint.SizeMode = DevExpress.XtraCharts.Printing.PrintSizeMode.Stretch
