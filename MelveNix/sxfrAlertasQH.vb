@@ -114,7 +114,7 @@ Public Class sxfrAlertasQH
             grdAlertas.DataSource = dtAlertasQH
 
             If dtAlertasQH IsNot Nothing Then
-
+                ConvierteVariables(dtAlertasQH)
             End If
 
             Me.Cursor = Cursors.Default
