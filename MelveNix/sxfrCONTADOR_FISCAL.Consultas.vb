@@ -262,8 +262,10 @@ Partial Public Class sxfrCONTADOR_FISCAL
                         dt = GET_CFISC_Dispositivo_DesdeHasta(iIDDispositivo, dFInicio, dFin, cCurvas, "")
 
                         grdCFISC_Curvas.DataSource = dt
-                        grvCFISC_Curvas.Columns.Item("CUPS").Visible = False
-                        grvCFISC_Curvas.BestFitColumns()
+                        If Not dt Is Nothing Then
+                            grvCFISC_Curvas.Columns.Item("CUPS").Visible = False
+                            grvCFISC_Curvas.BestFitColumns()
+                        End If
 
                     End If
 
