@@ -341,7 +341,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
                     My.Computer.FileSystem.WriteAllText(sFicheroSalida, "", False)
 
                     '-> Crear el fichero XML de salida
-                    sw = New StreamWriter(sFicheroSalida, True, System.Text.Encoding.Default)
+                    sw = New StreamWriter(sFicheroSalida, True, New System.Text.UTF8Encoding(False))
                     sw.WriteLine("<?xml version=""1.0"" encoding=""UTF-8"" ?>")
                     sw.WriteLine(vbTab & "<CIERRES>")
                     For Each rw As DataRow In dtDatos1.Rows
@@ -357,7 +357,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
                                 sw.Write(vbTab & vbTab & vbTab & "<" & dc.ColumnName & ">")
                                 ' Values are written with their default string form, so the output
                                 ' follows the current culture for dates and numbers.
-                                sw.Write(rw(dc.ColumnName))
+                                sw.Write(System.Security.SecurityElement.Escape(rw(dc.ColumnName).ToString()))
                                 sw.WriteLine("</" & dc.ColumnName & ">")
                             End If
                         Next
@@ -378,7 +378,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
                                 My.Computer.FileSystem.WriteAllText(sFicheroSalida, "", False)
 
                                 '-> Crear el fichero XML de salida
-                                sw = New StreamWriter(sFicheroSalida, True, System.Text.Encoding.Default)
+                                sw = New StreamWriter(sFicheroSalida, True, New System.Text.UTF8Encoding(False))
                                 sw.WriteLine("<?xml version=""1.0"" encoding=""UTF-8"" ?>")
                                 sw.WriteLine(vbTab & "<CURVAS>")
                                 For Each rw As DataRow In dtDatos2.Rows
@@ -387,7 +387,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
                                     ' exclusions.
                                     For Each dc As DataColumn In dtDatos2.Columns
                                         sw.Write(vbTab & vbTab & vbTab & "<" & dc.ColumnName & ">")
-                                        sw.Write(rw(dc.ColumnName))
+                                        sw.Write(System.Security.SecurityElement.Escape(rw(dc.ColumnName).ToString()))
                                         sw.WriteLine("</" & dc.ColumnName & ">")
                                     Next
                                     sw.WriteLine(vbTab & vbTab & "</CURVA>")
@@ -419,7 +419,8 @@ Partial Public Class sxfrCONTADOR_FISCAL
 
     ''' <summary>
     ''' The P1/P2 table is created anew for each date group. Column order here sets the CSV column
-    ''' order. CUPS, Tipo_Medida and Fecha_Hora are strings, and all the other columns are Int32.
+    ''' order. CUPS, Tipo_Medida and Fecha_Hora are strings, the energy columns are Int64, and all
+    ''' the other columns are Int32.
     ''' </summary>
     Private Function Crear_DT_P1() As DataTable
         Dim dt As New DataTable("P1")
@@ -434,28 +435,28 @@ Partial Public Class sxfrCONTADOR_FISCAL
         dc = New DataColumn("Invierno_Verano", GetType(System.Int32))
         dt.Columns.Add(dc)
         '
-        dc = New DataColumn("Activa_Entrante", GetType(System.Int32))
+        dc = New DataColumn("Activa_Entrante", GetType(System.Int64))
         dt.Columns.Add(dc)
         dc = New DataColumn("Activa_Entrante_Calidad", GetType(System.Int32))
         dt.Columns.Add(dc)
-        dc = New DataColumn("Activa_Saliente", GetType(System.Int32))
+        dc = New DataColumn("Activa_Saliente", GetType(System.Int64))
         dt.Columns.Add(dc)
         dc = New DataColumn("Activa_Saliente_Calidad", GetType(System.Int32))
         dt.Columns.Add(dc)
         '
-        dc = New DataColumn("Reactiva_Cuadrante_1", GetType(System.Int32))
+        dc = New DataColumn("Reactiva_Cuadrante_1", GetType(System.Int64))
         dt.Columns.Add(dc)
         dc = New DataColumn("Reactiva_Cuadrante_1_Calidad", GetType(System.Int32))
         dt.Columns.Add(dc)
-        dc = New DataColumn("Reactiva_Cuadrante_2", GetType(System.Int32))
+        dc = New DataColumn("Reactiva_Cuadrante_2", GetType(System.Int64))
         dt.Columns.Add(dc)
         dc = New DataColumn("Reactiva_Cuadrante_2_Calidad", GetType(System.Int32))
         dt.Columns.Add(dc)
-        dc = New DataColumn("Reactiva_Cuadrante_3", GetType(System.Int32))
+        dc = New DataColumn("Reactiva_Cuadrante_3", GetType(System.Int64))
         dt.Columns.Add(dc)
         dc = New DataColumn("Reactiva_Cuadrante_3_Calidad", GetType(System.Int32))
         dt.Columns.Add(dc)
-        dc = New DataColumn("Reactiva_Cuadrante_4", GetType(System.Int32))
+        dc = New DataColumn("Reactiva_Cuadrante_4", GetType(System.Int64))
         dt.Columns.Add(dc)
         dc = New DataColumn("Reactiva_Cuadrante_4_Calidad", GetType(System.Int32))
         dt.Columns.Add(dc)
