@@ -71,7 +71,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
                     sRuta_base = sRuta_base & "\" & Now.ToString("dd-MM-yyyy HHmm_ss")
                     ' Collapses the doubled separator when RutaCierres already ends in a
                     ' backslash.
-                    sRuta_base = sRuta_base.Replace("\\", "\")
+                    sRuta_base = sRuta_base.Substring(0, 2) & sRuta_base.Substring(2).Replace("\\", "\")
                     ' Two runs in the same second give the same name. The earlier folder and its
                     ' contents go to the recycle bin before the folder is recreated.
                     If My.Computer.FileSystem.DirectoryExists(sRuta_base) Then
@@ -163,7 +163,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
         Dim bEstado_AnyadirDispositivo As Boolean
         bEstado_AnyadirDispositivo = sbtAñadirDispositivo_Temporal.Enabled
         xtcTabs.Enabled = True
-        sbtAñadirDispositivo_Temporal.Enabled = False
+        sbtAñadirDispositivo_Temporal.Enabled = bEstado_AnyadirDispositivo
 
     End Sub
 
@@ -241,10 +241,11 @@ Partial Public Class sxfrCONTADOR_FISCAL
 
 
         ' Switch to the multi-device view and block export while the grids hold combined data.
+        Dim bYaEraMultiple As Boolean = lblVariosDispositivos_Temporal.Visible
         DispositivoUnico(False) 'Mostramos datos multiples
         Me.sbtExportarTodos.Enabled = False
         lblCUPS_Temporal.Text = "---"
-        lblCuenta_Temporal.Text = "1"
+        If Not bYaEraMultiple Then lblCuenta_Temporal.Text = "1"
 
         'Recuperar DISPOSITIVO
         If grdTEMPORAL_Cierre.DataSource Is Nothing = False Then
@@ -454,6 +455,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
                     End If
                 End If
             Catch ex As Exception
+                XtraMessageBox.Show(ex.Message, MSG_Caption, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
 
