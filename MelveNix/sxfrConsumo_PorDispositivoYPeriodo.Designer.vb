@@ -336,7 +336,7 @@ Partial Class sxfrConsumo_PorDispositivoYPeriodo
         'colMedio
         '
         resources.ApplyResources(Me.colMedio, "colMedio")
-        Me.colMedio.DisplayFormat.FormatString = "{P2}"
+        Me.colMedio.DisplayFormat.FormatString = "{0:#,##0.0 kWh}"
         Me.colMedio.DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
         Me.colMedio.FieldName = "AVG_EnergiaQH"
         Me.colMedio.Name = "colMedio"
