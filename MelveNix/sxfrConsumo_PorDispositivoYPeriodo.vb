@@ -199,7 +199,7 @@ Public Class sxfrConsumo_PorDispositivoYPeriodo
                                         DPMAX = rTemp(0)("MAX_EnergiaQH")
                                     End If
                                     '-------------------EN INTER-------------
-                                    rTemp = dt.Select("NombrePeriodo='Intermedio'", "MAX_EnergiaQH DESC")
+                                    rTemp = dt.Select("NombrePeriodo='Intermedia'", "MAX_EnergiaQH DESC")
                                     If rTemp.Length > 0 Then
                                         DIMax = rTemp(0)("MAX_EnergiaQH")
                                     End If
