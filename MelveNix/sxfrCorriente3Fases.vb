@@ -298,6 +298,7 @@ Public Class sxfrCorriente3Fases
                                     seriesFaseA.Points.BeginUpdate()
                                     seriesFaseB.Points.BeginUpdate()
                                     seriesFaseC.Points.BeginUpdate()
+                                    Try
 
                                     For Each dRowMedidaLeida In dtMedidas.Rows
                                         value = 0
@@ -314,12 +315,14 @@ Public Class sxfrCorriente3Fases
                                             seriesFaseA.Points.Add(New DevExpress.XtraCharts.SeriesPoint(timeSeries, New Double() {value}))
 
                                             'Fase B
+                                            value = 0
                                             If IsNumeric(dRowMedidaLeida.Item(sColumnaB)) Then
                                                 value = dRowMedidaLeida.Item(sColumnaB)
                                             End If
                                             seriesFaseB.Points.Add(New DevExpress.XtraCharts.SeriesPoint(timeSeries, New Double() {value}))
 
                                             'Fase C
+                                            value = 0
                                             If IsNumeric(dRowMedidaLeida.Item(sColumnaC)) Then
                                                 value = dRowMedidaLeida.Item(sColumnaC)
                                             End If
@@ -329,9 +332,11 @@ Public Class sxfrCorriente3Fases
                                         End If
                                     Next
 
+                                    Finally
                                     seriesFaseA.Points.EndUpdate()
                                     seriesFaseB.Points.EndUpdate()
                                     seriesFaseC.Points.EndUpdate()
+                                    End Try
 
                                     If AxisXRange Is Nothing = False Then
                                         If seriesFaseA.Points.Count > 0 Then
@@ -358,7 +363,7 @@ Public Class sxfrCorriente3Fases
                                 End If
                             End If
                         Catch ex As Exception
-
+                            DBG_Excepcion(True, "sxfrCorriente3Fases", "tmr1Segundo_Tick", , , ex.Message)
                         End Try
                     End If
                 End If
