@@ -371,7 +371,7 @@ Partial Public Class sxfrDetallesDeAgrupacion
         lblMOD_D_Caption.Enabled = False
         chkMOD_D.Enabled = False
         chkMOD_D.Checked = False
-        ChartControl.Titles(0).Text = String.Format(My.Resources.UserMessages.DATA_DETALLESDEAGRUPACION_CHARTTITLE_ModeloParaDiaEspecifico, _Agrupacion)
+        ChartControl.Titles(0).Text = String.Format(My.Resources.UserMessages.DATA_VARIOS_LABEL_Agrupacion, _Agrupacion)
         ChartControl.Titles(1).Text = String.Format(My.Resources.UserMessages.DATA_DETALLESDEAGRUPACION_CHARTTITLE_ModeloParaDiaEspecifico, sDia)
         MostrarModelo(iIDModelo)
     End Sub
