@@ -506,10 +506,11 @@ Public Class sxfrEvolucionConsumo
                     ' Each probe sits 62% of the way into the remaining gap. For a gap from 100 to
                     ' 300 the probe is at 100 + 124 = 224.
                     Dim iPos As Integer = iMinimo + CInt(Fix((iDistancia * 0.62) + 0.5))
-                    ' Runtime hit testing is switched on only around CalcHitInfo.
+                    ' Runtime hit testing is switched on around CalcHitInfo, then set back to its prior state.
+                    Dim bHitTestingPrevio As Boolean = ChartControl.RuntimeHitTesting
                     ChartControl.RuntimeHitTesting = True
                     Dim ci As ChartHitInfo = ChartControl.CalcHitInfo(New Point(e.HitInfo.HitPoint.X, iPos))
-                    ChartControl.RuntimeHitTesting = False
+                    ChartControl.RuntimeHitTesting = bHitTestingPrevio
                     If ci.Series Is sWork AndAlso ci.InSeries Then
                         DrawPoint(ci)
                         Exit Do
