@@ -340,7 +340,7 @@ Public Class sxfrEvolucionGND
 
 
                         serieModel.Name = "Valores"
-                        serieModel.LegendText = "Valores"
+                        serieModel.LegendText = Me.lblSerie1.Text
                         serieModel.LabelsVisibility = DevExpress.Utils.DefaultBoolean.False
                         serieModel.Label.PointOptions.ValueNumericOptions.Format = DevExpress.XtraCharts.NumericFormat.Number
                         serieModel.Label.PointOptions.ValueNumericOptions.Precision = 2
@@ -372,7 +372,7 @@ Public Class sxfrEvolucionGND
                     End If
 
                     p = New SeriesPoint(dFecha, dValorActual)
-                    sery.Points.Add(p)
+                    If (Not sery Is Nothing) Then sery.Points.Add(p)
                 End If
 
             Next
@@ -482,8 +482,8 @@ Public Class sxfrEvolucionGND
 
         ' Replaces the designer's fixed euro format with the selected currency's format.
         Me.colEnergia.DisplayFormat.FormatString = fMainForm.DIVISA_SELECCIONADA.FormatoYSimbolo
-        ' Must run before the first Consultar, because Consultar clears every series, including
-        ' the designer's "Valores".
+        ' Consultar clears every series, including the designer's "Valores", and recreates it
+        ' with this same legend text.
         Me.ChartControl.Series("Valores").LegendText = Me.lblSerie1.Text
 
         m_IDCliente = ObtenerIDClienteDelKEY(m_Key)
@@ -589,11 +589,12 @@ Public Class sxfrEvolucionGND
 
                 'AJUSTE DE PULSO.
                 pm = j + Fix(Convert.ToDouble(i) * 0.62 + 0.5)
-                ' Runtime hit testing is switched on only around the single CalcHitInfo call and
-                ' back off right after.
+                ' Runtime hit testing is switched on around the single CalcHitInfo call, then set
+                ' back to its prior state.
+                Dim bHitTestingPrevio As Boolean = Me.ChartControl.RuntimeHitTesting
                 Me.ChartControl.RuntimeHitTesting = True
                 chi = Me.ChartControl.CalcHitInfo(New Point(ph.X, pm))
-                Me.ChartControl.RuntimeHitTesting = False
+                Me.ChartControl.RuntimeHitTesting = bHitTestingPrevio
 
                 If (chi.Series Is serieActual) Then
                     If (chi.InSeries) Then
