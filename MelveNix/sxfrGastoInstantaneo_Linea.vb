@@ -397,14 +397,18 @@ Public Class sxfrGastoInstantaneo_Linea
 
                             Dim maxY As Double = 0
                             Dim minY As Double = -1
+                            Dim bSinValorMinY As Boolean = True
                             Dim value As Double = 0
                             ' The whole copied table is scanned, not only the points still on the
                             ' chart, so the Y range can include readings already dropped from the
-                            ' window. minY = -1 marks that no value has been seen yet.
+                            ' window. bSinValorMinY marks that no value has been seen yet.
                             For Each row_Medidas As DataRow In dt_Medidas.Rows
                                 If IsNumeric(row_Medidas(sVALOR_A_MOSTRAR)) Then
                                     value = row_Medidas(sVALOR_A_MOSTRAR)
-                                    If minY < 0 Then minY = value
+                                    If bSinValorMinY Then
+                                        minY = value
+                                        bSinValorMinY = False
+                                    End If
                                     If value > maxY Then
                                         maxY = value
                                     End If
