@@ -137,7 +137,7 @@ Public Class sxfrMedidas
                                 ' Cost per kWh is hourly cost divided by active power, so Coste
                                 ' and PotenciaActiva must be assigned before this line. For
                                 ' example, Coste 12.5 with PActiva 100 gives 0.125 per kWh.
-                                .CosteKWH = Math.Round(.Coste / .PotenciaActiva, 8)
+                                If .PotenciaActiva <> 0 Then .CosteKWH = Math.Round(.Coste / .PotenciaActiva, 8)
                                 .PotenciaAparente = drMedidas("PAparente")
                                 .PotenciaReactiva = drMedidas("PReactiva")
                                 .CosenoPHI = drMedidas("PHI")
