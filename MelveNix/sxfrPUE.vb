@@ -254,17 +254,18 @@ Public Class sxfrPUE
                                     End If
 
                                     ' The first dated row seeds the minimum even when its value is
-                                    ' zero. After that only positive values can lower it.
+                                    ' zero. After that a positive value replaces it when lower or
+                                    ' when the minimum is still zero.
                                     If primeravez Then
                                         dMin = dValorGrafico
                                     Else
-                                        If dValorGrafico < dMin And dValorGrafico > 0 Then
+                                        If dValorGrafico > 0 And (dValorGrafico < dMin Or dMin = 0) Then
                                             dMin = dValorGrafico
                                         End If
                                     End If
                                 End If
                                 ' Set even when PUE was not numeric, which leaves the minimum at
-                                ' zero in that case.
+                                ' zero until a positive value arrives.
                                 primeravez = False
 
                                 ' Zero values count as days without data, so they are excluded
