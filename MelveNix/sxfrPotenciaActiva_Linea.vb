@@ -363,16 +363,20 @@ Public Class sxfrPotenciaActiva_Linea
 
                             '-- Pintamos la linea de la última medida
                             Call PintaLineaAlFinal()
-                            ' dMinimo starts at -1 to mean "not yet set". The scale covers every
+                            ' bMinimoAsignado marks whether dMinimo has been set. The scale covers every
                             ' numeric row in the table, not only the points still on the chart.
                             Dim dMaximo As Double = 0
                             Dim dMinimo As Double = -1
+                            Dim bMinimoAsignado As Boolean = False
                             Dim dMedida As Double = 0
 
                             For Each DR As DataRow In dtMedidas.Rows
                                 If IsNumeric(DR(sVALOR_A_MOSTRAR)) = True Then
                                     dMedida = CDbl(DR(sVALOR_A_MOSTRAR))
-                                    If dMinimo < 0 Then dMinimo = dMedida
+                                    If Not bMinimoAsignado Then
+                                        dMinimo = dMedida
+                                        bMinimoAsignado = True
+                                    End If
                                     If dMedida > dMaximo Then dMaximo = dMedida
                                     If dMedida < dMinimo Then dMinimo = dMedida
                                 End If
