@@ -294,7 +294,7 @@ Public Class sxfrPotencias3Fases
                     If cllPidiendo_Medidas.Contains(_IDDispositivo.ToString) Then
                         Try
                             ' The loop works on a snapshot of the shared table. If the entry is
-                            ' not a DataTable, .Copy throws, the exception is swallowed, and the
+                            ' not a DataTable, .Copy throws, the exception is logged, and the
                             ' next tick tries again.
                             dtDatosDisp = TryCast(cllPidiendo_Medidas.Item(_IDDispositivo.ToString), DataTable).Copy
                             If dtDatosDisp IsNot Nothing Then
@@ -305,6 +305,7 @@ Public Class sxfrPotencias3Fases
                                     SerieB.Points.BeginUpdate()
                                     SerieC.Points.BeginUpdate()
                                     SerieMedia.Points.BeginUpdate()
+                                    Try
 
                                     Dim PHIA As Double
                                     Dim PHIB As Double
@@ -370,11 +371,12 @@ Public Class sxfrPotencias3Fases
                                             If Not bHayDatosNuevos Then bHayDatosNuevos = True
                                         End If
                                     Next
-
+                                    Finally
                                     SerieA.Points.EndUpdate()
                                     SerieB.Points.EndUpdate()
                                     SerieC.Points.EndUpdate()
                                     SerieMedia.Points.EndUpdate()
+                                    End Try
 
                                     ' The history counts as painted only when points exist and the
                                     ' X range could be set. Until then each tick loads the history
@@ -398,7 +400,7 @@ Public Class sxfrPotencias3Fases
 
                             End If
                         Catch ex As Exception
-
+                            DBG_Excepcion(True, "sxfrPotencias3Fases", "tmr1Segundo_Tick", "", "", ex.Message)
                         End Try
 
                     End If
