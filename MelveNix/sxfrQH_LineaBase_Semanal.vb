@@ -413,6 +413,7 @@ Public Class sxfrQH_LineaBase_Semanal
                     Dim PO As PointOptions
                     Dim dtFechaHora As Date
                     Dim dExtra_kW As Double
+                    Dim dAhorro_kW As Double
                     Dim dConsumo As Double
                     For Each dRow As DataRow In dtQH.Rows
                         ' Rows with no usable date are plotted at 2000-01-01, which lies outside
@@ -426,8 +427,9 @@ Public Class sxfrQH_LineaBase_Semanal
                         If IsNumeric(dRow.Item("Extra_Kw")) Then
                             dExtra_kW = dRow.Item("Extra_Kw")
                         End If
+                        dAhorro_kW = 0
                         If IsNumeric(dRow.Item("Ahorro_Kw")) Then
-                            dExtra_kW = dRow.Item("Ahorro_Kw")
+                            dAhorro_kW = dRow.Item("Ahorro_Kw")
                         End If
                         dConsumo = dExtra_kW
 
@@ -435,6 +437,7 @@ Public Class sxfrQH_LineaBase_Semanal
                         Dim sp As SeriesPoint
                         sp = New SeriesPoint(dtFechaHora, New Object() {dConsumo})
                         Me.ChartControl.Series.Item("Exceso").Points.AddRange(New SeriesPoint() {sp})
+                        Me.ChartControl.Series.Item("Ahorro").Points.AddRange(New SeriesPoint() {New SeriesPoint(dtFechaHora, New Object() {dAhorro_kW})})
                         ' Grows the Y maximum to 5% above the value, rounded up to a whole number.
                         ' For example, 12.3 × 1.05 = 12.915, which becomes 13. An exact whole
                         ' product such as 20 × 1.05 = 21 is kept as is.
@@ -541,13 +544,13 @@ Public Class sxfrQH_LineaBase_Semanal
         dKW = 0
         dEuros = 0
         dCuentaValores = 0
-        ' TypeName returns "Nothing" for a null table, so totals stay 0. Otherwise every row must
-        ' carry numeric Energia and Coste columns.
+        ' TypeName returns "Nothing" for a null table, so totals stay 0. Otherwise a row's Energia
+        ' or Coste that is not numeric adds nothing.
         If TypeName(dtQH) = "DataTable" Then
             Dim drCosteTotalDia As DataRow
             For Each drCosteTotalDia In dtQH.Rows
-                dKW += drCosteTotalDia.Item("Energia")
-                dEuros += drCosteTotalDia.Item("Coste")
+                If IsNumeric(drCosteTotalDia.Item("Energia")) Then dKW += drCosteTotalDia.Item("Energia")
+                If IsNumeric(drCosteTotalDia.Item("Coste")) Then dEuros += drCosteTotalDia.Item("Coste")
                 dCuentaValores += 1
             Next
         End If
