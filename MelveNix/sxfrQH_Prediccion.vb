@@ -437,7 +437,7 @@ Public Class sxfrQH_Prediccion
             Dim dMaximoLeido As Double = 0
             Dim dValorLeido As Double = 0
             For Each r As DataRow In dtQH.Rows
-                dValorLeido = r.Item("Energia")
+                If IsNumeric(r.Item("Energia")) Then dValorLeido = r.Item("Energia") Else dValorLeido = 0
                 If dValorLeido > dMaximoLeido Then dMaximoLeido = dValorLeido
             Next
 
