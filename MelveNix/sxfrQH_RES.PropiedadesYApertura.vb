@@ -45,6 +45,7 @@ Partial Public Class sxfrQH_RES
                 For Each f As DataRow In Filas
                     Ax.ImportRow(f)
                 Next
+                Value = Ax
             End If
             _Franjas = Value
         End Set
