@@ -187,13 +187,13 @@ Partial Public Class sxfrQH_RES
 
             CargaGastosModelo()
 
-            ChartControl.EndInit()
-
 
         Catch ex As Exception
             Dim sError = "ERROR 2:" & Environment.NewLine & ex.Message & Environment.NewLine & ex.StackTrace
 
             LOG_DEBUG_ERROR(sError)
+        Finally
+            ChartControl.EndInit()
         End Try
         bActualizandoGraficoQH = False
 
@@ -622,17 +622,17 @@ Partial Public Class sxfrQH_RES
                         iHORA_DESDE = QH_Desde_Hora(dHORA_DESDE)
                         iHORA_HASTA = QH_Desde_Hora(dHORA_HASTA)
 
+                        ' An upper end of 0 (midnight) means the end of the day, so a row with
+                        ' both ends at 0 covers the whole day. Both ends are inclusive, and on
+                        ' overlap a later row overwrites an earlier one.
+                        If iHORA_HASTA = 0 Then
+                            iHORA_HASTA = 95
+                        End If
+
                         If iHORA_DESDE > iHORA_HASTA Then
                             iAux = iHORA_DESDE
                             iHORA_DESDE = iHORA_HASTA
                             iHORA_HASTA = iAux
-                        End If
-
-                        ' After the swap, iHORA_HASTA is 0 only when both ends are 0, so such a
-                        ' row covers the whole day. Both ends are inclusive, and on overlap a
-                        ' later row overwrites an earlier one.
-                        If iHORA_HASTA = 0 Then
-                            iHORA_HASTA = 95
                         End If
 
                         Dim iQH As Integer
@@ -642,7 +642,7 @@ Partial Public Class sxfrQH_RES
                                 .Item("IDNivel") = dr.Item("IDNivel")
                                 .Item("NombreNivel") = dr.Item("Descripcion")
                                 .Item("KWNivel") = dKW_QH
-                                .Item("Color") = cBACK
+                                .Item("Color") = cBACK.ToArgb().ToString("X8").Substring(2)
                             End With
                             dKW(iQH) = dKW_QH
                             cColores(iQH) = cBACK
