@@ -12,7 +12,7 @@ Partial Public Class sxfrQH_RES
 
     Private Sub txtGND_Desde_LostFocus(sender As Object, e As EventArgs) Handles txtGND_Desde.LostFocus
         Dim dDesdeNew As Integer
-        If Not IsNothing(CDate(txtGND_Desde.Text)) Then
+        If IsDate(txtGND_Desde.Text) Then
             dDesdeNew = QH_Desde_Hora(CDate(txtGND_Desde.Text))
             ' Only the minimum changes and the current maximum is kept.
             rtcHoras.EditValue = New TrackBarRange(dDesdeNew, rtcHoras.Value.Maximum)
@@ -30,10 +30,10 @@ Partial Public Class sxfrQH_RES
         If txtGND_Hasta.Text = "00:00" Then
             rtcHoras.EditValue = New TrackBarRange(dMinOld, 95)
         Else
-            dteHasta = CDate(txtGND_Hasta.Text)
+            If IsDate(txtGND_Hasta.Text) Then dteHasta = CDate(txtGND_Hasta.Text)
 
             ' Si la Hora ha cambiado
-            If Not IsNothing(dteHasta) Then
+            If IsDate(txtGND_Hasta.Text) Then
                 ' The end time closes the last quarter-hour, so 15 minutes are taken off before it
                 ' is turned into an index.
                 dteHasta = dteHasta.AddMinutes(-15)
@@ -69,7 +69,7 @@ Partial Public Class sxfrQH_RES
                     ' Only positive values are shown bold and red, and non-numeric cells count as
                     ' 0.
                     If dZeus > 0 Then
-                        Dim fnt As New Font(gridInfo.Appearance.Font.FontFamily, gridInfo.Appearance.Font.Size, FontStyle.Bold)
+                        Dim fnt As Font = FuenteNegrita(gridInfo.Appearance.Font)
                         gridInfo.Appearance.Font = fnt
                         gridInfo.Appearance.ForeColor = Drawing.Color.Red
                     End If
@@ -87,12 +87,31 @@ Partial Public Class sxfrQH_RES
                     If IsNumeric(e.Info.Value) Then dZeus = CDbl(e.Info.Value)
                     ' The footer follows the same rule as the cells.
                     If dZeus > 0 Then
-                        Dim Fnt As New Font(e.Appearance.Font.FontFamily, e.Appearance.Font.Size, FontStyle.Bold)
+                        Dim Fnt As Font = FuenteNegrita(e.Appearance.Font)
                         e.Appearance.Font = Fnt
                         e.Appearance.ForeColor = Drawing.Color.Red
                     End If
             End Select
         End If
+    End Sub
+
+    Private ReadOnly fntNegritas As New Dictionary(Of String, Font)
+
+    Private Function FuenteNegrita(ByVal fBase As Font) As Font
+        Dim sClave As String = fBase.FontFamily.Name & "|" & fBase.Size.ToString()
+        Dim fnt As Font = Nothing
+        If Not fntNegritas.TryGetValue(sClave, fnt) Then
+            fnt = New Font(fBase.FontFamily, fBase.Size, FontStyle.Bold)
+            fntNegritas.Add(sClave, fnt)
+        End If
+        Return fnt
+    End Function
+
+    Private Sub sxfrQH_RES_LiberaFuentes(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        For Each fnt As Font In fntNegritas.Values
+            fnt.Dispose()
+        Next
+        fntNegritas.Clear()
     End Sub
 
     Private Sub CargaGastosModelo()
