@@ -52,7 +52,7 @@ Public Class sxfrSelectorDeClientes
             ' looked up as text.
             oNodoEncontrado = tree.FindNodeByKeyID(iIDDispositivo.ToString)
             If Not oNodoEncontrado Is Nothing Then
-                tree.Nodes.Remove(oNodoEncontrado)
+                tree.DeleteNode(oNodoEncontrado)
             End If
         Catch ex As Exception
             'No hubiese sido encontrado arg.
@@ -74,7 +74,7 @@ Public Class sxfrSelectorDeClientes
 
         'hago una colección de dispositivos para remover desp.
         For Each oNodo In resultado
-            tree.Nodes.Remove(oNodo)
+            tree.DeleteNode(oNodo)
         Next
 
     End Sub

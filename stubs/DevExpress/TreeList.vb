@@ -117,6 +117,11 @@ Namespace DevExpress.XtraTreeList
             Return Nothing
         End Function
 
+        ''' <summary>Takes the node (and its children) out of the tree, wherever it stands.</summary>
+        Public Sub DeleteNode(node As TreeListNode)
+            If node IsNot Nothing Then node.Remove()
+        End Sub
+
         ''' <summary>The text of a node: its values in the visible columns.</summary>
         Friend Function NodeText(node As TreeListNode) As String
             Dim cols = Columns.Where(Function(c) c.Visible).OrderBy(Function(c) c.VisibleIndex).ToList()
@@ -285,11 +290,6 @@ Namespace DevExpress.XtraTreeList.Nodes
                 Return CType(_nodes(index), TreeListNode)
             End Get
         End Property
-
-        ''' <summary>Takes the node (and its children) out of the tree.</summary>
-        Public Sub Remove(node As TreeListNode)
-            If node IsNot Nothing Then node.Remove()
-        End Sub
 
         Friend Iterator Function AllNodes() As IEnumerable(Of TreeListNode)
             For Each n In Me
