@@ -278,7 +278,7 @@ Partial Class sxfrTendenciaConsumos
         StyleFormatCondition1.Appearance.Options.UseForeColor = True
         StyleFormatCondition1.Column = Me.colProductivoTendencia
         StyleFormatCondition1.Condition = DevExpress.XtraGrid.FormatConditionEnum.Greater
-        StyleFormatCondition1.Value1 = 1
+        StyleFormatCondition1.Value1 = 0
         StyleFormatCondition2.Appearance.Font = CType(resources.GetObject("resource.Font3"), System.Drawing.Font)
         StyleFormatCondition2.Appearance.ForeColor = CType(resources.GetObject("resource.ForeColor1"), System.Drawing.Color)
         StyleFormatCondition2.Appearance.Options.UseFont = True
