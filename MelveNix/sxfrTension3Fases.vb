@@ -322,11 +322,11 @@ Public Class sxfrTension3Fases
                                     ' Añadir el punto. Se redibuja después de completarlo con todas las medidas.
                                     TFA_Serie.Points.Add(New SeriesPoint(dFechaHora, dValor))
 
-                                    If IsNumeric(dr.Item(sCampoTFB)) Then dValor = CDbl(dr.Item(sCampoTFB))
+                                    If IsNumeric(dr.Item(sCampoTFB)) Then dValor = CDbl(dr.Item(sCampoTFB)) Else dValor = 0
                                     ' Añadir el punto. Se redibuja después de completarlo con todas las medidas.
                                     TFB_Serie.Points.Add(New SeriesPoint(dFechaHora, dValor))
 
-                                    If IsNumeric(dr.Item(sCampoTFC)) Then dValor = CDbl(dr.Item(sCampoTFC))
+                                    If IsNumeric(dr.Item(sCampoTFC)) Then dValor = CDbl(dr.Item(sCampoTFC)) Else dValor = 0
                                     ' Añadir el punto. Se redibuja después de completarlo con todas las medidas.
                                     TFC_Serie.Points.Add(New SeriesPoint(dFechaHora, dValor))
 
