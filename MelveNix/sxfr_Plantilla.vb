@@ -13,7 +13,6 @@ Public Class sxfr_Plantilla
         InitializeComponent()
 
         ' Agregue cualquier inicialización después de la llamada a InitializeComponent().
-        RaiseEvent AfterNew()
     End Sub
 #End Region
 
@@ -111,6 +110,8 @@ Public Class sxfr_Plantilla
     End Sub
 
     Private Sub Form_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        RaiseEvent AfterNew()
+
         PonToolTipPanelesMultimonitor(Me.ToolTipController1, Me.fbMDI)
         PonToolFadeButton(Me.ToolTipController1, Me.btnAyuda, lblAyuda_Caption.Text, lblAyuda_Text.Text)
 
