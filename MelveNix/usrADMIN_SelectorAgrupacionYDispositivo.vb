@@ -141,8 +141,8 @@ Public Class usrADMIN_SelectorAgrupacionYDispositivo
 
                 If value > 0 Then
                     iIDCliente = value
-                    ' Assigning EditValue does not run ClienteCambiado, so the group list is not
-                    ' reloaded and IDCliente_Changed is not raised.
+                    ' Assigning EditValue does not run ClienteCambiado, so the groups are reloaded and
+                    ' IDCliente_Changed is raised below.
                     lueClientes.EditValue = iIDCliente
 
                     Dim drvCliente As DataRowView = lueClientes.GetSelectedDataRow
@@ -150,6 +150,10 @@ Public Class usrADMIN_SelectorAgrupacionYDispositivo
                     If drvCliente IsNot Nothing Then
                         sCliente = drvCliente.Item("Cliente")
                     End If
+
+                    dtGROUPS = ADMIN_COMM_GET_Groups(iIDCliente)
+                    lbcAgrupaciones.DataSource = dtGROUPS
+                    RaiseEvent IDCliente_Changed(iIDCliente)
                 End If
 
             End If
@@ -404,6 +408,7 @@ Public Class usrADMIN_SelectorAgrupacionYDispositivo
                 lbcAgrupaciones.SelectedValue = iSelected
             End If
         End If
+        fADMIN_FRM_DatosAgrupacion.Dispose()
 
     End Sub
 
@@ -438,7 +443,7 @@ Public Class usrADMIN_SelectorAgrupacionYDispositivo
 
         End If
 
-        fADMIN_FRM_VincularDispositivo.Close()
+        fADMIN_FRM_VincularDispositivo.Dispose()
     End Sub
 
     Private Sub sbtDISP_Eliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sbtDISP_Eliminar.Click
@@ -472,12 +477,14 @@ Public Class usrADMIN_SelectorAgrupacionYDispositivo
         '|| Se abre ventana para asociar acciones automaticas a 1 cliente con independencia de las agrupaciones.
         Dim fACCIONES As New frmADMIN_Acciones(iIDCliente, sCliente)
         fACCIONES.ShowDialog()
+        fACCIONES.Dispose()
     End Sub
 
     Private Sub sbtGROUP_Alertas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sbtGROUP_Alertas.Click
 
         Dim fADMIN_FRM_Alertas As New frmADMIN_Alertas(iIDCliente, sCliente, iIDAgrupacion, sAgrupacion)
         fADMIN_FRM_Alertas.ShowDialog()
+        fADMIN_FRM_Alertas.Dispose()
 
     End Sub
 
