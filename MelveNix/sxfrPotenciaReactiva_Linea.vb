@@ -416,17 +416,21 @@ Public Class sxfrPotenciaReactiva_Linea
                                 Call PintaLineaAlFinal()
 
                                 ' The Y scale is taken from every numeric row in the copied table,
-                                ' not only the points still visible. The -1 start makes the first
+                                ' not only the points still visible. bMinAsignado makes the first
                                 ' numeric value become the minimum. A negative minimum is clamped
                                 ' to 0, so the axis never starts below zero.
                                 Dim dMAX As Double = 0
                                 Dim dMIN As Double = -1
+                                Dim bMinAsignado As Boolean = False
                                 Dim dVal As Double = 0
                                 For Each drow As DataRow In dtMedidas.Rows
                                     If IsNumeric(drow.Item(sVALOR_A_MOSTRAR)) Then
                                         dVal = drow.Item(sVALOR_A_MOSTRAR)
 
-                                        If dMIN < 0 Then dMIN = dVal
+                                        If Not bMinAsignado Then
+                                            dMIN = dVal
+                                            bMinAsignado = True
+                                        End If
                                         If dVal > dMAX Then dMAX = dVal
                                         If dVal < dMIN Then dMIN = dVal
                                     End If
