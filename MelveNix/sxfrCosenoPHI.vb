@@ -343,15 +343,17 @@ Public Class sxfrCosenoPHI
 
                             Dim dValorMaximoSistemaExtendido As Double = 0
                             Dim dValorMinimoSistemaExtendido As Double = -1
+                            Dim bMinimoAsignado As Boolean = False
                             Dim dValorRow As Double = 0
                             For Each dtRowDispositivo As DataRow In dtValorTotal.Rows
 
                                 If IsNumeric(dtRowDispositivo.Item(sVALOR_A_MOSTRAR)) Then
                                     dValorRow = CType(dtRowDispositivo.Item(sVALOR_A_MOSTRAR), Double)
-                                    ' -1 marks that no value has been seen yet, so the first
+                                    ' bMinimoAsignado marks that a value has been seen, so the first
                                     ' numeric value becomes the minimum.
-                                    If dValorMinimoSistemaExtendido < 0 Then
+                                    If Not bMinimoAsignado Then
                                         dValorMinimoSistemaExtendido = dValorRow
+                                        bMinimoAsignado = True
                                     End If
                                     If dValorRow > dValorMaximoSistemaExtendido Then
                                         dValorMaximoSistemaExtendido = dValorRow
