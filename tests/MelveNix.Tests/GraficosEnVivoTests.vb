@@ -140,6 +140,24 @@ Public Class GraficosEnVivoTests
         End Try
     End Sub
 
+    ' A reading with no load (P = 0, cost 0): the cost per kWh shows 0, not NaN.
+    <Fact>
+    Public Sub Mediciones_SinCarga_CosteKWHACero()
+        CrearTablaMedidas_ParaColeccion("78")
+        Dim f As New sxfrMedidas With {.IDAgrupacion = 78}
+        Try
+            ProcesaPaquete("ID=78;VALUE=MEASURES;FECHAHORA=2026-12-01 10:10:00;PACTIVA=0;PAPARENTE=0;PREACTIVA=0;PHI=1;" &
+                           "CFA=0;CFB=0;CFC=0;TFA=230;TFB=231;TFC=229;COSTE=0" & vbCrLf, fMainForm)
+            f.Show()
+            Assert.True(Esperar(Function() f.lblValue_FechaHora.Text = New Date(2026, 12, 1, 10, 10, 0).ToString(FMT_FECHA_Y_HORA_Y_SEGUNDO), 5000))
+            Assert.Equal(0.0.ToString(FMT_FormatoNumeroUSA_5DEC) & " " & FMT_Moneda_Simbolo & "/kWh", f.lblValue_CosteKW.Text)
+        Finally
+            f.Close()
+            cllPidiendo_Medidas.Remove("78")
+            cllDispositivos.Remove("78")
+        End Try
+    End Sub
+
     <Fact>
     Public Sub GastoInstantaneo_DibujaElCosteRecibido_PotenciaPorPrecio()
         Dim r = AbrirYLeer(Of sxfrGastoInstantaneo_Linea)("GI", "Valores")
@@ -282,6 +300,11 @@ Public Class GraficosEnVivoTests
             Assert.Equal(0.0, CDbl(r("PReactiva"))) ' negative readings are stored as 0
             Assert.Equal(10 * 230 / 1000 * 0.8, CDbl(r("PFA")), 6)
             Assert.Equal((10 * 230 + 20 * 231 + 30 * 229) / 1000 * 0.8 / 3, CDbl(r("PF")), 6)
+            ' A negative cos phi keeps its size: phase power with |cos phi| (0.5), not with 1.
+            ProcesaPaquete("ID=77;VALUE=MEASURES;FECHAHORA=2026-12-01 10:10:05;PACTIVA=12.5;PAPARENTE=15;PREACTIVA=3;PHI=-0.5;" &
+                           "CFA=10;CFB=20;CFC=30;TFA=230;TFB=231;TFC=229;COSTE=1.5" & vbCrLf, fMainForm)
+            t = cllPidiendo_Medidas("77")
+            Assert.Equal(10 * 230 / 1000 * 0.5, CDbl(t.Rows(t.Rows.Count - 1)("PFA")), 6)
         Finally
             cllPidiendo_Medidas.Remove("77")
             cllDispositivos.Remove("77")
