@@ -242,6 +242,27 @@ Public Class GraficosEnVivoTests
         End Try
     End Sub
 
+    ' A buffered row without phase B and C readings: both are drawn at 0, not at phase A's value.
+    <Fact>
+    Public Sub PorFase_FaseSinLectura_SeDibujaACero()
+        Dim dt As DataTable = CrearTablaMedidas_ParaColeccion("79")
+        Try
+            Dim dr = dt.NewRow
+            dr("FechaHoraReal") = New Date(2026, 12, 1, 10, 0, 0)
+            dr("CFA") = 10 : dr("TFA") = 230
+            dt.Rows.Add(dr)
+            For Each f As Form In {New sxfrCorriente3Fases With {.IDDispositivo = 79}, New sxfrTension3Fases With {.IDDispositivo = 79}}
+                f.Show()
+                Dim ch = Grafico(f)
+                Assert.True(Esperar(Function() ch.Series("FaseC").Points.Count > 0, 5000))
+                f.Close()
+                Assert.Equal({0.0, 0.0}, {ch.Series("FaseB").Points(0).Values(0), ch.Series("FaseC").Points(0).Values(0)})
+            Next
+        Finally
+            cllPidiendo_Medidas.Remove("79")
+        End Try
+    End Sub
+
     <Fact>
     Public Sub PotenciasPorFase_CorrientePorTensionYMedia()
         Dim r = AbrirYLeer(Of sxfrPotencias3Fases)("P3F", "FaseA", "FaseB", "FaseC", "Media")
