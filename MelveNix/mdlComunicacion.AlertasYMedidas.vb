@@ -80,7 +80,7 @@ Partial Module mdlComunicacion
                     ' Drops one trailing separator so Split does not leave a final empty piece.
                     ' The two-character comparison can only match when MYSQL_FinRegistro is one
                     ' character long.
-                    If sRegistros.Substring(sRegistros.Length - 2) = ";" & MYSQL_FinRegistro Then
+                    If sRegistros.Length >= 2 AndAlso sRegistros.Substring(sRegistros.Length - 2) = ";" & MYSQL_FinRegistro Then
                         sRegistros = sRegistros.Substring(0, sRegistros.Length - 2)
                     End If
 
@@ -164,8 +164,8 @@ Partial Module mdlComunicacion
             ' the configured customer.
             textoWho = AnexaAComunicacion(textoWho, "IDCUST", cAppConfig.ID.ToString)
             textoWho = AnexaAComunicacion(textoWho, "ID", IDAgrupacion.ToString)
-            textoWho = AnexaAComunicacion(textoWho, "GET_DATEINI", dDesde.ToString("yyyy/MM/dd"))
-            textoWho = AnexaAComunicacion(textoWho, "GET_DATEFIN", dHasta.ToString("yyyy/MM/dd"))
+            textoWho = AnexaAComunicacion(textoWho, "GET_DATEINI", dDesde.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
+            textoWho = AnexaAComunicacion(textoWho, "GET_DATEFIN", dHasta.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
 
             ' At most two sends. A "LOG=NOK" reply triggers a fresh login and one resend. If the
             ' second reply is still "LOG=NOK", the loop ends with that text, which is shorter than
@@ -234,7 +234,7 @@ Partial Module mdlComunicacion
                         End Try
                     End If
 
-                    If sRegistros.Substring(sRegistros.Length - 2) = ";" & MYSQL_FinRegistro Then
+                    If sRegistros.Length >= 2 AndAlso sRegistros.Substring(sRegistros.Length - 2) = ";" & MYSQL_FinRegistro Then
                         sRegistros = sRegistros.Substring(0, sRegistros.Length - 2)
                     End If
 
@@ -354,7 +354,7 @@ Partial Module mdlComunicacion
             textoWho = AnexaAComunicacion(textoWho, "COMMID", PROP_IDComunicacion.ToString)
             textoWho = AnexaAComunicacion(textoWho, "IDCUST", cAppConfig.ID.ToString)
             textoWho = AnexaAComunicacion(textoWho, "ID", IDAgrupacion.ToString)
-            textoWho = AnexaAComunicacion(textoWho, "FROM", dDesde.ToString("yyyy/MM/dd HH:mm:ss"))
+            textoWho = AnexaAComunicacion(textoWho, "FROM", dDesde.ToString("yyyy/MM/dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture))
             textoWho = AnexaAComunicacion(textoWho, "MIN", iMinutos.ToString)
 
             strHead = "TABLE" & "=" & "MEASURES" & ";"
@@ -416,7 +416,7 @@ Partial Module mdlComunicacion
                         End Try
                     End If
 
-                    If sRegistros.Substring(sRegistros.Length - 2) = ";" & MYSQL_FinRegistro Then
+                    If sRegistros.Length >= 2 AndAlso sRegistros.Substring(sRegistros.Length - 2) = ";" & MYSQL_FinRegistro Then
                         sRegistros = sRegistros.Substring(0, sRegistros.Length - 2)
                     End If
 
@@ -674,7 +674,7 @@ Partial Module mdlComunicacion
                     End If
 
 
-                    If sRegistros.Substring(sRegistros.Length - 2) = ";" & MYSQL_FinRegistro Then
+                    If sRegistros.Length >= 2 AndAlso sRegistros.Substring(sRegistros.Length - 2) = ";" & MYSQL_FinRegistro Then
                         sRegistros = sRegistros.Substring(0, sRegistros.Length - 2)
                     End If
 
