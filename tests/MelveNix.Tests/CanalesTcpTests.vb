@@ -68,9 +68,14 @@ Public Class CanalesTcpTests
         ConectarCanalPermanente(Escuchar(Sub(s)
                                              Enviar(s, "LOG=OK;COMMID=77" & vbCrLf)
                                              listo.Wait(5000)
+                                             ' The next push begins with a line break.
+                                             Enviar(s, vbLf & "LOG=OK;COMMID=79" & vbCrLf)
+                                             Thread.Sleep(2000)
                                          End Sub))
         Try
             Assert.True(Esperar(Function() PROP_IDComunicacion = 77))
+            listo.Set()
+            Assert.True(Esperar(Function() PROP_IDComunicacion = 79))
         Finally
             listo.Set()
             fMainForm.tcpCliente.Close()
