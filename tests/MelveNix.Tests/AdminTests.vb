@@ -663,17 +663,22 @@ Public Class AdminTests
             Dim q As sxfrADMIN_AlertasQH = Abierto(Of sxfrADMIN_AlertasQH)()
             Assert.Equal(Filas(s, "qhalertdefs").Where(Function(r) r("CustomerID") = "10").Select(Function(r) r("AlertName")), Textos(q.grdDefinicionAlertas.DataSource, "AlertName"))
 
+            Dim bSinValor As Boolean = True
             AlAbrirse(Of frmADMIN_AlertasQH_Wizard)(Sub(w)
                                                          w.txtNombre.Text = "Climatizacion alta"
                                                          w.txtDescripcion.Text = "Climatizacion por encima de 40 kW"
                                                          w.lueTipoAlerta.EditValue = 1
                                                          w.lueAgrupaciones.EditValue = 103
                                                          w.lueVariable.EditValue = "PAC"
-                                                         w.txtValor.Text = "40"
                                                          w.speRegistrosContinuos.Text = "3"
+                                                         ' With no value the wizard does not finish.
                                                          Avanzar(w, 4)
+                                                         bSinValor = (w.DialogResult = DialogResult.OK)
+                                                         w.txtValor.Text = "40"
+                                                         Avanzar(w, 1)
                                                      End Sub)
             q.sbtDefinicion_Añadir.PerformClick()
+            Assert.False(bSinValor)
             Dim nueva = Fila(s, "qhalertdefs", "AlertName", "Climatizacion alta")
             Assert.Equal({"10", "1", "103", "PAC", "40", "3"}, {nueva("CustomerID"), nueva("AlertType"), nueva("GroupID"), nueva("Variable"), nueva("AlertValue"), nueva("MinimumContinuousQH")})
             Dim dt As DataTable = q.grdDefinicionAlertas.DataSource
