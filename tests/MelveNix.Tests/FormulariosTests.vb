@@ -83,6 +83,21 @@ Public Class FormulariosTests
             frmA.sbtMOD_Editar.PerformClick()
             Assert.Equal({"06:00-21:45"}, COMM_GET_DatosDeModelo(1).Tables("HORAS").Rows.Cast(Of DataRow).Select(Function(r) CDate(r("HoraDesde")).ToString("HH:mm") & "-" & CDate(r("HoraHasta")).ToString("HH:mm")))
 
+            ' A save the server refuses (the model was removed meanwhile) keeps the editor open, with a warning.
+            Dim bAbierto As Boolean = False
+            AlAbrirse(Of frmADMIN_Modelo)(Sub(m)
+                                              EXEC_Modelo_Eliminar(2)
+                                              For Each r As DialogResult In {DialogResult.Yes, DialogResult.OK}
+                                                  AlAbrirse(Of Form)(Sub(q) q.DialogResult = r, Function(q) q.GetType.Name = "MessageBoxForm" AndAlso q.DialogResult = DialogResult.None)
+                                              Next
+                                              m.sbtGuardar.PerformClick()
+                                              bAbierto = m.Visible
+                                              m.Close()
+                                          End Sub)
+            frmA.grvModelos.FocusedRowHandle = 1
+            frmA.sbtMOD_Editar.PerformClick()
+            Assert.True(bAbierto)
+
             frmA.Close()
         End Using
     End Sub
