@@ -67,7 +67,7 @@ Public Class frmADMIN_SeleccionarPlantillaTarifas
         ' choice.
         If IsNumeric(sID) Then
             _IDTarifa = CInt(sID)
-            _Desde = dteDesde.DateTime.Date
+            If dteDesde.EditValue IsNot Nothing Then _Desde = dteDesde.DateTime.Date
             _Nombre = txtNombre.Text.Trim
             Me.Close()
         Else

@@ -151,7 +151,9 @@ Public Class frmADMIN_VincularDispositivo
 
     Private Sub dteFechaDeVinculo_EditValueChanged(sender As Object, e As EventArgs) Handles dteFechaDeVinculo.EditValueChanged
         ' The time is dropped, so Fecha is always midnight.
-        _Fecha = Me.dteFechaDeVinculo.DateTime.Date
+        If Me.dteFechaDeVinculo.EditValue IsNot Nothing Then
+            _Fecha = Me.dteFechaDeVinculo.DateTime.Date
+        End If
     End Sub
 
 #End Region
