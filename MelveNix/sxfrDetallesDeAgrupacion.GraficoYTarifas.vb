@@ -212,23 +212,21 @@ Partial Public Class sxfrDetallesDeAgrupacion
 
                     iIDQHDesde = QH_Desde_Hora(dAnt)
                     iIDQHHasta = QH_Desde_Hora(dFechaHora)
-                    ' The swap comes before the zero check. A franja whose end maps to 0 and whose
-                    ' start maps to a later index is painted from 0 up to that start. Only when
-                    ' both ends map to 0 does the range widen to 0..95.
+                    ' An end index of 0 (midnight) is the end of the day, the last quarter hour, 95,
+                    ' so a row with both ends at 0 covers the whole day. The loop below includes
+                    ' both ends, so this paints the franja through the end of the day.
+                    If iIDQHHasta = 0 Then iIDQHHasta = 95
                     If iIDQHDesde > iIDQHHasta Then
                         Dim i1 As Integer = iIDQHDesde
                         iIDQHDesde = iIDQHHasta
                         iIDQHHasta = i1
                     End If
-                    ' An end index of 0 is taken as the last quarter hour, 95. The loop below
-                    ' includes both ends, so this paints the franja through the end of the day.
-                    If iIDQHHasta = 0 Then iIDQHHasta = 95
                     For iIndex As Integer = iIDQHDesde To iIDQHHasta
                         With dtModeloDia.Rows(iIndex)
                             .Item("IDNivel") = dr.Item("IDNivel")
                             .Item("NombreNivel") = dr.Item("Descripcion")
                             .Item("KWNivel") = dNivelHastaFranja
-                            .Item("Color") = cColorQH
+                            .Item("Color") = cColorQH.ToArgb().ToString("X8").Substring(2)
                         End With
                         dKW(iIndex) = dNivelHastaFranja
                         cColores(iIndex) = cColorQH
