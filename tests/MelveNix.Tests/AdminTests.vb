@@ -198,6 +198,9 @@ Public Class AdminTests
                 f.sbtGuardar.PerformClick()
                 Assert.Null(Fila(s, "fiscal", "IDDEV", "1"))
                 Assert.True(f.sbtEditar.Visible)
+                ' A meter of another customer, as "go to device" of the tariff windows opens it: its customer's groups.
+                f.CargaDispositivo(5, 20, 105)
+                Assert.Equal({"5", "20"}, {f.lblID.Text, CStr(f.IDClienteSeleccionado)})
             End Using
         End Sub)
     End Sub
@@ -607,6 +610,8 @@ Public Class AdminTests
             Assert.Equal({"Linea de Produccion"}, Textos(g.grdDispositivos.DataSource, "NAME"))
             AlAbrirse(Of frmADMIN_VincularTarifa)(Sub(v)
                                                        CType(v.grdTarifas.MainView, DevExpress.XtraGrid.Views.Grid.GridView).FocusedRowHandle = Array.IndexOf(Textos(v.grdTarifas.DataSource, "NAME"), "Norte 3.0TD")
+                                                       ' A cleared date keeps the date it held.
+                                                       v.dteFechaDeVinculo.EditValue = Nothing
                                                        v.sbtVincular.PerformClick()
                                                    End Sub)
             g.sbtTAR_Agregar.PerformClick()
