@@ -326,6 +326,10 @@ Public Class GraficosEnVivoTests
                            "CFA=10;CFB=20;CFC=30;TFA=230;TFB=231;TFC=229;COSTE=1.5" & vbCrLf, fMainForm)
             t = cllPidiendo_Medidas("77")
             Assert.Equal(10 * 230 / 1000 * 0.5, CDbl(t.Rows(t.Rows.Count - 1)("PFA")), 6)
+            ' A history table past 300 rows keeps the newest 300.
+            ProcesaPaquete("TABLE=MEASURES;FECHAHORAREAL;PACTIVA;PAPARENTE;PREACTIVA;PHI;CFA;CFB;CFC;TFA;TFB;TFC;COSTE;~;" & String.Join(MYSQL_FinRegistro,
+                Enumerable.Range(1, 300).Select(Function(i) New Date(2026, 12, 2).AddMinutes(i).ToString("yyyy-MM-dd HH:mm:ss") & ";1;1;1;1;1;1;1;1;1;1;1")) & ";ENDTABLE=MEASURES;IDDEV=77" & vbCrLf, fMainForm)
+            Assert.Equal(New Date(2026, 12, 2, 0, 1, 0), CDate(CType(cllPidiendo_Medidas("77"), DataTable).Rows(0)("FechaHoraReal")))
         Finally
             cllPidiendo_Medidas.Remove("77")
             cllDispositivos.Remove("77")
@@ -429,6 +433,13 @@ Public Class EnergiaDiariaTests
             ' The next day, set in the date editor.
             f.dteFecha.DateTime = DIA.AddDays(1)
             Assert.Equal(DiaDe(DIA.AddDays(1), 1).Select(Function(x) Math.Round(x, 4)).ToArray, Reales(f))
+            ' An hour box emptied and left keeps the hour range.
+            Dim rango = f.rtcHoras.Value
+            For Each txt In {f.txtGND_Desde, f.txtGND_Hasta}
+                txt.Text = ""
+                GetType(Control).GetMethod("OnLostFocus", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(txt, {EventArgs.Empty})
+            Next
+            Assert.Equal({rango.Minimum, rango.Maximum}, {f.rtcHoras.Value.Minimum, f.rtcHoras.Value.Maximum})
         Finally
             f.Close()
         End Try
