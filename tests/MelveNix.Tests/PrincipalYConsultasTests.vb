@@ -328,6 +328,7 @@ Public Class PrincipalYConsultasTests
             Dim dt As DataTable = f.grdAlertas.DataSource
             Assert.NotEmpty(l)
             Assert.Equal(l.ToArray, dt.Rows.Cast(Of DataRow).Select(Function(r) CDate(r("From"))).ToArray)
+            Assert.Equal(Global.MelveNix.My.Resources.UserMessages.DATA_ALERTAS_VAR_PAC, dt.Rows(0)("Variable"))
             ' A range across a month's end, shorter than a month, stays as asked.
             f.dteDesde.DateTime = #11/28/2026#
             f.dteHasta.DateTime = #12/2/2026#
