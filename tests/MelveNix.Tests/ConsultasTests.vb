@@ -504,6 +504,10 @@ Public Class ConsultasTests
             f.sbtExportar.PerformClick()
             Assert.Equal(24, File.ReadAllLines(Path.Combine(sRuta, "P1_1234_20261208_" & Today.ToString("yyyyMMdd") & ".1")).Length)
             f.rgpFormatoFichero.EditValue = "XML"
+            ' Export of all with the selector cancelled leaves adding devices to the temporal closure enabled.
+            AlAbrirse(Of sxfrSelectorDeClientes)(Sub(d) d.DialogResult = DialogResult.Cancel)
+            f.sbtExportarTodos.PerformClick()
+            Assert.True(f.sbtAñadirDispositivo_Temporal.Enabled)
 
             ' Every fiscal meter of the customers chosen in the selector (customer 10 comes checked), into a new folder.
             AlAbrirse(Of sxfrSelectorDeClientes)(Sub(d)
