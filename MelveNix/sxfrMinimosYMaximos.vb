@@ -374,11 +374,12 @@ Public Class sxfrMinimosYMaximos
                     ' series moves y2 down to the probe, and anything else moves y1 up. The loop
                     ' stops once the span reaches 1 or the series is hit.
                     Dim y As Integer = y1 + CInt(Fix(halfDistance * 0.62 + 0.5))
-                    ' CalcHitInfo needs runtime hit testing, which is switched off again right
-                    ' after the call.
+                    ' CalcHitInfo needs runtime hit testing, which is set back to its prior state
+                    ' right after the call.
+                    Dim bHitTestingPrevio As Boolean = Me.ChartControl.RuntimeHitTesting
                     Me.ChartControl.RuntimeHitTesting = True
                     Dim hi As DevExpress.XtraCharts.ChartHitInfo = Me.ChartControl.CalcHitInfo(New System.Drawing.Point(e.HitInfo.HitPoint.X, y))
-                    Me.ChartControl.RuntimeHitTesting = False
+                    Me.ChartControl.RuntimeHitTesting = bHitTestingPrevio
 
                     If hi.Series Is serieSeleccionada AndAlso hi.InSeries Then
                         DrawPoint(hi)
@@ -435,9 +436,10 @@ Public Class sxfrMinimosYMaximos
                     ' is at 124. A hit on another series narrows from below and a miss narrows
                     ' from above.
                     Dim y As Integer = y1 + CInt(Fix(halfDistance * 0.62 + 0.5))
+                    Dim bHitTestingPrevio As Boolean = Me.ChartControl.RuntimeHitTesting
                     Me.ChartControl.RuntimeHitTesting = True
                     Dim hi As DevExpress.XtraCharts.ChartHitInfo = Me.ChartControl_Dia.CalcHitInfo(New System.Drawing.Point(e.HitInfo.HitPoint.X, y))
-                    Me.ChartControl.RuntimeHitTesting = False
+                    Me.ChartControl.RuntimeHitTesting = bHitTestingPrevio
 
                     If hi.Series Is serieSeleccionada AndAlso hi.InSeries Then
                         DrawPoint_Dia(hi)

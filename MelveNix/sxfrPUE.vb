@@ -642,11 +642,12 @@ Public Class sxfrPUE
                         iDif = iAltura - iY
                         Dim iCentro As Integer = iY + CInt(Fix(iDif * 0.62 + 0.5))
 
-                        ' Runtime hit testing is switched on only around this single CalcHitInfo
-                        ' call.
+                        ' Runtime hit testing is switched on around this single CalcHitInfo call, then
+                        ' set back to its prior state.
+                        Dim bHitTestingPrevio As Boolean = ChartControl.RuntimeHitTesting
                         ChartControl.RuntimeHitTesting = True
                         Dim chi2 As ChartHitInfo = ChartControl.CalcHitInfo(New Point(e.HitInfo.HitPoint.X, iCentro)) ' The new hit-test.
-                        ChartControl.RuntimeHitTesting = False
+                        ChartControl.RuntimeHitTesting = bHitTestingPrevio
                         If chi2.Series Is srSerie AndAlso chi2.InSeries Then
                             DrawPoint(chi2)
                             Exit While
