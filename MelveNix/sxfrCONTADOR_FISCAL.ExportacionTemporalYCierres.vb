@@ -286,7 +286,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
                         If My.Computer.FileSystem.FileExists(sNombreFichero) Then My.Computer.FileSystem.DeleteFile(sNombreFichero)
                         My.Computer.FileSystem.WriteAllText(sNombreFichero, String.Empty, False)
 
-                        Dim sw As New System.IO.StreamWriter(sNombreFichero, True, System.Text.Encoding.Default)
+                        Dim sw As New System.IO.StreamWriter(sNombreFichero, True, New System.Text.UTF8Encoding(False))
 
                         sw.WriteLine("<?xml version=""1.0"" encoding=""UTF-8"" ?>")
                         sw.WriteLine(vbTab & "<CIERRES>")
@@ -300,7 +300,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
                                 If COLUMN.ColumnName = "INICIOFACTURACION" Or COLUMN.ColumnName = "CODPARTICIPANTE" Then bValido = False
                                 If bValido Then
                                     sw.Write(vbTab & vbTab & vbTab & "<" & COLUMN.ColumnName & ">")
-                                    sw.Write(rCierre.Item(COLUMN.ColumnName))
+                                    sw.Write(System.Security.SecurityElement.Escape(rCierre.Item(COLUMN.ColumnName).ToString()))
                                     sw.WriteLine("</" & COLUMN.ColumnName & ">")
                                 End If
 
@@ -329,7 +329,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
                                     If My.Computer.FileSystem.FileExists(sNombreFichero) Then My.Computer.FileSystem.DeleteFile(sNombreFichero)
                                     My.Computer.FileSystem.WriteAllText(sNombreFichero, String.Empty, False)
 
-                                    Dim swCurvas As New System.IO.StreamWriter(sNombreFichero, True, System.Text.Encoding.Default)
+                                    Dim swCurvas As New System.IO.StreamWriter(sNombreFichero, True, New System.Text.UTF8Encoding(False))
 
                                     swCurvas.WriteLine("<?xml version=""1.0"" encoding=""UTF-8"" ?>")
                                     swCurvas.WriteLine(vbTab & "<CURVAS>")
@@ -338,7 +338,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
                                         swCurvas.WriteLine(vbTab & vbTab & "<CURVA>")
                                         For Each COLUMN As DataColumn In dtCurvasTEMPORALES.Columns
                                             swCurvas.Write(vbTab & vbTab & vbTab & "<" & COLUMN.ColumnName & ">")
-                                            swCurvas.Write(rCurva.Item(COLUMN.ColumnName))
+                                            swCurvas.Write(System.Security.SecurityElement.Escape(rCurva.Item(COLUMN.ColumnName).ToString()))
                                             swCurvas.WriteLine("</" & COLUMN.ColumnName & ">")
                                         Next
                                         swCurvas.WriteLine(vbTab & vbTab & "</CURVA>")
