@@ -108,6 +108,7 @@ Public Class ConsultasTests
             Dim r As DataRow = dt.Select("FH='2026-12-03'")(0)
             Assert.Equal(Suma(5, #12/3/2026#, #12/4/2026#), CDbl(r("Energia")), 2)
             Assert.Equal(Coste20(5, #12/3/2026#), CDbl(r("Coste")), 2)
+            Assert.Equal(0.25 * Suma(5, #12/3/2026#, #12/4/2026#), CDbl(r("CO2")), 2) ' 0.25 kg a kWh (devices.tsv)
 
             f.cmbMes.SelectedIndex = 10
             dt = Tabla(f.grdConsumos)
