@@ -393,6 +393,7 @@ Public Class OtrosTests
                 Assert.Equal("en", IDIOMA_EN_LOGIN)
                 Assert.Equal("1,234.50", String.Format(FMT_FormatString_Numero_2DEC, 1234.5))
                 Assert.Equal("12/31/2026", #12/31/2026#.ToString(FMT_FECHA))
+                Assert.StartsWith("12/31/2026 ", String.Format(FMT_FormatString_FECHA_Y_HORA, #12/31/2026#))
                 fLogin.btnValidar.PerformClick()
                 Assert.True(fLogin.OK)
 
