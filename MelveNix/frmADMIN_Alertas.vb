@@ -699,8 +699,8 @@ Public Class frmADMIN_Alertas
         sComando = AnexaAComunicacion(sComando, "SET_DESCRIP", txtDescripcion.Text)
         ' In .NET the "/" of a custom date format is replaced by the current culture's date
         ' separator, so the separator sent follows the machine's culture.
-        sComando = AnexaAComunicacion(sComando, "SET_DIAINICIO", CDate(dtpFechaInicio.Text).ToString("yyyy/MM/dd"))
-        sComando = AnexaAComunicacion(sComando, "SET_DIAFIN", CDate(dtpFechaFin.Text).ToString("yyyy/MM/dd"))
+        sComando = AnexaAComunicacion(sComando, "SET_DIAINICIO", CDate(dtpFechaInicio.Text).ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
+        sComando = AnexaAComunicacion(sComando, "SET_DIAFIN", CDate(dtpFechaFin.Text).ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
         sComando = AnexaAComunicacion(sComando, "SET_HORAINICIO", cmbHoraInicio.Text)
         sComando = AnexaAComunicacion(sComando, "SET_HORAFIN", cmbHoraFin.Text)
         sComando = AnexaAComunicacion(sComando, "SET_MINUTOINICIO", cmbMinutoInicio.Text)
@@ -816,7 +816,7 @@ Public Class frmADMIN_Alertas
         ' later.
         If iIDAlerta > 0 Then
             If IsDate(dtpExcepcion.Text) Then
-                If SET_Alertas_Dias_Añadir(CDate(dtpExcepcion.Text).ToString("yyyy/MM/dd")) Then
+                If SET_Alertas_Dias_Añadir(CDate(dtpExcepcion.Text).ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture)) Then
                     lstExcepciones.Items.Add(dtpExcepcion.Text)
                 End If
             End If
@@ -880,7 +880,7 @@ Public Class frmADMIN_Alertas
         Dim sRespuesta As String = ""
         sComando = AnexaAComunicacion("ACTION", "AD_EXEC_ALERT_DAY_REMOVE")
         sComando = AnexaAComunicacion(sComando, "SET_IDALERT", iIDAlerta.ToString)
-        sComando = AnexaAComunicacion(sComando, "SET_DAY", CDate(lstExcepciones.SelectedItem).ToString("yyyy/MM/dd"))
+        sComando = AnexaAComunicacion(sComando, "SET_DAY", CDate(lstExcepciones.SelectedItem).ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
         sComando = AnexaAComunicacion(sComando, "COMMID", PROP_IDComunicacion.ToString)
         sRespuesta = COMM_GET_Envio_SINCRONO(sComando, OPC_EsperaComunicacion)
 

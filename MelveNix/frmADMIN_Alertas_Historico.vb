@@ -64,8 +64,8 @@ Public Class frmADMIN_Alertas_Historico
         strNombre = AnexaAComunicacion(strNombre, "GET_IDGROUP", iIDAgrupacion.ToString)
         ' Only the date part is sent, so the times on the pickers are ignored. In a custom format
         ' "/" is the current culture's date separator.
-        strNombre = AnexaAComunicacion(strNombre, "GET_DATEINI", dateInicio.ToString("yyyy/MM/dd"))
-        strNombre = AnexaAComunicacion(strNombre, "GET_DATEFIN", dateFin.ToString("yyyy/MM/dd"))
+        strNombre = AnexaAComunicacion(strNombre, "GET_DATEINI", dateInicio.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
+        strNombre = AnexaAComunicacion(strNombre, "GET_DATEFIN", dateFin.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
         strNombre = AnexaAComunicacion(strNombre, "COMMID", PROP_IDComunicacion.ToString)
         strRespuesta = COMM_GET_Envio_SINCRONO(strNombre, OPC_EsperaComunicacion)
 
@@ -85,8 +85,8 @@ Public Class frmADMIN_Alertas_Historico
 
         strNombre = AnexaAComunicacion("ACTION", "AD_GET_ALERT_HISTORIC")
         strNombre = AnexaAComunicacion(strNombre, "GET_IDALERT", iIDAlerta.ToString)
-        strNombre = AnexaAComunicacion(strNombre, "GET_DATEINI", dateInicio.ToString("yyyy/MM/dd"))
-        strNombre = AnexaAComunicacion(strNombre, "GET_DATEFIN", dateFin.ToString("yyyy/MM/dd"))
+        strNombre = AnexaAComunicacion(strNombre, "GET_DATEINI", dateInicio.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
+        strNombre = AnexaAComunicacion(strNombre, "GET_DATEFIN", dateFin.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
         strNombre = AnexaAComunicacion(strNombre, "COMMID", PROP_IDComunicacion.ToString)
         strRespuesta = COMM_GET_Envio_SINCRONO(strNombre, OPC_EsperaComunicacion)
 

@@ -830,16 +830,15 @@ Module mdlADMIN_Comunicaciones
                                 ' FechaHoraAnterior is not compared.
                                 If MaxPActivaFechaHoraAnterior.Year = 1 Then
                                     FechaHoraAnterior = FechaHoraActual
-                                    ' In a custom format, "/" is replaced by the current culture's
-                                    ' date separator, so this text uses "/" only under cultures
-                                    ' whose separator is "/".
-                                    sValue = FechaHoraAnterior.ToString("yyyy/MM/dd HH:mm")
+                                    ' In a custom format, "/" is replaced by the culture's date
+                                    ' separator, so the invariant culture keeps "/" in any culture.
+                                    sValue = FechaHoraAnterior.ToString("yyyy/MM/dd HH:mm", System.Globalization.CultureInfo.InvariantCulture)
                                 Else
                                     Dim tsTimeSpan As New TimeSpan(0, 15, 0)
                                     Dim dAuxDate As Date = FechaHoraAnterior + tsTimeSpan
                                     If FechaHoraActual <> dAuxDate Then
                                         FechaHoraAnterior = FechaHoraActual
-                                        sValue = FechaHoraAnterior.ToString("yyyy/MM/dd HH:mm")
+                                        sValue = FechaHoraAnterior.ToString("yyyy/MM/dd HH:mm", System.Globalization.CultureInfo.InvariantCulture)
                                     Else
                                         sValue = "" 'IDs que hayan dado el salto por no haber tenido en cuenta el DayLightSavingTime
                                     End If
@@ -866,7 +865,7 @@ Module mdlADMIN_Comunicaciones
                             Case "RANGO_DESDE"
                                 If IsDate(rRowData.Item(objGet.Nombre)) Then
                                     FechaHoraActual = CDate(rRowData.Item(objGet.Nombre))
-                                    sValue = FechaHoraActual.ToString("yyyy/MM/dd")
+                                    sValue = FechaHoraActual.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture)
                                 Else
                                     sValue = ""
                                 End If
@@ -895,7 +894,7 @@ Module mdlADMIN_Comunicaciones
                         ' wire. The table readers in this module turn "$CHR(59)" back into ";".
                         ' Numbers are not escaped.
                         If TypeName(rRowData.Item(objGet.Nombre)) = "Date" Then
-                            sValue = CDate(rRowData.Item(objGet.Nombre)).ToString("yyyy/MM/dd HH:mm:ss")
+                            sValue = CDate(rRowData.Item(objGet.Nombre)).ToString("yyyy/MM/dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)
                         ElseIf (TypeName(rRowData.Item(objGet.Nombre)) = "Double") Or (TypeName(rRowData.Item(objGet.Nombre)) = "Single") Then
                             sValue = CDbl(rRowData.Item(objGet.Nombre)).ToString
                         Else
