@@ -142,7 +142,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             GridExportWriter.WriteXls(filePath, GetExportTable())
         End Sub
 
-        ''' <summary>No job writes .xlsx (ExportarGrid offers xls, pdf, doc, html and txt); this says so.</summary>
+        ''' <summary>The program writes no .xlsx (ExportarGrid offers xls, pdf, doc, html and txt); this says so.</summary>
         Public Sub ExportToXlsx(filePath As String)
             Throw New NotSupportedException("Export to .xlsx is not available; use ExportToXls.")
         End Sub
