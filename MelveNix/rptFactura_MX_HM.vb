@@ -106,9 +106,9 @@ Public Class rptFactura_MX_HM
     Private Sub rptFactura_MX_HM_DataSourceRowChanged(sender As Object, e As DevExpress.XtraReports.UI.DataSourceRowEventArgs) Handles Me.DataSourceRowChanged
 
         Dim TOTAL_Consumo As Double = 0
-        Dim TOTAL_Gasto_Normal As Double = 0
-        Dim TOTAL_Gasto_Reducido As Double = 0
-        Dim TOTAL_Gasto_Superreducido As Double = 0
+        Dim TOTAL_Gasto_Base As Double = 0
+        Dim TOTAL_Gasto_Intermedio As Double = 0
+        Dim TOTAL_Gasto_Punta As Double = 0
 
         Dim TOTAL_Gasto_Potencia As Double = 0
 
@@ -170,13 +170,13 @@ Public Class rptFactura_MX_HM
 
         ' Each period's energy charge is rounded to cents, and a negative result is shown and
         ' summed as zero. The demand charge at 1354 is not clamped this way.
-        TOTAL_Gasto_Normal = Math.Round(DR("Consumo_Base") * DR("Precio_Base"), 2) : If TOTAL_Gasto_Normal < 0 Then TOTAL_Gasto_Normal = 0
-        TOTAL_Gasto_Reducido = Math.Round(DR("Consumo_Intermedio") * DR("Precio_Intermedio"), 2) : If TOTAL_Gasto_Reducido < 0 Then TOTAL_Gasto_Reducido = 0
-        TOTAL_Gasto_Superreducido = Math.Round(DR("Consumo_Punta") * DR("Precio_Punta"), 2) : If TOTAL_Gasto_Superreducido < 0 Then TOTAL_Gasto_Superreducido = 0
+        TOTAL_Gasto_Base = Math.Round(DR("Consumo_Base") * DR("Precio_Base"), 2) : If TOTAL_Gasto_Base < 0 Then TOTAL_Gasto_Base = 0
+        TOTAL_Gasto_Intermedio = Math.Round(DR("Consumo_Intermedio") * DR("Precio_Intermedio"), 2) : If TOTAL_Gasto_Intermedio < 0 Then TOTAL_Gasto_Intermedio = 0
+        TOTAL_Gasto_Punta = Math.Round(DR("Consumo_Punta") * DR("Precio_Punta"), 2) : If TOTAL_Gasto_Punta < 0 Then TOTAL_Gasto_Punta = 0
 
-        lblEnergiaBase_Importe.Text = String.Format(FMT_MONEY, TOTAL_Gasto_Normal)
-        lblEnergiaIntermedio_Importe.Text = String.Format(FMT_MONEY, TOTAL_Gasto_Reducido)
-        lblEnergiaPunta_Importe.Text = String.Format(FMT_MONEY, TOTAL_Gasto_Superreducido)
+        lblEnergiaBase_Importe.Text = String.Format(FMT_MONEY, TOTAL_Gasto_Base)
+        lblEnergiaIntermedio_Importe.Text = String.Format(FMT_MONEY, TOTAL_Gasto_Intermedio)
+        lblEnergiaPunta_Importe.Text = String.Format(FMT_MONEY, TOTAL_Gasto_Punta)
 
 
         lblDB.Text = String.Format(FMT_kW3, DR("DB"))
@@ -202,7 +202,7 @@ Public Class rptFactura_MX_HM
         TOTAL_Consumo = Math.Round(DR("Consumo_Base") + DR("Consumo_Intermedio") + DR("Consumo_Punta"), 3)
         ' This subtotal is the sum of the three energy charges and the demand charge. It is taken
         ' before the bonus or penalty is applied.
-        TOTAL_BaseImponible = Math.Round(TOTAL_Gasto_Normal + TOTAL_Gasto_Reducido + TOTAL_Gasto_Superreducido + TOTAL_Gasto_Potencia, 2)
+        TOTAL_BaseImponible = Math.Round(TOTAL_Gasto_Base + TOTAL_Gasto_Intermedio + TOTAL_Gasto_Punta + TOTAL_Gasto_Potencia, 2)
         lblSubTotal.Text = String.Format(FMT_MONEY, TOTAL_BaseImponible)
 
         lblBoR_Texto.Text = DR("BoR_Texto")
@@ -286,18 +286,18 @@ Public Class rptFactura_MX_HM
 
             ' Only positive charges become slices. When all three are zero the series is left
             ' empty.
-            If TOTAL_Gasto_Normal > 0 Or TOTAL_Gasto_Reducido > 0 Or TOTAL_Gasto_Superreducido > 0 Then
+            If TOTAL_Gasto_Base > 0 Or TOTAL_Gasto_Intermedio > 0 Or TOTAL_Gasto_Punta > 0 Then
 
-                If TOTAL_Gasto_Normal > 0 Then
-                    punto = New DevExpress.XtraCharts.SeriesPoint(My.Resources.UserMessages.BILL_MX_PeriodoBase, {TOTAL_Gasto_Normal})
+                If TOTAL_Gasto_Base > 0 Then
+                    punto = New DevExpress.XtraCharts.SeriesPoint(My.Resources.UserMessages.BILL_MX_PeriodoBase, {TOTAL_Gasto_Base})
                     .Add(punto)
                 End If
-                If TOTAL_Gasto_Reducido > 0 Then
-                    punto = New DevExpress.XtraCharts.SeriesPoint(My.Resources.UserMessages.BILL_MX_PeriodoIntermedia, {TOTAL_Gasto_Reducido})
+                If TOTAL_Gasto_Intermedio > 0 Then
+                    punto = New DevExpress.XtraCharts.SeriesPoint(My.Resources.UserMessages.BILL_MX_PeriodoIntermedia, {TOTAL_Gasto_Intermedio})
                     .Add(punto)
                 End If
-                If TOTAL_Gasto_Superreducido > 0 Then
-                    punto = New DevExpress.XtraCharts.SeriesPoint(My.Resources.UserMessages.BILL_MX_PeriodoPunta, {TOTAL_Gasto_Superreducido})
+                If TOTAL_Gasto_Punta > 0 Then
+                    punto = New DevExpress.XtraCharts.SeriesPoint(My.Resources.UserMessages.BILL_MX_PeriodoPunta, {TOTAL_Gasto_Punta})
                     .Add(punto)
                 End If
 
