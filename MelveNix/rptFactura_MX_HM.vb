@@ -114,10 +114,10 @@ Public Class rptFactura_MX_HM
 
         Dim TOTAL_BoR_Descuentos As Double = 0
 
-        Dim TOTAL_BaseImponible As Double = 0
+        Dim TOTAL_SubTotal As Double = 0
         Dim TOTAL_IVA As Double = 0
 
-        Dim TOTAL_MasImpuestos As Double = 0
+        Dim TOTAL_BaseImponible As Double = 0
         Dim TOTAL_Gasto As Double = 0
 
         Dim TOTAL_CO2 As Double = 0
@@ -202,8 +202,8 @@ Public Class rptFactura_MX_HM
         TOTAL_Consumo = Math.Round(DR("Consumo_Base") + DR("Consumo_Intermedio") + DR("Consumo_Punta"), 3)
         ' This subtotal is the sum of the three energy charges and the demand charge. It is taken
         ' before the bonus or penalty is applied.
-        TOTAL_BaseImponible = Math.Round(TOTAL_Gasto_Base + TOTAL_Gasto_Intermedio + TOTAL_Gasto_Punta + TOTAL_Gasto_Potencia, 2)
-        lblSubTotal.Text = String.Format(FMT_MONEY, TOTAL_BaseImponible)
+        TOTAL_SubTotal = Math.Round(TOTAL_Gasto_Base + TOTAL_Gasto_Intermedio + TOTAL_Gasto_Punta + TOTAL_Gasto_Potencia, 2)
+        lblSubTotal.Text = String.Format(FMT_MONEY, TOTAL_SubTotal)
 
         lblBoR_Texto.Text = DR("BoR_Texto")
         lblBoR_Calculo.Text = String.Format(FMT_PERCENT, DR("BoR_Porcentaje"))
@@ -211,11 +211,11 @@ Public Class rptFactura_MX_HM
         ' The sign of BoR_Porcentaje decides between a bonus and a penalty, because the result is
         ' added at 1368. For example, a subtotal of 1000.00 at -2.5 gives -25.00 and a taxable
         ' base of 975.00.
-        TOTAL_BoR_Descuentos = Math.Round(TOTAL_BaseImponible * DR("BoR_Porcentaje") / 100, 2)
+        TOTAL_BoR_Descuentos = Math.Round(TOTAL_SubTotal * DR("BoR_Porcentaje") / 100, 2)
         lblBoR_Importe.Text = String.Format(FMT_MONEY, TOTAL_BoR_Descuentos)
 
-        TOTAL_MasImpuestos = Math.Round(TOTAL_BaseImponible + TOTAL_BoR_Descuentos, 2)
-        lblBaseImponible_Importe.Text = String.Format(FMT_MONEY, TOTAL_MasImpuestos)
+        TOTAL_BaseImponible = Math.Round(TOTAL_SubTotal + TOTAL_BoR_Descuentos, 2)
+        lblBaseImponible_Importe.Text = String.Format(FMT_MONEY, TOTAL_BaseImponible)
 
         ' This label shows the taxable base amount, not an energy figure.
         lblTOTAL_Consumo.Text = lblBaseImponible_Importe.Text
@@ -223,10 +223,10 @@ Public Class rptFactura_MX_HM
         lblIVA_Calculo.Text = String.Format(FMT_PERCENT, DR("IVA_Porcentaje"))
         ' VAT is charged on the base after the bonus or penalty. For example, 975.00 at 16 gives
         ' 156.00, for a total of 1131.00.
-        TOTAL_IVA = Math.Round(TOTAL_MasImpuestos * DR("IVA_Porcentaje") / 100, 2)
+        TOTAL_IVA = Math.Round(TOTAL_BaseImponible * DR("IVA_Porcentaje") / 100, 2)
         lblIVA_Importe.Text = String.Format(FMT_MONEY, TOTAL_IVA)
 
-        TOTAL_Gasto = Math.Round(TOTAL_MasImpuestos + TOTAL_IVA, 2)
+        TOTAL_Gasto = Math.Round(TOTAL_BaseImponible + TOTAL_IVA, 2)
         lblTOTAL_Importe.Text = String.Format(FMT_MONEY, TOTAL_Gasto)
         lblTotal.Text = lblTOTAL_Importe.Text
 
@@ -261,7 +261,7 @@ Public Class rptFactura_MX_HM
 
         lblConsumoMedioDiario.Text = String.Format(Unidad, TOTAL_Consumo / DiasDelPeriodo)
         ' The daily cost is taken from the taxable base, so it excludes VAT.
-        lblCosteMedioDiario.Text = String.Format(FMT_MONEY, TOTAL_MasImpuestos / DiasDelPeriodo)
+        lblCosteMedioDiario.Text = String.Format(FMT_MONEY, TOTAL_BaseImponible / DiasDelPeriodo)
 
         '###############################################################################################################
         '             HUELLA de carbono
