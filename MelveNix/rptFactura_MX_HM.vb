@@ -169,7 +169,7 @@ Public Class rptFactura_MX_HM
         lblEnergiaPunta_Calculo.Text = String.Format(DetallePrecios, DR("Consumo_Punta"), DR("Precio_Punta"))
 
         ' Each period's energy charge is rounded to cents, and a negative result is shown and
-        ' summed as zero. The demand charge at 1354 is not clamped this way.
+        ' summed as zero. The demand charge below is not clamped this way.
         TOTAL_Gasto_Base = Math.Round(DR("Consumo_Base") * DR("Precio_Base"), 2) : If TOTAL_Gasto_Base < 0 Then TOTAL_Gasto_Base = 0
         TOTAL_Gasto_Intermedio = Math.Round(DR("Consumo_Intermedio") * DR("Precio_Intermedio"), 2) : If TOTAL_Gasto_Intermedio < 0 Then TOTAL_Gasto_Intermedio = 0
         TOTAL_Gasto_Punta = Math.Round(DR("Consumo_Punta") * DR("Precio_Punta"), 2) : If TOTAL_Gasto_Punta < 0 Then TOTAL_Gasto_Punta = 0
@@ -209,7 +209,7 @@ Public Class rptFactura_MX_HM
         lblBoR_Calculo.Text = String.Format(FMT_PERCENT, DR("BoR_Porcentaje"))
 
         ' The sign of BoR_Porcentaje decides between a bonus and a penalty, because the result is
-        ' added at 1368. For example, a subtotal of 1000.00 at -2.5 gives -25.00 and a taxable
+        ' added below. For example, a subtotal of 1000.00 at -2.5 gives -25.00 and a taxable
         ' base of 975.00.
         TOTAL_BoR_Descuentos = Math.Round(TOTAL_SubTotal * DR("BoR_Porcentaje") / 100, 2)
         lblBoR_Importe.Text = String.Format(FMT_MONEY, TOTAL_BoR_Descuentos)
