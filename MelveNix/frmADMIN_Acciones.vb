@@ -13,7 +13,7 @@ Public Class frmADMIN_Acciones
     Private Function SERVER_SET_Accion() As Integer
         Dim Res As Integer = 0
         Dim Paq As String = ""
-        Dim Res2 As String = ""
+        Dim sRespuesta As String = ""
         Dim idAccion As Integer = IIf(IsNumeric(txtIDAccion.Text) = True, CInt(txtIDAccion.Text), 0)
         Dim idCliente As Integer = If(IsNumeric(txtIDCliente.Text) = True, CInt(txtIDCliente.Text), 0)
         Dim Descripcion As String = txtDescripcion.Text
@@ -28,14 +28,14 @@ Public Class frmADMIN_Acciones
         EMAIL_Msg = txtEMAIL_Msg.Text
 
         Paq = ADMIN_SET_Accion(idAccion, idCliente, Descripcion, SMS_Destino, SMS_Titulo, SMS_Mensaje, EMAIL_Destino, EMAIL_ASUNTO, EMAIL_Msg)
-        Res2 = COMM_GET_Envio_SINCRONO(Paq, OPC_EsperaComunicacion)
-        Res2 = Res2.Trim
+        sRespuesta = COMM_GET_Envio_SINCRONO(Paq, OPC_EsperaComunicacion)
+        sRespuesta = sRespuesta.Trim
 
         ' The reply must start with IDACCION= followed by a number. Substring(9) skips those nine
         ' characters, so "IDACCION=42" gives 42. Any other reply leaves 0, which the caller treats
         ' as a failed save.
-        If (Res2.IndexOf("IDACCION=") = 0) AndAlso IsNumeric(Res2.Substring(9)) Then
-            Res = CInt(Res2.Substring(9))
+        If (sRespuesta.IndexOf("IDACCION=") = 0) AndAlso IsNumeric(sRespuesta.Substring(9)) Then
+            Res = CInt(sRespuesta.Substring(9))
         End If
 
         Return Res
@@ -78,22 +78,22 @@ Public Class frmADMIN_Acciones
     Private Sub SERVER_GET_Acciones()
         Dim Res As System.Data.DataTable = Nothing
         Dim Paq As String = ""
-        Dim Res2 As String = ""
+        Dim sRespuesta As String = ""
         Paq = STRING_GET_Acciones(iIDCliente)
-        Res2 = COMM_GET_Envio_SINCRONO(Paq, OPC_EsperaComunicacion)
+        sRespuesta = COMM_GET_Envio_SINCRONO(Paq, OPC_EsperaComunicacion)
         ' The prefix "TABLE=ACTIONS;" is 14 characters. With no "~" in the reply the body start
         ' equals the ENDTABLE position, which is the no-rows case handled below.
-        If Res2.Length > 0 AndAlso Res2.Length >= 14 AndAlso Res2.Substring(0, 14) = "TABLE=ACTIONS;" Then
+        If sRespuesta.Length > 0 AndAlso sRespuesta.Length >= 14 AndAlso sRespuesta.Substring(0, 14) = "TABLE=ACTIONS;" Then
             Dim ParamList As String()
             Dim x_inicio As Integer = 13
-            Dim x_fin As Integer = Res2.IndexOf("~"c)
-            If x_fin < 0 Then x_fin = Res2.IndexOf("ENDTABLE")
+            Dim x_fin As Integer = sRespuesta.IndexOf("~"c)
+            If x_fin < 0 Then x_fin = sRespuesta.IndexOf("ENDTABLE")
             If x_fin >= 0 Then
                 x_inicio = x_fin
-                x_fin = Res2.IndexOf("ENDTABLE")
+                x_fin = sRespuesta.IndexOf("ENDTABLE")
                 Res = New System.Data.DataTable
                 If x_inicio <> x_fin Then
-                    Dim TablaRes = Res2.Substring(x_inicio, x_fin - x_inicio)
+                    Dim TablaRes = sRespuesta.Substring(x_inicio, x_fin - x_inicio)
                     ParamList = {}
                     Dim sCeldas As String
                     Dim sDevices As String
@@ -147,23 +147,23 @@ Public Class frmADMIN_Acciones
     Private Function SERVER_GET_Accion(ByVal IDAccion As Integer) As Boolean
         Dim Res As Boolean
         Dim Paq As String = ""
-        Dim Res2 As String = ""
+        Dim sRespuesta As String = ""
         Paq = STRING_GET_Accion(IDAccion)
-        Res2 = COMM_GET_Envio_SINCRONO(Paq, OPC_EsperaComunicacion)
-        If Res2.Length > 0 AndAlso Res2.Length >= 13 AndAlso Res2.Substring(0, 13) = "TABLE=ACTION;" Then
+        sRespuesta = COMM_GET_Envio_SINCRONO(Paq, OPC_EsperaComunicacion)
+        If sRespuesta.Length > 0 AndAlso sRespuesta.Length >= 13 AndAlso sRespuesta.Substring(0, 13) = "TABLE=ACTION;" Then
             Dim ParamList As String()
             Dim x_inicio As Integer = 13
-            Dim x_fin As Integer = Res2.IndexOf("~"c)
-            If x_fin < 0 Then x_fin = Res2.IndexOf("ENDTABLE")
+            Dim x_fin As Integer = sRespuesta.IndexOf("~"c)
+            If x_fin < 0 Then x_fin = sRespuesta.IndexOf("ENDTABLE")
             If x_fin >= 0 Then
                 ' The column header lies between the 13-character prefix and the character before
                 ' the first "~". DividePaquete uses it to name each cell, so the keys read below
                 ' must match the server's column names.
-                Dim Columnas = Res2.Substring(x_inicio, x_fin - (x_inicio + 1))
+                Dim Columnas = sRespuesta.Substring(x_inicio, x_fin - (x_inicio + 1))
                 x_inicio = x_fin
-                x_fin = Res2.IndexOf("ENDTABLE")
+                x_fin = sRespuesta.IndexOf("ENDTABLE")
                 If x_inicio <> x_fin Then
-                    Dim TablaRes = Res2.Substring(x_inicio, x_fin - x_inicio)
+                    Dim TablaRes = sRespuesta.Substring(x_inicio, x_fin - x_inicio)
                     ParamList = {}
                     Dim sCeldas As String
                     Dim sDevices As String
