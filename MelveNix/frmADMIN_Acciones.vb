@@ -96,20 +96,20 @@ Public Class frmADMIN_Acciones
                     Dim TablaRes = sRespuesta.Substring(x_inicio, x_fin - x_inicio)
                     ParamList = {}
                     Dim sCeldas As String
-                    Dim sDevices As String
+                    Dim sRegistros As String
                     Dim delimitador_celdas As String = ";" & MYSQL_FinRegistro & ";" & MYSQL_InicioRegistro & ";"
                     Dim delimitador_por_comas As String = Chr(129)
 
                     ' Chr(129) replaces the multi-character record delimiter so Split can work on
                     ' one character. Cell text holding that character would be split as separate
                     ' records.
-                    sDevices = TablaRes.Replace(delimitador_celdas, delimitador_por_comas)
+                    sRegistros = TablaRes.Replace(delimitador_celdas, delimitador_por_comas)
                     ' The first two and last three characters of the body are dropped before
                     ' splitting, so the body is assumed to be at least five characters long.
-                    sDevices = sDevices.Substring(2)
-                    sDevices = sDevices.Substring(0, sDevices.Length - 3)
+                    sRegistros = sRegistros.Substring(2)
+                    sRegistros = sRegistros.Substring(0, sRegistros.Length - 3)
 
-                    ParamList = sDevices.Split(CChar(delimitador_por_comas))
+                    ParamList = sRegistros.Split(CChar(delimitador_por_comas))
                     If ParamList.Length > 0 Then
                         Dim Dato As String()
                         Dim Fila As System.Data.DataRow
@@ -166,15 +166,15 @@ Public Class frmADMIN_Acciones
                     Dim TablaRes = sRespuesta.Substring(x_inicio, x_fin - x_inicio)
                     ParamList = {}
                     Dim sCeldas As String
-                    Dim sDevices As String
+                    Dim sRegistros As String
                     Dim delimitador_celdas As String = ";" & MYSQL_FinRegistro & ";" & MYSQL_InicioRegistro & ";"
                     Dim delimitador_comas_simples As String = Chr(129)
 
-                    sDevices = TablaRes.Replace(delimitador_celdas, delimitador_comas_simples)
-                    sDevices = sDevices.Substring(2)
-                    sDevices = sDevices.Substring(0, sDevices.Length - 3)
+                    sRegistros = TablaRes.Replace(delimitador_celdas, delimitador_comas_simples)
+                    sRegistros = sRegistros.Substring(2)
+                    sRegistros = sRegistros.Substring(0, sRegistros.Length - 3)
 
-                    ParamList = sDevices.Split(CChar(delimitador_comas_simples))
+                    ParamList = sRegistros.Split(CChar(delimitador_comas_simples))
                     If ParamList.Length > 0 Then
                         Dim Dato As System.Collections.Hashtable
                         Dim Dato_sms_telefonos As String()
