@@ -57,17 +57,17 @@ Public Class frmADMIN_Alertas_Historico
         dtpFechaFin.DateTime = CDate(Now.ToShortDateString)
     End Sub
     Private Function GET_Alertas_Historico(ByVal iIDAgrupacion As Integer, ByVal dateInicio As Date, ByVal dateFin As Date) As Boolean
-        Dim strNombre As String = ""
+        Dim strComando As String = ""
         Dim strRespuesta As String = ""
 
-        strNombre = AnexaAComunicacion("ACTION", "AD_GET_ALERTS_HISTORIC")
-        strNombre = AnexaAComunicacion(strNombre, "GET_IDGROUP", iIDAgrupacion.ToString)
+        strComando = AnexaAComunicacion("ACTION", "AD_GET_ALERTS_HISTORIC")
+        strComando = AnexaAComunicacion(strComando, "GET_IDGROUP", iIDAgrupacion.ToString)
         ' Only the date part is sent, so the times on the pickers are ignored. In a custom format
         ' "/" is the current culture's date separator.
-        strNombre = AnexaAComunicacion(strNombre, "GET_DATEINI", dateInicio.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
-        strNombre = AnexaAComunicacion(strNombre, "GET_DATEFIN", dateFin.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
-        strNombre = AnexaAComunicacion(strNombre, "COMMID", PROP_IDComunicacion.ToString)
-        strRespuesta = COMM_GET_Envio_SINCRONO(strNombre, OPC_EsperaComunicacion)
+        strComando = AnexaAComunicacion(strComando, "GET_DATEINI", dateInicio.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
+        strComando = AnexaAComunicacion(strComando, "GET_DATEFIN", dateFin.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
+        strComando = AnexaAComunicacion(strComando, "COMMID", PROP_IDComunicacion.ToString)
+        strRespuesta = COMM_GET_Envio_SINCRONO(strComando, OPC_EsperaComunicacion)
 
         'TABLE=ALERTS_HIST;IDALERTAHISTORICO=1;;IDALERTA=1;;FECHAHORA='2014-04-17 11:33:20';;VARIABLE='PAC';;EXCESO=1;;VALORALERTA='32.0022';ENDROW;TABLE_ALERTS_HIST~
         If strRespuesta.Length > 0 Then
@@ -80,15 +80,15 @@ Public Class frmADMIN_Alertas_Historico
 
 
     Private Function GET_Alerta_Historico(ByVal iIDAlerta As Integer, ByVal dateInicio As Date, ByVal dateFin As Date) As Boolean
-        Dim strNombre As String = ""
+        Dim strComando As String = ""
         Dim strRespuesta As String = ""
 
-        strNombre = AnexaAComunicacion("ACTION", "AD_GET_ALERT_HISTORIC")
-        strNombre = AnexaAComunicacion(strNombre, "GET_IDALERT", iIDAlerta.ToString)
-        strNombre = AnexaAComunicacion(strNombre, "GET_DATEINI", dateInicio.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
-        strNombre = AnexaAComunicacion(strNombre, "GET_DATEFIN", dateFin.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
-        strNombre = AnexaAComunicacion(strNombre, "COMMID", PROP_IDComunicacion.ToString)
-        strRespuesta = COMM_GET_Envio_SINCRONO(strNombre, OPC_EsperaComunicacion)
+        strComando = AnexaAComunicacion("ACTION", "AD_GET_ALERT_HISTORIC")
+        strComando = AnexaAComunicacion(strComando, "GET_IDALERT", iIDAlerta.ToString)
+        strComando = AnexaAComunicacion(strComando, "GET_DATEINI", dateInicio.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
+        strComando = AnexaAComunicacion(strComando, "GET_DATEFIN", dateFin.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
+        strComando = AnexaAComunicacion(strComando, "COMMID", PROP_IDComunicacion.ToString)
+        strRespuesta = COMM_GET_Envio_SINCRONO(strComando, OPC_EsperaComunicacion)
 
         ' An empty reply leaves the grid with its previous rows, while a non-empty but malformed
         ' reply clears it.
@@ -381,13 +381,13 @@ Public Class frmADMIN_Alertas_Historico
     End Sub
 
     Private Function GET_Acciones_Historico(ByVal iIDAlertaHistorico As Integer) As Boolean
-        Dim strNombre As String = ""
+        Dim strComando As String = ""
         Dim strRespuesta As String = ""
 
-        strNombre = AnexaAComunicacion("ACTION", "AD_GET_ACTION_HISTORIC_BY_ALERT")
-        strNombre = AnexaAComunicacion(strNombre, "GET_IDALERTHISTORIC", iIDAlertaHistorico.ToString)
-        strNombre = AnexaAComunicacion(strNombre, "COMMID", PROP_IDComunicacion.ToString)
-        strRespuesta = COMM_GET_Envio_SINCRONO(strNombre, OPC_EsperaComunicacion)
+        strComando = AnexaAComunicacion("ACTION", "AD_GET_ACTION_HISTORIC_BY_ALERT")
+        strComando = AnexaAComunicacion(strComando, "GET_IDALERTHISTORIC", iIDAlertaHistorico.ToString)
+        strComando = AnexaAComunicacion(strComando, "COMMID", PROP_IDComunicacion.ToString)
+        strRespuesta = COMM_GET_Envio_SINCRONO(strComando, OPC_EsperaComunicacion)
 
         If strRespuesta.Length > 0 Then
             ' The actions reply must start with ACTION_HIST. Any other non-empty reply clears the
