@@ -697,8 +697,8 @@ Public Class frmADMIN_Alertas
         sComando = AnexaAComunicacion(sComando, "SET_IDALERT", iIDAlerta.ToString)
         sComando = AnexaAComunicacion(sComando, "SET_IDGROUP", iIDAgrupacion.ToString)
         sComando = AnexaAComunicacion(sComando, "SET_DESCRIP", txtDescripcion.Text)
-        ' In .NET the "/" of a custom date format is replaced by the current culture's date
-        ' separator, so the separator sent follows the machine's culture.
+        ' In a custom format, "/" is replaced by the culture's date separator, so the invariant
+        ' culture keeps "/" in any culture.
         sComando = AnexaAComunicacion(sComando, "SET_DIAINICIO", CDate(dtpFechaInicio.Text).ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
         sComando = AnexaAComunicacion(sComando, "SET_DIAFIN", CDate(dtpFechaFin.Text).ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
         sComando = AnexaAComunicacion(sComando, "SET_HORAINICIO", cmbHoraInicio.Text)

@@ -63,7 +63,7 @@ Public Class frmADMIN_Alertas_Historico
         strComando = AnexaAComunicacion("ACTION", "AD_GET_ALERTS_HISTORIC")
         strComando = AnexaAComunicacion(strComando, "GET_IDGROUP", iIDAgrupacion.ToString)
         ' Only the date part is sent, so the times on the pickers are ignored. In a custom format
-        ' "/" is the current culture's date separator.
+        ' "/" is the culture's date separator, so the invariant culture keeps "/".
         strComando = AnexaAComunicacion(strComando, "GET_DATEINI", dateInicio.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
         strComando = AnexaAComunicacion(strComando, "GET_DATEFIN", dateFin.ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
         strComando = AnexaAComunicacion(strComando, "COMMID", PROP_IDComunicacion.ToString)
