@@ -55,9 +55,9 @@ Public Class frmADMIN_GruposDeTarificacion
         Call EstadoBotones(True)
     End Sub
     Private Sub sbtGuardar_Click(sender As Object, e As EventArgs) Handles sbtGuardar.Click
-        Dim bResult As Integer = -1
-        bResult = 1
-        If (bResult > 0) Then
+        Dim iResult As Integer = -1
+        iResult = 1
+        If (iResult > 0) Then
             ' Reloads the group list, keeping the focused position, then returns to browse mode.
             Call RecargaListaTarifas() : Call EstadoBotones(True)
         Else
@@ -266,15 +266,15 @@ Public Class frmADMIN_GruposDeTarificacion
     Private Sub TAR_1_CargarDatos_GrupoDeTarificacion()
         GENERAL_IDGT = 0
         Me.lblID.Text = "---"
-        Dim dr As DataRowView
+        Dim drv As DataRowView
         Try
-            dr = Me.grvGruposTarificacion.GetFocusedRow()
-            If Not (dr Is Nothing) Then
-                If IsNumeric(dr.Item("IDGT")) Then GENERAL_IDGT = dr.Item("IDGT")
+            drv = Me.grvGruposTarificacion.GetFocusedRow()
+            If Not (drv Is Nothing) Then
+                If IsNumeric(drv.Item("IDGT")) Then GENERAL_IDGT = drv.Item("IDGT")
                 If GENERAL_IDGT > 0 Then
                     Me.lblID.Text = GENERAL_IDGT.ToString
-                    Me.txtNombre.Text = dr.Item("NAME").ToString
-                    Me.txtObservaciones.Text = dr.Item("TXT").ToString
+                    Me.txtNombre.Text = drv.Item("NAME").ToString
+                    Me.txtObservaciones.Text = drv.Item("TXT").ToString
                 End If
 
             End If
@@ -581,8 +581,8 @@ Public Class frmADMIN_GruposDeTarificacion
         'Estado en el grid
         Dim iIDTarifa As Integer = 0
         Try
-            Dim drv As DataRow = Me.grvGruposTarificacion.GetDataRow(iRow)
-            If Not (IsNothing(drv)) Then iIDTarifa = Me.grvGruposTarificacion.GetDataRow(iRow).Item("IDRATE")
+            Dim dr As DataRow = Me.grvGruposTarificacion.GetDataRow(iRow)
+            If Not (IsNothing(dr)) Then iIDTarifa = Me.grvGruposTarificacion.GetDataRow(iRow).Item("IDRATE")
         Catch ex As Exception
         End Try
         Return iIDTarifa
