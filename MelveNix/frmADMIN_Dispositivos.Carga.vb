@@ -489,10 +489,10 @@ Partial Public Class frmADMIN_Dispositivos
     Dim iIDTarifa As Integer = 0
 
     Try
-      Dim oRowView As DataRow
-      oRowView = grvTarifas.GetDataRow(iRow)
+      Dim oRow As DataRow
+      oRow = grvTarifas.GetDataRow(iRow)
 
-      If Not (IsNothing(oRowView)) Then
+      If Not (IsNothing(oRow)) Then
         iIDTarifa = grvTarifas.GetDataRow(iRow).Item("IDTarifa")
       End If
     Catch ex As Exception

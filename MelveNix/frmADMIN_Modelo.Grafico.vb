@@ -50,18 +50,18 @@ Partial Public Class frmADMIN_Modelo
             Dim sNivelDefecto As String = dr_NivelDefecto("Descripcion")
             Dim dKWHastaNivelDefecto As Double = dr_NivelDefecto("Nivel_Hasta")
             ' Used when the level's Color field is not numeric.
-            Dim iColorNivelDefecto As Color = QH_ColorPorDefecto
+            Dim cColorNivelDefecto As Color = QH_ColorPorDefecto
             Dim sColor As String
             Dim bProductivoDefecto As Boolean = False
 
             sColor = dr_NivelDefecto("Color")
             If IsNumeric(sColor) Then
-                iColorNivelDefecto = DameColor(CInt(sColor))
+                cColorNivelDefecto = DameColor(CInt(sColor))
             End If
 
 
             'Vacia el diccionario de horas
-            QH_Vacia(iIDNivelDefecto, sNivelDefecto, dKWHastaNivelDefecto, iColorNivelDefecto, bProductivoDefecto)
+            QH_Vacia(iIDNivelDefecto, sNivelDefecto, dKWHastaNivelDefecto, cColorNivelDefecto, bProductivoDefecto)
 
             'Rellena el Diccionario con los datos del Grid,
             'pero borrando el Nivel Por Defecto
