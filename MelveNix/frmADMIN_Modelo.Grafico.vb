@@ -484,7 +484,7 @@ Partial Public Class frmADMIN_Modelo
             End If
 
             Dim opts As BarDrawOptions
-            opts = TryCast(CType(e, CustomDrawSeriesEventArgs).SeriesDrawOptions, BarDrawOptions)
+            opts = TryCast(e.SeriesDrawOptions, BarDrawOptions)
 
             v2 = 255
 
