@@ -89,8 +89,7 @@ Public Class frmADMIN_IndicesPUE
 #Region "Carga parámetros preferentes"
 
     Private Sub CargaIndicesDeEficiencia()
-        Dim tbl As DataTable = ADMIN_COMM_GET_PUE(_IDCliente)
-        grdIndices.DataSource = tbl
+        grdIndices.DataSource = ADMIN_COMM_GET_PUE(_IDCliente)
     End Sub
 
 

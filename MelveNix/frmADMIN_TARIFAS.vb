@@ -296,8 +296,7 @@ Public Class frmADMIN_TARIFAS
         If IDTarifa <= 0 Then
             Me.grdDispositivos.DataSource = Nothing
         Else
-            Dim dt As DataTable = GET_DispositivosPorTarifa(IDTarifa)
-            Me.grdDispositivos.DataSource = dt
+            Me.grdDispositivos.DataSource = GET_DispositivosPorTarifa(IDTarifa)
             Try
                 ' One Try covers all column setup, so the first missing column stops the remaining
                 ' captions from being applied.

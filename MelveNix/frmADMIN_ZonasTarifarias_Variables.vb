@@ -59,8 +59,7 @@ Public Class frmADMIN_ZonasTarifarias_Variables
         ' Must run after the lookup in Load, which sets sZona_Desc.
         grpDatos.Text = String.Format(My.Resources.GUI.ITEMCAPTION_ZonaTarifaria, sZona_Desc)
 
-        Dim dt As DataTable = ADMIN_COMM_GET_Zonas_Variables(_Zona)
-        grdVariables.DataSource = dt
+        grdVariables.DataSource = ADMIN_COMM_GET_Zonas_Variables(_Zona)
 
     End Sub
 End Class
