@@ -704,7 +704,7 @@ Public Class frmADMIN_TARIFAS
     Private Sub sbtTAR_Tarifa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sbtTAR_Tarifa.Click
         Dim iIDDispositivo As Integer = 0
         Dim lIDAgrupacion As Integer = 0
-        Dim sIDCompannia As String = ""
+        Dim sNombreAgrupacion As String = ""
 
         If GENERAL_IDCliente > 0 Then
             Dim iFirst As Integer = grvDispositivos.FocusedRowHandle
@@ -715,7 +715,7 @@ Public Class frmADMIN_TARIFAS
                 End Try
                 If iIDDispositivo > 0 Then
                     Dim lIDClienteDispositivo As Integer = 0
-                    lIDAgrupacion = ADMIN_GET_AgrupacionParaDispositivo(iIDDispositivo, sIDCompannia, lIDClienteDispositivo)
+                    lIDAgrupacion = ADMIN_GET_AgrupacionParaDispositivo(iIDDispositivo, sNombreAgrupacion, lIDClienteDispositivo)
                     ' Opens the device screen through the main form, then loads the device into
                     ' its default instance only if that became visible.
                     fMainForm.bbtnADMIN_Dispositivos.PerformClick()
