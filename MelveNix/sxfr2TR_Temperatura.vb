@@ -196,15 +196,15 @@ Public Class sxfr2TR_Temperatura
       Exit Sub
     End If
 
-    Dim age As New Date(1900, 1, 1)
+    Dim dDesde As New Date(1900, 1, 1)
     If dtMedidas.Rows.Count > 0 Then
       ' The timestamp of the last buffered row is the starting point of the request. This relies
       ' on the buffer being in time order, which the import loop below keeps by appending at the
       ' end.
-      age = CDate(dtMedidas.Rows(dtMedidas.Rows.Count - 1).Item("FechaHora"))
+      dDesde = CDate(dtMedidas.Rows(dtMedidas.Rows.Count - 1).Item("FechaHora"))
     End If
 
-    Dim dtMedidas_nueva As DataTable = COMM_GET_TYR_PideMedidas_Temperaturas(Me._IDDispositivo, age)
+    Dim dtMedidas_nueva As DataTable = COMM_GET_TYR_PideMedidas_Temperaturas(Me._IDDispositivo, dDesde)
 
     If dtMedidas_nueva Is Nothing OrElse dtMedidas_nueva.Rows.Count <= 0 Then Exit Sub
 
@@ -516,7 +516,7 @@ Public Class sxfr2TR_Temperatura
     If serie1 Is Nothing Or serie2 Is Nothing Then Exit Sub
 
     If serie1.Points.Count > 0 Then
-      Dim agh As Date = serie1.Points(serie1.Points.Count - 1).DateTimeArgument
+      Dim dUltFechaMedida As Date = serie1.Points(serie1.Points.Count - 1).DateTimeArgument
       Dim ult_temp1 As Double = serie1.Points(serie1.Points.Count - 1).Values(0)
       ' Series 2 is read at the same index as series 1. Every accepted row adds one point to each
       ' series, and both are trimmed against the same limit, so their counts match.
@@ -528,13 +528,13 @@ Public Class sxfr2TR_Temperatura
 
       ChartControl.SuspendLayout()
       With ChartControl.Titles(0)
-        .Text = String.Format(My.Resources.UserMessages.DATA_VARIOS_FechaX, agh.ToString(FMT_FECHA_Y_HORA_Y_SEGUNDO))
+        .Text = String.Format(My.Resources.UserMessages.DATA_VARIOS_FechaX, dUltFechaMedida.ToString(FMT_FECHA_Y_HORA_Y_SEGUNDO))
       End With
 
       Dim diagram As SwiftPlotDiagram = TryCast(ChartControl.Diagram, SwiftPlotDiagram)
       ' ConstantLines(0) is the dashed line added in New. It is moved to the time of the newest
       ' point.
-      If diagram IsNot Nothing Then diagram.AxisX.ConstantLines(0).AxisValue = agh
+      If diagram IsNot Nothing Then diagram.AxisX.ConstantLines(0).AxisValue = dUltFechaMedida
       ChartControl.ResumeLayout()
     End If
   End Sub
