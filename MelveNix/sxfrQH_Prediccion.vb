@@ -452,7 +452,7 @@ Public Class sxfrQH_Prediccion
                     ' 200 gives 220. It is recalculated on every load, so it can shrink when the
                     ' week changes.
                     dMaximo_Grafico = dPotenciaContratada_EnFranjas * 1.1
-                    CType(d, DevExpress.XtraCharts.XYDiagram).AxisY.Range.MaxValue = dMaximo_Grafico
+                    d.AxisY.Range.MaxValue = dMaximo_Grafico
                     bMaximoCambiado = True
                 End If
             End If
