@@ -274,14 +274,14 @@ Public Class sxfrConsumo_PorDispositivoYPeriodo
 
 
                                     Dim rNewDiaYPeriodo As DataRow
-                                    Dim iNewPeriodo As Boolean
+                                    Dim bNewDiaYPeriodo As Boolean
                                     Dim dFecha As Date
                                     Dim rEXISTE() As DataRow
                                     Dim sWHERE As String
                                     Dim sColumnaGasto As String
 
                                     For Each rResumen In dtConsumos.Rows
-                                        iNewPeriodo = False
+                                        bNewDiaYPeriodo = False
                                         Try
                                             dFecha = rResumen("Fecha")
                                         Catch ex As Exception
@@ -292,7 +292,7 @@ Public Class sxfrConsumo_PorDispositivoYPeriodo
                                             sWHERE = "Fecha=#" & dFecha.ToString("yyyy-MM-dd") & "#"
                                             rEXISTE = dtDiaYPeriodo.Select(sWHERE)
                                             If rEXISTE.Length <= 0 Then
-                                                iNewPeriodo = True
+                                                bNewDiaYPeriodo = True
                                                 rNewDiaYPeriodo = dtDiaYPeriodo.NewRow()
                                             Else
                                                 rNewDiaYPeriodo = rEXISTE(0)
@@ -306,7 +306,7 @@ Public Class sxfrConsumo_PorDispositivoYPeriodo
                                             ' the first cost; the costs are not added together.
                                             rNewDiaYPeriodo(sColumnaGasto) = rResumen("Coste")
 
-                                            If iNewPeriodo = True Then
+                                            If bNewDiaYPeriodo = True Then
                                                 rNewDiaYPeriodo("Fecha") = dFecha
                                                 dtDiaYPeriodo.Rows.Add(rNewDiaYPeriodo)
                                             End If
