@@ -405,16 +405,16 @@ Public Class sxfrCorriente3Fases
                                     Dim rows() As DataRow = dtMedidas.Select(filter, "FechaHoraReal")
 
                                     If rows.Length > 0 Then
-                                        Dim sValorA As Double = 0
-                                        Dim sValorB As Double = 0
-                                        Dim sValorC As Double = 0
+                                        Dim dValorA As Double = 0
+                                        Dim dValorB As Double = 0
+                                        Dim dValorC As Double = 0
 
                                         For Each dRowMedidaLeida In rows
                                             'Fase A
                                             '------------------------------------------------------
-                                            sValorA = 0
-                                            sValorB = 0
-                                            sValorC = 0
+                                            dValorA = 0
+                                            dValorB = 0
+                                            dValorC = 0
 
                                             If IsDate(dRowMedidaLeida.Item("FechaHoraReal")) Then
                                                 timeSeries = dRowMedidaLeida.Item("FechaHoraReal")
@@ -424,21 +424,21 @@ Public Class sxfrCorriente3Fases
 
                                                 'Fase A
                                                 If IsNumeric(dRowMedidaLeida.Item(sColumnaA)) Then
-                                                    sValorA = dRowMedidaLeida.Item(sColumnaA)
+                                                    dValorA = dRowMedidaLeida.Item(sColumnaA)
                                                 End If
-                                                seriesFaseA.Points.Add(New DevExpress.XtraCharts.SeriesPoint(timeSeries, New Double() {sValorA}))
+                                                seriesFaseA.Points.Add(New DevExpress.XtraCharts.SeriesPoint(timeSeries, New Double() {dValorA}))
 
                                                 'Fase B
                                                 If IsNumeric(dRowMedidaLeida.Item(sColumnaB)) Then
-                                                    sValorB = dRowMedidaLeida.Item(sColumnaB)
+                                                    dValorB = dRowMedidaLeida.Item(sColumnaB)
                                                 End If
-                                                seriesFaseB.Points.Add(New DevExpress.XtraCharts.SeriesPoint(timeSeries, New Double() {sValorB}))
+                                                seriesFaseB.Points.Add(New DevExpress.XtraCharts.SeriesPoint(timeSeries, New Double() {dValorB}))
 
                                                 'Fase C
                                                 If IsNumeric(dRowMedidaLeida.Item(sColumnaC)) Then
-                                                    sValorC = dRowMedidaLeida.Item(sColumnaC)
+                                                    dValorC = dRowMedidaLeida.Item(sColumnaC)
                                                 End If
-                                                seriesFaseC.Points.Add(New DevExpress.XtraCharts.SeriesPoint(timeSeries, New Double() {sValorC}))
+                                                seriesFaseC.Points.Add(New DevExpress.XtraCharts.SeriesPoint(timeSeries, New Double() {dValorC}))
 
                                                 bActualizar = True
                                             End If
