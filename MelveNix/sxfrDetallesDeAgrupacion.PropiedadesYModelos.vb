@@ -195,7 +195,7 @@ Partial Public Class sxfrDetallesDeAgrupacion
         End If
     End Sub
 
-    Private Sub CargarTarifa(iIDDispositivo As Integer, sDispositivo As String, bSuma As String)
+    Private Sub CargarTarifa(iIDDispositivo As Integer, sDispositivo As String, sSuma As String)
         ' Tariffs are requested for the current moment. When none are found, the user gets a beep
         ' and a message, and the tariffs panel is left unchanged.
         Dim dtTarifas As DataTable = mdlComunicacion.COMM_GET_PideTarifasPorDispositivo(iIDDispositivo, Now)
@@ -204,7 +204,7 @@ Partial Public Class sxfrDetallesDeAgrupacion
             XtraMessageBox.Show(mdlGeneral.fMainForm, My.Resources.UserMessages.DATA_DETALLESDEAGRUPACION_NoExisteTarifaParaDispositivo, mdlMultiidioma.MSG_Caption, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Else
             txtTAR_Dispositivo.Text = sDispositivo
-            chkTAR_Suma.Checked = CBool(bSuma)
+            chkTAR_Suma.Checked = CBool(sSuma)
             grdTarifas.DataSource = dtTarifas
             grpTarifas.BringToFront()
             grpTarifas.Visible = True
@@ -228,7 +228,7 @@ Partial Public Class sxfrDetallesDeAgrupacion
     ''' The ID arrives as text. A value of zero or less binds an empty table and disables
     ''' sbtCargarModelo.
     ''' </summary>
-    Private Sub CargaExcepciones(iIDModelo As String)
+    Private Sub CargaExcepciones(sIDModelo As String)
         Dim dtExcepciones As New DataTable
         Dim iAño As Integer
         Dim dtDatos As DataTable
@@ -237,14 +237,14 @@ Partial Public Class sxfrDetallesDeAgrupacion
         Dim iIDModeloAAplicar As Integer
         Dim sFecha As String
         Dim nuevaFila As DataRow
-        If CDbl(iIDModelo) > 0 Then
+        If CDbl(sIDModelo) > 0 Then
             iAño = DateTime.Today.Year
             If IsNumeric(speAño.Text) Then iAño = CInt(speAño.Text)
             dtExcepciones.Columns.Add("Fecha", GetType(DateTime))
             dtExcepciones.Columns.Add("IDModelo_A_Aplicar", GetType(Integer))
             dtExcepciones.Columns.Add("FechaAMostrar", GetType(String))
-            If CDbl(iIDModelo) > 0 Then
-                dtDatos = mdlComunicacion.COMM_GET_PideExcepcionesPorModeloYAño(CInt(iIDModelo), iAño)
+            If CDbl(sIDModelo) > 0 Then
+                dtDatos = mdlComunicacion.COMM_GET_PideExcepcionesPorModeloYAño(CInt(sIDModelo), iAño)
                 If dtDatos IsNot Nothing Then
                     For Each fila In dtDatos.Rows
                         ' Rows without a parseable date or a numeric model ID are skipped, not
