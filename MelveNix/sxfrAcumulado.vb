@@ -570,18 +570,18 @@ Public Class sxfrAcumulado
                     ' This is reset on every row, so Anterior gets a point on each day that has a
                     ' value and none on a blank day.
                     bHayDatosEnPeriodoAnterior = True
-                    Dim sKwPeriodoActual As Double
-                    Dim sKwPeriodoAnterior As Double
-                    sKwPeriodoActual = 0
-                    sKwPeriodoAnterior = 0
+                    Dim dValorPeriodoActual As Double
+                    Dim dValorPeriodoAnterior As Double
+                    dValorPeriodoActual = 0
+                    dValorPeriodoAnterior = 0
                     If IsNumeric(dr("Dia")) Then
                         Dim iDia As Integer
                         iDia = dr("Dia")
 
                         If IsNumeric(dr("Energia")) Then
                             iUltimoDiaHastaEnergia_Actual = iDia
-                            sKwPeriodoActual = dr("Energia")
-                            dSumaActual += sKwPeriodoActual
+                            dValorPeriodoActual = dr("Energia")
+                            dSumaActual += dValorPeriodoActual
                         Else
                             ' bHayDatosEnPeriodoActualYAnterior is cleared after the first row
                             ' (day 0). From day 1 on, the first blank Energia switches Actual to
@@ -593,8 +593,8 @@ Public Class sxfrAcumulado
                         End If
 
                         If IsNumeric(dr("EnergiaAnterior")) Then
-                            sKwPeriodoAnterior = dr("EnergiaAnterior")
-                            dSumaAnterior += sKwPeriodoAnterior
+                            dValorPeriodoAnterior = dr("EnergiaAnterior")
+                            dSumaAnterior += dValorPeriodoAnterior
                         Else
                             If Not bHayDatosEnPeriodoActualYAnterior Then
                                 bHayDatosEnPeriodoAnterior = False
@@ -602,15 +602,15 @@ Public Class sxfrAcumulado
                         End If
 
                         If IsNumeric(dr("Coste")) Then
-                            sKwPeriodoActual = dr("Coste")
-                            dSumaImpActual += sKwPeriodoActual
+                            dValorPeriodoActual = dr("Coste")
+                            dSumaImpActual += dValorPeriodoActual
                         Else
                             dSumaImpActual = 0
                         End If
 
                         If IsNumeric(dr("CosteAnterior")) Then
-                            sKwPeriodoAnterior = dr("CosteAnterior")
-                            dSumaImpAnterior += sKwPeriodoAnterior
+                            dValorPeriodoAnterior = dr("CosteAnterior")
+                            dSumaImpAnterior += dValorPeriodoAnterior
                         Else
                             dSumaImpAnterior = 0
                         End If
