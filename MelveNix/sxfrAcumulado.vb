@@ -1251,8 +1251,8 @@ Public Class sxfrAcumulado
 
                         Dim dtAux_Actual As DataTable = Nothing
                         Dim dtAux_Anterior As DataTable = Nothing
-                        Dim sImporteMesActual As Object
-                        Dim sImporteMesAnterior As Object
+                        Dim oEnergiaMesActual As Object
+                        Dim oEnergiaMesAnterior As Object
                         Dim sDiaActual As String = "-"
                         Dim sDiaAnterior As String = "-"
                         If Not chi.SeriesPoint.IsEmpty Then
@@ -1263,18 +1263,18 @@ Public Class sxfrAcumulado
                                     ' This sums to the hovered day with a #yyyy/MM/dd# date
                                     ' literal. No matching rows gives DBNull, and the tip then
                                     ' shows "-". A sum of 0 also shows "-".
-                                    sImporteMesActual = dtAux_Actual.Compute("SUM(Energia)", "Fecha<=#" & dDDFechaActual.ToString("yyyy/MM/dd") & "#")
-                                    If IsNumeric(sImporteMesActual) AndAlso CDbl(sImporteMesActual) <> 0 Then
-                                        sDiaActual = CDbl(sImporteMesActual).ToString("#,##0.00") & " kWh"
+                                    oEnergiaMesActual = dtAux_Actual.Compute("SUM(Energia)", "Fecha<=#" & dDDFechaActual.ToString("yyyy/MM/dd") & "#")
+                                    If IsNumeric(oEnergiaMesActual) AndAlso CDbl(oEnergiaMesActual) <> 0 Then
+                                        sDiaActual = CDbl(oEnergiaMesActual).ToString("#,##0.00") & " kWh"
                                     End If
                                 End If
                             End If
                             If ChartControl.Series("Anterior").Visible AndAlso dDDFechaActual.Day >= dDDFechaAnterior.Day Then
                                 If dsMes.Tables.Contains("t_anterior") Then
                                     dtAux_Anterior = dsMes.Tables("t_anterior")
-                                    sImporteMesAnterior = dtAux_Anterior.Compute("SUM(Energia)", "Fecha<=#" & dDDFechaAnterior.ToString("yyyy/MM/dd") & "#")
-                                    If IsNumeric(sImporteMesAnterior) AndAlso CDbl(sImporteMesAnterior) <> 0 Then
-                                        sDiaAnterior = CDbl(sImporteMesAnterior).ToString("#,##0.00") & " kWh"
+                                    oEnergiaMesAnterior = dtAux_Anterior.Compute("SUM(Energia)", "Fecha<=#" & dDDFechaAnterior.ToString("yyyy/MM/dd") & "#")
+                                    If IsNumeric(oEnergiaMesAnterior) AndAlso CDbl(oEnergiaMesAnterior) <> 0 Then
+                                        sDiaAnterior = CDbl(oEnergiaMesAnterior).ToString("#,##0.00") & " kWh"
                                     End If
                                 End If
                             End If
