@@ -649,7 +649,7 @@ Partial Public Class sxfrQH_RES
                         Next
                     Next
 
-                    Dim sTIEMPO As DateTime, dInicio As DateTime
+                    Dim dTIEMPO As DateTime, dInicio As DateTime
                     Dim sr As SeriesPoint
 
                     dInicio = dDia.Date
@@ -657,9 +657,9 @@ Partial Public Class sxfrQH_RES
 
                     For ii = 0 To 95
                         dVALOR = dKW(ii)
-                        sTIEMPO = dInicio.AddMinutes(ii * 15)
+                        dTIEMPO = dInicio.AddMinutes(ii * 15)
                         ' Two values per point: 0 and the level. ii = 4 gives 01:00 of the day.
-                        sr = New SeriesPoint(sTIEMPO, New Object() {0, dVALOR})
+                        sr = New SeriesPoint(dTIEMPO, New Object() {0, dVALOR})
 
                         Try
                             ChartControl.Series("Modelo").Points.AddRange(New SeriesPoint() {sr})

@@ -318,7 +318,7 @@ Partial Public Class sxfrQH_RES
         Dim colorActual As Color
         Dim colorAreaGND As Color = Color.Black
 
-        Dim sDate As DateTime
+        Dim dDate As DateTime
         Dim bdrawOpt As BarDrawOptions
         Dim FillOpt As RectangleGradientFillOptions
         Dim FillOptExceso As RectangleGradientFillOptions
@@ -329,8 +329,8 @@ Partial Public Class sxfrQH_RES
 
         sName = e.Series.Name
 
-        sDate = e.SeriesPoint.DateTimeArgument
-        indexQH = QH_Desde_Hora(sDate)
+        dDate = e.SeriesPoint.DateTimeArgument
+        indexQH = QH_Desde_Hora(dDate)
         ' cColores needs an entry for every index QH_Desde_Hora can return for a point on this
         ' chart.
         colorActual = cColores(indexQH)
@@ -361,9 +361,9 @@ Partial Public Class sxfrQH_RES
 
         ' Fading only applies when the selection is narrower than the full 0 to 95 day.
         If X > 0 Or Y < 95 Then
-            If sDate < dSD_min Then
+            If dDate < dSD_min Then
                 bForaZoom = True
-            ElseIf sDate > dSD_max Then
+            ElseIf dDate > dSD_max Then
                 bForaZoom = True
             End If
         End If
