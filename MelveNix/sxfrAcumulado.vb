@@ -991,7 +991,7 @@ Public Class sxfrAcumulado
 
             Dim sCoste As String
             Dim sDiferenciaCoste As String
-            Dim dPorCentajeCambioCoste As String
+            Dim sPorCentajeCambioCoste As String
             Dim sDiferenciaEnergia As String
 
             dPicoDemanda = dEnergiaActual
@@ -1012,16 +1012,16 @@ Public Class sxfrAcumulado
             sCoste = String.Format(FMT_FormatString_Moneda, dCoste)
 
             'Le doy el formato de porcentaje
-            dPorCentajeCambioCoste = ""
+            sPorCentajeCambioCoste = ""
             ' dEnergiaAnterior is set only when both totals are non-zero. In the ±100 cases and
             ' without a comparison, the percentage text stays empty.
             If dEnergiaAnterior = 0 Then
-                dPorCentajeCambioCoste = ""
+                sPorCentajeCambioCoste = ""
             Else
                 If dPorcentajeDif > 0 Then
-                    dPorCentajeCambioCoste = "+" & dPorcentajeDif.ToString("#,##0.0") & "%"
+                    sPorCentajeCambioCoste = "+" & dPorcentajeDif.ToString("#,##0.0") & "%"
                 Else
-                    dPorCentajeCambioCoste = "" & dPorcentajeDif.ToString("#,##0.0") & "%"
+                    sPorCentajeCambioCoste = "" & dPorcentajeDif.ToString("#,##0.0") & "%"
                 End If
             End If
 
@@ -1042,9 +1042,9 @@ Public Class sxfrAcumulado
 
             If bComparacion Then
                 If OPC_INI_MostrarEuros Then
-                    sTextoMaxDemanda = String.Format(sTextoMaxDemanda, sSIN_Decimales_Efecto, sCoste, dPorCentajeCambioCoste, sDiferenciaEnergia, sDiferenciaCoste)
+                    sTextoMaxDemanda = String.Format(sTextoMaxDemanda, sSIN_Decimales_Efecto, sCoste, sPorCentajeCambioCoste, sDiferenciaEnergia, sDiferenciaCoste)
                 Else
-                    sTextoMaxDemanda = String.Format(sTextoMaxDemanda, sSIN_Decimales_Efecto, dPorCentajeCambioCoste, sDiferenciaEnergia)
+                    sTextoMaxDemanda = String.Format(sTextoMaxDemanda, sSIN_Decimales_Efecto, sPorCentajeCambioCoste, sDiferenciaEnergia)
                 End If
             Else
                 If OPC_INI_MostrarEuros Then
