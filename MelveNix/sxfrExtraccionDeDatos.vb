@@ -180,7 +180,7 @@ Public Class sxfrExtraccionDeDatos
         Dim i, iQH As Integer
         Dim dcColumna As DataColumn
         Dim dFecha As Date
-        Dim dStr As String
+        Dim sFecha As String
         Dim drRow, drRow2 As DataRow
 
         Dim bFlagEnergiaHoraria As Boolean
@@ -330,8 +330,8 @@ Public Class sxfrExtraccionDeDatos
                             ' kept, but their FechaYHora and Hasta stay DBNull.
                             If IsNumeric(drRow("DIA")) And IsNumeric(drRow("QH")) Then
                                 If drRow("DIA") > 0 And drRow("DIA") <= DameDiasDelMes(iAñoI, iMes) Then
-                                    dStr = iAñoI.ToString("0000") & "/" & iMes.ToString("00") & "/" & CInt(drRow("DIA")).ToString("00")
-                                    dFecha = dStr
+                                    sFecha = iAñoI.ToString("0000") & "/" & iMes.ToString("00") & "/" & CInt(drRow("DIA")).ToString("00")
+                                    dFecha = sFecha
                                     If bFlagEnergiaHoraria = False Then
                                         'Marcas de 15 minutos
                                         'Para pintar la progresión por horas en 15 minutos, nos interesa poner la fecha asociada a la QH
