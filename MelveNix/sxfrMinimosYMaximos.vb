@@ -468,12 +468,12 @@ Public Class sxfrMinimosYMaximos
         Dim serie_menos As DevExpress.XtraCharts.Series = Me.ChartControl_Dia.Series("Minimos")
 
         Dim numero_dias As Integer = DateTime.DaysInMonth(dFecha.Year, dFecha.Month)
-        Dim dTitulo_serie As String = ""
+        Dim sVariable As String = ""
 
         If _TipoDatos = "2TR" Then
-            dTitulo_serie = cmbVariable_Dia_2TR.Text
+            sVariable = cmbVariable_Dia_2TR.Text
         Else
-            dTitulo_serie = cmbVariable_Dia.Text
+            sVariable = cmbVariable_Dia.Text
         End If
 
         Dim sTitulo_serie As String = dFecha.ToString(FMT_FECHA_LARGA)
@@ -484,7 +484,7 @@ Public Class sxfrMinimosYMaximos
         ' culture that writes month names in lowercase.
         sTitulo_serie = sTitulo_serie.Replace(sMes.ToLower, sMes)
 
-        ChartControl_Dia.Titles.Item(1).Text = sTitulo_serie & ". " & String.Format(My.Resources.UserMessages.DATA_MAXYMIN_Variable, dTitulo_serie)
+        ChartControl_Dia.Titles.Item(1).Text = sTitulo_serie & ". " & String.Format(My.Resources.UserMessages.DATA_MAXYMIN_Variable, sVariable)
         serie_mas.LegendText = My.Resources.UserMessages.DATA_MAXYMIN_Maximos
         serie_menos.LegendText = My.Resources.UserMessages.DATA_MAXYMIN_Minimos
 
@@ -744,18 +744,18 @@ Public Class sxfrMinimosYMaximos
         Dim serie_menos As DevExpress.XtraCharts.Series = Me.ChartControl.Series("Minimos")
 
         Dim numero_dias As Integer = DateTime.DaysInMonth(dFecha.Year, dFecha.Month)
-        Dim dVariable As String = """"
+        Dim sVariable As String = """"
 
         If _TipoDatos = "2TR" Then
-            dVariable = Me.cmbVariable_2TR.Text
+            sVariable = Me.cmbVariable_2TR.Text
         Else
-            dVariable = Me.cmbVariable.Text
+            sVariable = Me.cmbVariable.Text
         End If
 
         Dim sMes As String = dFecha.ToString("MMMM")
         sMes = sMes.Substring(0, 1).ToUpper & sMes.Substring(1)
 
-        ChartControl.Titles.Item(1).Text = sMes & "/" & Me.speAño.Text & ". " & String.Format(My.Resources.UserMessages.DATA_MAXYMIN_Variable, dVariable)
+        ChartControl.Titles.Item(1).Text = sMes & "/" & Me.speAño.Text & ". " & String.Format(My.Resources.UserMessages.DATA_MAXYMIN_Variable, sVariable)
 
         serie_mas.LegendText = My.Resources.UserMessages.DATA_MAXYMIN_Maximos
         serie_menos.LegendText = My.Resources.UserMessages.DATA_MAXYMIN_Minimos
