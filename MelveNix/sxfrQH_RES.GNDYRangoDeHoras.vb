@@ -615,7 +615,7 @@ Partial Public Class sxfrQH_RES
 
         '----------------------------------------------------
         Dim iWidth95Horas As Integer = 840
-        Dim dRatio_Previo As Integer
+        Dim iRatio_Previo As Integer
         '----------------------------------------------------
 
         'Medida total, incluida la scrollbar
@@ -626,22 +626,22 @@ Partial Public Class sxfrQH_RES
 
         ' Plot widths under 390 get no extra left offset.
         If iWidthMenosMinimo < 0 Then
-            dRatio_Previo = 0
+            iRatio_Previo = 0
         Else
-            ' dRatio_Previo is an Integer, so each ratio is rounded. For example, a plot width of
+            ' iRatio_Previo is an Integer, so each ratio is rounded. For example, a plot width of
             ' 1230 gives (1230 - 390) * 7 / 840 = 7. The left is then rect.Left + (7 - 6.0012),
             ' which rounds to rect.Left + 1.
-            dRatio_Previo = iWidthMenosMinimo * 7 / iWidth95Horas
+            iRatio_Previo = iWidthMenosMinimo * 7 / iWidth95Horas
         End If
 
-        iLeft = rect.Left + (dRatio_Previo - (6 + 1 / iWidth95Horas))
+        iLeft = rect.Left + (iRatio_Previo - (6 + 1 / iWidth95Horas))
 
         '----------------------------------------------------
-        dRatio_Previo = iWidthMenosMinimo * 12 / iWidth95Horas
+        iRatio_Previo = iWidthMenosMinimo * 12 / iWidth95Horas
         ' For the same 1230 width, this gives 12 - 12 = 0, so the slider width is 1230 + 5 = 1235.
         ' Narrower plots add more, for example width 300 gives 300 + 18.
-        dRatio_Previo = 12 - dRatio_Previo
-        iWidth = rect.Width + (dRatio_Previo + 5)
+        iRatio_Previo = 12 - iRatio_Previo
+        iWidth = rect.Width + (iRatio_Previo + 5)
 
     End Sub
 

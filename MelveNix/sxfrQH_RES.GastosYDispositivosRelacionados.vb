@@ -11,24 +11,24 @@ Partial Public Class sxfrQH_RES
     Inherits DevExpress.XtraEditors.XtraForm
 
     Private Sub txtGND_Desde_LostFocus(sender As Object, e As EventArgs) Handles txtGND_Desde.LostFocus
-        Dim dDesdeNew As Integer
+        Dim iDesdeNew As Integer
         If IsDate(txtGND_Desde.Text) Then
-            dDesdeNew = QH_Desde_Hora(CDate(txtGND_Desde.Text))
+            iDesdeNew = QH_Desde_Hora(CDate(txtGND_Desde.Text))
             ' Only the minimum changes and the current maximum is kept.
-            rtcHoras.EditValue = New TrackBarRange(dDesdeNew, rtcHoras.Value.Maximum)
+            rtcHoras.EditValue = New TrackBarRange(iDesdeNew, rtcHoras.Value.Maximum)
         End If
     End Sub
 
     Private Sub txtGND_Hasta_LostFocus(sender As Object, e As EventArgs) Handles txtGND_Hasta.LostFocus
-        Dim dMinOld As Integer
+        Dim iMinOld As Integer
         Dim dteHasta As Date
-        Dim dHastaNew As Integer
+        Dim iHastaNew As Integer
 
-        dMinOld = rtcHoras.Value.Minimum
+        iMinOld = rtcHoras.Value.Minimum
         ' An end of "00:00" means the end of the day, taken as 95, the last of the 96
         ' quarter-hours (0 to 95).
         If txtGND_Hasta.Text = "00:00" Then
-            rtcHoras.EditValue = New TrackBarRange(dMinOld, 95)
+            rtcHoras.EditValue = New TrackBarRange(iMinOld, 95)
         Else
             If IsDate(txtGND_Hasta.Text) Then dteHasta = CDate(txtGND_Hasta.Text)
 
@@ -37,9 +37,9 @@ Partial Public Class sxfrQH_RES
                 ' The end time closes the last quarter-hour, so 15 minutes are taken off before it
                 ' is turned into an index.
                 dteHasta = dteHasta.AddMinutes(-15)
-                dHastaNew = 0
-                dHastaNew = QH_Desde_Hora(dteHasta)
-                rtcHoras.EditValue = New TrackBarRange(dMinOld, dHastaNew)
+                iHastaNew = 0
+                iHastaNew = QH_Desde_Hora(dteHasta)
+                rtcHoras.EditValue = New TrackBarRange(iMinOld, iHastaNew)
             End If
         End If
     End Sub

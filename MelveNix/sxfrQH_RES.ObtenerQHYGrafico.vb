@@ -9,15 +9,15 @@ Partial Public Class sxfrQH_RES
         ' Obtener y cargar los QHs del día
         If _IDAgrupacion > 0 Then
             Dim i As Integer
-            Dim dTitulo As String = dDia.ToString(FMT_DIA_Y_FECHA)
-            dTitulo = dTitulo.Substring(0, 1).ToUpper & dTitulo.Substring(1)
+            Dim sTitulo As String = dDia.ToString(FMT_DIA_Y_FECHA)
+            sTitulo = sTitulo.Substring(0, 1).ToUpper & sTitulo.Substring(1)
 
             Dim dTotalCO2 As Double = 0
             If Not dtQH Is Nothing AndAlso dtQH.Rows.Count > 0 Then
                 dTotalCO2 = CDbl(dtQH.Compute("SUM(CO2)", ""))
             End If
             Dim sDecimalesCO2 As String = DecimalesCO2(dTotalCO2)
-            CType(ChartControl.Titles.Item(0), Title).Text = String.Format(TXT_QH_Linea1, dTitulo, dTotalCO2.ToString(sDecimalesCO2))
+            CType(ChartControl.Titles.Item(0), Title).Text = String.Format(TXT_QH_Linea1, sTitulo, dTotalCO2.ToString(sDecimalesCO2))
             Try
                 Dim bQHInsertados As Boolean = False
                 ' If dtQH is Nothing, this line throws and control goes to the outer Catch, which
@@ -585,14 +585,14 @@ Partial Public Class sxfrQH_RES
             dCO2Qh = rwFila.Item("CO2")
 
             ' Actualizamos el título del Gráfico y de los datos de selección
-            Dim dTitulo As String = dFechaQH.ToString(FMT_DIA_Y_FECHA)
-            dTitulo = dTitulo.Substring(0, 1).ToUpper & dTitulo.Substring(1)
+            Dim sTitulo As String = dFechaQH.ToString(FMT_DIA_Y_FECHA)
+            sTitulo = sTitulo.Substring(0, 1).ToUpper & sTitulo.Substring(1)
 
             ' The title shows the day total held in dTotCO2, not this quarter's CO2.
             sDecimalesCO2 = DecimalesCO2(dTotCO2)
             ' Se asigna el nuevo título con la actualización de la 
             ' cantidad de CO2 que representa el día...
-            CType(ChartControl.Titles.Item(0), Title).Text = String.Format(TXT_QH_Linea1, dTitulo, dTotCO2.ToString(sDecimalesCO2))
+            CType(ChartControl.Titles.Item(0), Title).Text = String.Format(TXT_QH_Linea1, sTitulo, dTotCO2.ToString(sDecimalesCO2))
 
             ' Borramos el texto de selección de leyenda
             lblSeleccion.Text = ""
