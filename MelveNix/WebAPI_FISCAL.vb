@@ -5,14 +5,14 @@ Module WebAPI_FISCAL
     ''' </summary>
     Public Function WebAPI_FISCAL_BasicDataOfDevice(ByVal IDAgrupacion As Integer) As modFISCAL_BasicDataOfDevice
         ''FISCAL_BasicDataOfDevice?GroupID=243
-        Dim sRespuesta As modFISCAL_BasicDataOfDevice
+        Dim oRespuesta As modFISCAL_BasicDataOfDevice
 
         Dim sURL As String = "FISCAL_BasicDataOfDevice?GroupID={0}"
         sURL = String.Format(sURL, IDAgrupacion)
         Dim sURI As String = WebAPI.URI & sURL
 
         ' Default result kept when nothing usable comes back.
-        sRespuesta = New modFISCAL_BasicDataOfDevice
+        oRespuesta = New modFISCAL_BasicDataOfDevice
 
         Try
             '----- Pedimos A WEBAPI
@@ -27,7 +27,7 @@ Module WebAPI_FISCAL
 
                 Try
                     Dim resultDataTable = CType(Newtonsoft.Json.JsonConvert.DeserializeObject(strLine, GetType(modFISCAL_BasicDataOfDevice)), modFISCAL_BasicDataOfDevice)
-                    sRespuesta = resultDataTable
+                    oRespuesta = resultDataTable
 
                 Catch ex As Exception
 
@@ -39,6 +39,6 @@ Module WebAPI_FISCAL
 
         End Try
 
-        Return sRespuesta
+        Return oRespuesta
     End Function
 End Module

@@ -26,7 +26,7 @@ Partial Public Class frmMain
             ' finished.
             fMainForm.Cursor = Cursors.WaitCursor
 
-            Dim bViewGraphicsList As Integer
+            Dim iViewGraphicsList As Integer
 
             Dim IDVista = iIDVista
             Dim odP As System.Data.DataTable = Nothing
@@ -152,7 +152,7 @@ Partial Public Class frmMain
                 Dim dtDisposiciones As DataTable = XML_dsDisposiciones.Tables("Disposiciones")
                 Dim r() As DataRow = dtDisposiciones.Select("IDDisposicion=" & iIDVista.ToString)
                 If r.Length > 0 Then
-                    bViewGraphicsList = r(0)("ViewGraphicsList")
+                    iViewGraphicsList = r(0)("ViewGraphicsList")
 
                     Dim sMinimizado As String = "0"
                     Dim oMinimizado = r(0)("RibbonMinimized")
@@ -169,7 +169,7 @@ Partial Public Class frmMain
 
                     ' Only the value 1 shows the chart selector, and the toggle button mirrors
                     ' that.
-                    grpAdministracion.Visible = (bViewGraphicsList = 1)
+                    grpAdministracion.Visible = (iViewGraphicsList = 1)
                     bbiOpcionesGenerales_MostrarSelectorGraficos.Down = grpAdministracion.Visible
 
                 End If

@@ -617,9 +617,9 @@ Partial Public Class frmMain
         If SELECCION_EsAgrupacion = False Then
 
 
-            Dim iMedidor As DataRowView = SELECCION
-            If Not iMedidor Is Nothing Then
-                bEsContadorFiscal = iMedidor.Item("FISCAL")
+            Dim drvMedidor As DataRowView = SELECCION
+            If Not drvMedidor Is Nothing Then
+                bEsContadorFiscal = drvMedidor.Item("FISCAL")
             End If
         End If
 

@@ -553,9 +553,9 @@ Module mdlADMIN_Comunicaciones
         Dim htParametros As New Hashtable
         htParametros.Add("ID", iIDDispositivo.ToString())
         ReturnDT = COMM_GET_PideTABLA("RATESGROUPSBYDEVICE", htParametros)
-        Dim iTDate As New DataColumn("Date2", Type.GetType("System.DateTime"))
+        Dim dcDate2 As New DataColumn("Date2", Type.GetType("System.DateTime"))
 
-        ReturnDT.Columns.Add(iTDate)
+        ReturnDT.Columns.Add(dcDate2)
         For Each iRowTarifa As DataRow In ReturnDT.Rows
             If IsDate(iRowTarifa.Item("DATE")) Then iRowTarifa.Item("Date2") = CDate(iRowTarifa.Item("DATE"))
         Next

@@ -69,17 +69,17 @@ Module mdlADMIN_General
         ' Si lo que nos han pasado es una IP, nos aseguramos de que sea una IP válida.
         Dim asIP As String() = sHostName.Split(CChar("."))
         If (asIP.Length = 4) Then
-            Dim iCorrectos As Boolean = True
+            Dim bCorrectos As Boolean = True
             Dim i As Integer
             For i = 0 To 3
-                Dim iCorrecto As Boolean = False
+                Dim bCorrecto As Boolean = False
                 If (IsNumeric(asIP(i))) Then
                     Dim iMinimoValido As Integer = 1
                     If (i = 0) Or (i = 3) Then iMinimoValido = 1
-                    If (CType(asIP(i), Integer) >= iMinimoValido) And (CType(asIP(i), Integer) <= 255) Then iCorrecto = True
+                    If (CType(asIP(i), Integer) >= iMinimoValido) And (CType(asIP(i), Integer) <= 255) Then bCorrecto = True
                 End If
-                If (iCorrecto = False) Then
-                    iCorrectos = False
+                If (bCorrecto = False) Then
+                    bCorrectos = False
                     Exit For
                 End If
             Next

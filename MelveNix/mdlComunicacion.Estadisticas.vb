@@ -73,7 +73,7 @@ Partial Module mdlComunicacion
             dtEvolucion.Columns.Add("CO2", GetType(Double))
             dtEvolucion.Columns.Add("QH", GetType(Integer))
 
-            Dim sColumnasDatos As Hashtable
+            Dim htColumnasDatos As Hashtable
             Dim dtDateTime As DateTime
 
             If sRespuesta.Length > iFinCabecera Then
@@ -161,15 +161,15 @@ Partial Module mdlComunicacion
                                 sEntrada = sListaDatos(iI)
                                 ' Empty entries left by Split are skipped.
                                 If sEntrada <> "" Then
-                                    sColumnasDatos = DividePaquete(sEntrada, sColumnasPaquete)
+                                    htColumnasDatos = DividePaquete(sEntrada, sColumnasPaquete)
 
                                     ' When FECHA is missing or is not a date, this default is
                                     ' used. Its month and day are both 1, so such a record lands
                                     ' on the first row.
                                     dt = CType("1-1-2000", DateTime)
-                                    If sColumnasDatos.ContainsKey("FECHA") Then
-                                        If IsDate(sColumnasDatos.Item("FECHA")) Then
-                                            dt = sColumnasDatos.Item("FECHA")
+                                    If htColumnasDatos.ContainsKey("FECHA") Then
+                                        If IsDate(htColumnasDatos.Item("FECHA")) Then
+                                            dt = htColumnasDatos.Item("FECHA")
                                         End If
                                     End If
 
@@ -177,13 +177,13 @@ Partial Module mdlComunicacion
                                     ' dPot carries the CONSUMO value and dKWh carries the CO2
                                     ' value, whatever the inline notes say.
                                     dPot = 0 ' Potencia
-                                    If sColumnasDatos.ContainsKey("CONSUMO") Then dPot = DameValorNumericoDobleDeCampo(sColumnasDatos.Item("CONSUMO"))
+                                    If htColumnasDatos.ContainsKey("CONSUMO") Then dPot = DameValorNumericoDobleDeCampo(htColumnasDatos.Item("CONSUMO"))
 
                                     dKWh = 0 ' KWh
-                                    If sColumnasDatos.ContainsKey("CO2") Then dKWh = DameValorNumericoDobleDeCampo(sColumnasDatos.Item("CO2"))
+                                    If htColumnasDatos.ContainsKey("CO2") Then dKWh = DameValorNumericoDobleDeCampo(htColumnasDatos.Item("CO2"))
 
                                     iQH = 0 ' QH
-                                    If sColumnasDatos.ContainsKey("QH") Then iQH = DameValorNumericoEnteroDeCampo(sColumnasDatos.Item("QH"))
+                                    If htColumnasDatos.ContainsKey("QH") Then iQH = DameValorNumericoEnteroDeCampo(htColumnasDatos.Item("QH"))
 
                                     '- hay dos posibilidades segun sea anual o mensual
 
@@ -331,7 +331,7 @@ Partial Module mdlComunicacion
             dtGND.Columns.Add("IDNivel", GetType(Integer))
             dtGND.Columns.Add("GND", GetType(Double))
 
-            Dim sColumnasDatos As Hashtable
+            Dim htColumnasDatos As Hashtable
 
 
             If sRespuesta.Length > iFinCabecera Then
@@ -378,30 +378,30 @@ Partial Module mdlComunicacion
                             For iI = 0 To sListaDatos.Length - 1
                                 sEntrada = sListaDatos(iI)
                                 If sEntrada <> "" Then
-                                    sColumnasDatos = DividePaquete(sEntrada, sColumnasPaquete)
+                                    htColumnasDatos = DividePaquete(sEntrada, sColumnasPaquete)
 
                                     rRow = dtGND.NewRow
 
 
                                     dt = CType("1-1-2000", DateTime)
-                                    If sColumnasDatos.ContainsKey("FECHA") Then
-                                        If IsDate(sColumnasDatos.Item("FECHA")) Then
-                                            dt = sColumnasDatos.Item("FECHA")
+                                    If htColumnasDatos.ContainsKey("FECHA") Then
+                                        If IsDate(htColumnasDatos.Item("FECHA")) Then
+                                            dt = htColumnasDatos.Item("FECHA")
                                         End If
                                     End If
 
                                     iNivel = 0
-                                    If sColumnasDatos.ContainsKey("IDNIVEL") Then
+                                    If htColumnasDatos.ContainsKey("IDNIVEL") Then
                                         ' The "0" prefix makes an empty field pass the numeric
                                         ' check.
-                                        If IsNumeric("0" & sColumnasDatos.Item("IDNIVEL")) Then
-                                            iNivel = DameValorNumericoEnteroDeCampo(sColumnasDatos.Item("IDNIVEL"))
+                                        If IsNumeric("0" & htColumnasDatos.Item("IDNIVEL")) Then
+                                            iNivel = DameValorNumericoEnteroDeCampo(htColumnasDatos.Item("IDNIVEL"))
                                         End If
                                     End If
                                     dPot = 0 ' Potencia
-                                    If sColumnasDatos.ContainsKey("GND") Then
-                                        If IsNumeric("0" & sColumnasDatos.Item("GND")) Then
-                                            dPot = DameValorNumericoDobleDeCampo(sColumnasDatos.Item("GND"))
+                                    If htColumnasDatos.ContainsKey("GND") Then
+                                        If IsNumeric("0" & htColumnasDatos.Item("GND")) Then
+                                            dPot = DameValorNumericoDobleDeCampo(htColumnasDatos.Item("GND"))
                                         End If
                                     End If
 
@@ -552,7 +552,7 @@ Partial Module mdlComunicacion
             dtGND.Columns.Add("IDNivel", GetType(Integer))
             dtGND.Columns.Add("GND", GetType(Double))
 
-            Dim sColumnasDatos As Hashtable
+            Dim htColumnasDatos As Hashtable
 
 
             If sRespuesta.Length > iFinCabecera Then
@@ -599,28 +599,28 @@ Partial Module mdlComunicacion
                             For iI = 0 To sListaDatos.Length - 1
                                 sEntrada = sListaDatos(iI)
                                 If sEntrada <> "" Then
-                                    sColumnasDatos = DividePaquete(sEntrada, sColumnasPaquete)
+                                    htColumnasDatos = DividePaquete(sEntrada, sColumnasPaquete)
 
                                     rRow = dtGND.NewRow
 
 
                                     dt = CType("1-1-2000", DateTime)
-                                    If sColumnasDatos.ContainsKey("FECHA") Then
-                                        If IsDate(sColumnasDatos.Item("FECHA")) Then
-                                            dt = sColumnasDatos.Item("FECHA")
+                                    If htColumnasDatos.ContainsKey("FECHA") Then
+                                        If IsDate(htColumnasDatos.Item("FECHA")) Then
+                                            dt = htColumnasDatos.Item("FECHA")
                                         End If
                                     End If
 
                                     iNivel = 0
-                                    If sColumnasDatos.ContainsKey("IDNIVEL") Then
-                                        If IsNumeric("0" & sColumnasDatos.Item("IDNIVEL")) Then
-                                            iNivel = DameValorNumericoEnteroDeCampo(sColumnasDatos.Item("IDNIVEL"))
+                                    If htColumnasDatos.ContainsKey("IDNIVEL") Then
+                                        If IsNumeric("0" & htColumnasDatos.Item("IDNIVEL")) Then
+                                            iNivel = DameValorNumericoEnteroDeCampo(htColumnasDatos.Item("IDNIVEL"))
                                         End If
                                     End If
                                     dPot = 0 ' Potencia
-                                    If sColumnasDatos.ContainsKey("GND") Then
-                                        If IsNumeric("0" & sColumnasDatos.Item("GND")) Then
-                                            dPot = DameValorNumericoDobleDeCampo(sColumnasDatos.Item("GND"))
+                                    If htColumnasDatos.ContainsKey("GND") Then
+                                        If IsNumeric("0" & htColumnasDatos.Item("GND")) Then
+                                            dPot = DameValorNumericoDobleDeCampo(htColumnasDatos.Item("GND"))
                                         End If
                                     End If
 

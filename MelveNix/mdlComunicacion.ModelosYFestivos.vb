@@ -27,8 +27,8 @@ Partial Module mdlComunicacion
             JSONmsg_Retorno = COMM_GET_Envio_SINCRONO(OPC_Envio, OPC_EsperaComunicacion)
             ' Formatear respuesta 
             While JSONmsg_Retorno.Length > 0
-                Dim iAsc As String = JSONmsg_Retorno.Substring(JSONmsg_Retorno.Length - 1, 1)
-                If Asc(iAsc) = 10 Or Asc(iAsc) = 13 Then
+                Dim sUltimoCaracter As String = JSONmsg_Retorno.Substring(JSONmsg_Retorno.Length - 1, 1)
+                If Asc(sUltimoCaracter) = 10 Or Asc(sUltimoCaracter) = 13 Then
                     JSONmsg_Retorno = JSONmsg_Retorno.Substring(0, JSONmsg_Retorno.Length - 1)
                 Else
                     Exit While
@@ -231,8 +231,8 @@ Partial Module mdlComunicacion
             JSONmsg_Retorno = COMM_GET_Envio_SINCRONO(OPC_Envio, OPC_EsperaComunicacion * 1000)
             ' Formatear respuesta 
             While JSONmsg_Retorno.Length > 0
-                Dim iAsc As String = JSONmsg_Retorno.Substring(JSONmsg_Retorno.Length - 1, 1)
-                If Asc(iAsc) = 10 Or Asc(iAsc) = 13 Then
+                Dim sUltimoCaracter As String = JSONmsg_Retorno.Substring(JSONmsg_Retorno.Length - 1, 1)
+                If Asc(sUltimoCaracter) = 10 Or Asc(sUltimoCaracter) = 13 Then
                     JSONmsg_Retorno = JSONmsg_Retorno.Substring(0, JSONmsg_Retorno.Length - 1)
                 Else
                     Exit While
@@ -328,8 +328,8 @@ Partial Module mdlComunicacion
             JSONmsg_Retorno = COMM_GET_Envio_SINCRONO(OPC_Envio, OPC_EsperaComunicacion * 1000)
             ' Formatear respuesta 
             While JSONmsg_Retorno.Length > 0
-                Dim iAsc As String = JSONmsg_Retorno.Substring(JSONmsg_Retorno.Length - 1, 1)
-                If Asc(iAsc) = 10 Or Asc(iAsc) = 13 Then
+                Dim sUltimoCaracter As String = JSONmsg_Retorno.Substring(JSONmsg_Retorno.Length - 1, 1)
+                If Asc(sUltimoCaracter) = 10 Or Asc(sUltimoCaracter) = 13 Then
                     JSONmsg_Retorno = JSONmsg_Retorno.Substring(0, JSONmsg_Retorno.Length - 1)
                 Else
                     Exit While
@@ -416,8 +416,8 @@ Partial Module mdlComunicacion
             JSONmsg_Retorno = COMM_GET_Envio_SINCRONO(OPC_Envio, OPC_EsperaComunicacion * 2)
             ' Formatear respuesta 
             While JSONmsg_Retorno.Length > 0
-                Dim iAsc As String = JSONmsg_Retorno.Substring(JSONmsg_Retorno.Length - 1, 1)
-                If Asc(iAsc) = 10 Or Asc(iAsc) = 13 Then
+                Dim sUltimoCaracter As String = JSONmsg_Retorno.Substring(JSONmsg_Retorno.Length - 1, 1)
+                If Asc(sUltimoCaracter) = 10 Or Asc(sUltimoCaracter) = 13 Then
                     JSONmsg_Retorno = JSONmsg_Retorno.Substring(0, JSONmsg_Retorno.Length - 1)
                 Else
                     Exit While
@@ -525,8 +525,8 @@ Partial Module mdlComunicacion
             JSONmsg_Retorno = COMM_GET_Envio_SINCRONO(OPC_Envio, OPC_EsperaComunicacion * 1000)
             ' Formatear respuesta 
             While JSONmsg_Retorno.Length > 0
-                Dim iAsc As String = JSONmsg_Retorno.Substring(JSONmsg_Retorno.Length - 1, 1)
-                If Asc(iAsc) = 10 Or Asc(iAsc) = 13 Then
+                Dim sUltimoCaracter As String = JSONmsg_Retorno.Substring(JSONmsg_Retorno.Length - 1, 1)
+                If Asc(sUltimoCaracter) = 10 Or Asc(sUltimoCaracter) = 13 Then
                     JSONmsg_Retorno = JSONmsg_Retorno.Substring(0, JSONmsg_Retorno.Length - 1)
                 Else
                     Exit While

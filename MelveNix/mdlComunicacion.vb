@@ -362,17 +362,17 @@ Partial Module mdlComunicacion
         sMensaje = AnexaAComunicacion(sMensaje, "APP", "BCLIENT")
         sMensaje = AnexaAComunicacion(sMensaje, "APP_VERS", EXE_FileVersion())
 
-        Dim sVersiInfo As Version
+        Dim oVersionSO As Version
         Dim sSistOP As String
 
-        sVersiInfo = System.Environment.OSVersion.Version
-        sSistOP = sVersiInfo.Major & "." & sVersiInfo.Minor & "." & sVersiInfo.Build
+        oVersionSO = System.Environment.OSVersion.Version
+        sSistOP = oVersionSO.Major & "." & oVersionSO.Minor & "." & oVersionSO.Build
 
         sMensaje = AnexaAComunicacion(sMensaje, "SIST_OP", sSistOP)
-        sVersiInfo = Nothing
+        oVersionSO = Nothing
         sMensaje = AnexaAComunicacion(sMensaje, "PC_NAME", System.Environment.MachineName)
-        Dim sRectang As System.Drawing.Rectangle = Windows.Forms.Screen.PrimaryScreen.Bounds
-        sMensaje = AnexaAComunicacion(sMensaje, "SCREEN_RES", sRectang.Width & "x" & sRectang.Height)
+        Dim rPantalla As System.Drawing.Rectangle = Windows.Forms.Screen.PrimaryScreen.Bounds
+        sMensaje = AnexaAComunicacion(sMensaje, "SCREEN_RES", rPantalla.Width & "x" & rPantalla.Height)
 
         Dim sErrores As String
         sResp = COMM_GET_Envio_SINCRONO(sMensaje, OPC_EsperaComunicacion)

@@ -1108,7 +1108,7 @@ Module mdlComunicacion_ConsultasEspeciales
 
                 Dim Filas() As String
                 Dim Fila As String
-                Dim iIDPeriodo As DateTime
+                Dim dMes As DateTime
                 Dim dConsumoHorario As Double
 
                 If sSubCadenaTabla.Length > 0 Then
@@ -1118,7 +1118,7 @@ Module mdlComunicacion_ConsultasEspeciales
 
                     'Se cargan los datos en la tabla ya creada.
                     If Filas.Length > 0 Then
-                        iIDPeriodo = New DateTime(2000, 1, 1)
+                        dMes = New DateTime(2000, 1, 1)
                         dConsumoHorario = 0.0
                         sLinea = ""
                         For i As Integer = 0 To Filas.Length - 1
@@ -1130,10 +1130,10 @@ Module mdlComunicacion_ConsultasEspeciales
                                 Dim Reg As DataRow = dt.NewRow()
 
                                 ' A missing or invalid MONTH gives the current date and time.
-                                iIDPeriodo = HT_ObtenerValor(htLinea, "MONTH", GetType(Date))
+                                dMes = HT_ObtenerValor(htLinea, "MONTH", GetType(Date))
                                 dConsumoHorario = HT_ObtenerValor(htLinea, "COST", GetType(Double))
 
-                                Reg("Mes") = iIDPeriodo
+                                Reg("Mes") = dMes
                                 Reg("Coste") = dConsumoHorario
 
                                 dt.Rows.Add(Reg)
