@@ -26,8 +26,7 @@ Module WebAPI_FISCAL
                 'From json to .NET classes
 
                 Try
-                    Dim resultDataTable = CType(Newtonsoft.Json.JsonConvert.DeserializeObject(strLine, GetType(modFISCAL_BasicDataOfDevice)), modFISCAL_BasicDataOfDevice)
-                    oRespuesta = resultDataTable
+                    oRespuesta = CType(Newtonsoft.Json.JsonConvert.DeserializeObject(strLine, GetType(modFISCAL_BasicDataOfDevice)), modFISCAL_BasicDataOfDevice)
 
                 Catch ex As Exception
 
