@@ -269,8 +269,7 @@ Partial Module mdlComunicacion
                 If oPedido.ProximaPeticion < Now Then
                     ' The next request time is set before the request is sent, so a failed or
                     ' empty reply is not retried until IntervaloSegundos has passed.
-                    Dim NO_faltan_medidas As DateTime = Now.AddSeconds(oPedido.IntervaloSegundos)
-                    oPedido.ProximaPeticion = NO_faltan_medidas
+                    oPedido.ProximaPeticion = Now.AddSeconds(oPedido.IntervaloSegundos)
                     Dim oTableFechas As DataTable = Nothing
                     ' With no cached measurement the request asks for everything since this fixed
                     ' start. Otherwise it starts from FechaHoraReal of the last row, which is

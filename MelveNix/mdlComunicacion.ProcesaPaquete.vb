@@ -231,8 +231,7 @@ Partial Module mdlComunicacion
                                             ' held in cllPidiendo_Medidas, so it has to be stored
                                             ' again below.
                                             dtMedidas.DefaultView.Sort = "FechaHoraReal ASC"
-                                            Dim dtMedidasTemp As DataTable = dtMedidas.DefaultView.ToTable
-                                            dtMedidas = dtMedidasTemp.Copy
+                                            dtMedidas = dtMedidas.DefaultView.ToTable.Copy
 
                                             If dtMedidas.Rows.Count > 300 Then
                                                 Dim iCuentaBorrar As Int32 = dtMedidas.Rows.Count - 300
