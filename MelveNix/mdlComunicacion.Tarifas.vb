@@ -48,13 +48,13 @@ Partial Module mdlComunicacion
         oTable.Columns.Add("NombreTarifa", GetType(String))
         oTable.Columns.Add("Zona", GetType(String))
 
-        ' StringInicio must be built before ";" is appended to StringFinal. This gives
+        ' StringFinal must be built before ";" is appended to StringInicio. This gives
         ' "TABLE=RATESFORDEV;" as the start marker and ";ENDTABLE=RATESFORDEV;IDDEV=<id>" as the
         ' end marker.
-        StringFinal = "TABLE=RATESFORDEV"
-        StringInicio = ";END" + StringFinal + ";IDDEV=" + IDDispositivo.ToString()
-        StringFinal = StringFinal + ";"
-        StringRetornoComprobar = StringFinal + StringMedio + StringInicio
+        StringInicio = "TABLE=RATESFORDEV"
+        StringFinal = ";END" + StringInicio + ";IDDEV=" + IDDispositivo.ToString()
+        StringInicio = StringInicio + ";"
+        StringRetornoComprobar = StringInicio + StringMedio + StringFinal
 
 
         ' The reply must be longer than start marker, field list and end marker together. For
@@ -64,11 +64,11 @@ Partial Module mdlComunicacion
         If StringRetorno.Length > TotalLong Then
             ' A reply for another table or another device ID fails one of these tests and yields
             ' an empty table.
-            If StringRetorno.Substring(0, StringFinal.Length) = StringFinal And
-               StringRetorno.Substring(StringRetorno.Length - StringInicio.Length, StringInicio.Length) = StringInicio Then
-                Dim tmpRet As String = StringRetorno.Substring(StringFinal.Length)
+            If StringRetorno.Substring(0, StringInicio.Length) = StringInicio And
+               StringRetorno.Substring(StringRetorno.Length - StringFinal.Length, StringFinal.Length) = StringFinal Then
+                Dim tmpRet As String = StringRetorno.Substring(StringInicio.Length)
                 Dim i As Integer
-                tmpRet = tmpRet.Substring(0, tmpRet.Length - StringInicio.Length)
+                tmpRet = tmpRet.Substring(0, tmpRet.Length - StringFinal.Length)
 
                 ' Skip everything up to and including the first record marker. A marker at index 0
                 ' is left in place, and when no marker is found the text is split as it stands.
@@ -195,24 +195,24 @@ Salida:
         End While
 
         Dim sTabla As String = "DEVICESBYGROUP"
-        StringFinal = "TABLE=" + sTabla + ";"
-        StringInicio = ";ENDTABLE=" + sTabla + ";IDGROUP=" + IDAgrupacion.ToString()
+        StringInicio = "TABLE=" + sTabla + ";"
+        StringFinal = ";ENDTABLE=" + sTabla + ";IDGROUP=" + IDAgrupacion.ToString()
         StringMedio = "IDDEV;NAME;ADD"
         oTable = New DataTable()
         oTable.Columns.Add("IDDispositivo", GetType(Integer))
         oTable.Columns.Add("Descripcion", GetType(String))
         oTable.Columns.Add("Suma", GetType(Boolean))
 
-        StringRetornoComprobar = StringFinal + StringMedio + StringInicio
+        StringRetornoComprobar = StringInicio + StringMedio + StringFinal
 
 
         TotalLong = StringRetornoComprobar.Length
         If StringRetorno.Length > TotalLong Then
-            If StringRetorno.Substring(0, StringFinal.Length) = StringFinal And
-               StringRetorno.Substring(StringRetorno.Length - StringInicio.Length, StringInicio.Length) = StringInicio Then
-                Dim tmpRet As String = StringRetorno.Substring(StringFinal.Length)
+            If StringRetorno.Substring(0, StringInicio.Length) = StringInicio And
+               StringRetorno.Substring(StringRetorno.Length - StringFinal.Length, StringFinal.Length) = StringFinal Then
+                Dim tmpRet As String = StringRetorno.Substring(StringInicio.Length)
                 Dim i As Integer
-                tmpRet = tmpRet.Substring(0, tmpRet.Length - StringInicio.Length)
+                tmpRet = tmpRet.Substring(0, tmpRet.Length - StringFinal.Length)
 
                 i = tmpRet.IndexOf(COMM_InicioRegistros_Marcador)
                 If i > 0 Then
@@ -309,8 +309,8 @@ Salida:
         End While
 
         Dim sTabla As String = "RANGESBYRATE"
-        StringFinal = "TABLE=" + sTabla + ";"
-        StringInicio = ";ENDTABLE=" + sTabla + ";IDRATE=" + IDTarifa.ToString()
+        StringInicio = "TABLE=" + sTabla + ";"
+        StringFinal = ";ENDTABLE=" + sTabla + ";IDRATE=" + IDTarifa.ToString()
 
         StringMedio = "IDRANGE;NAME;FROM;MO;TU;WE;TH;FR;SA;SU;HO"
         oTable = New DataTable()
@@ -330,16 +330,16 @@ Salida:
 
         oTable.Columns.Add("AplicarEnFestivos", GetType(Boolean))
 
-        StringRetornoComprobar = StringFinal + StringMedio + StringInicio
+        StringRetornoComprobar = StringInicio + StringMedio + StringFinal
 
 
         TotalLong = StringRetornoComprobar.Length
         If StringRetorno.Length > TotalLong Then
-            If StringRetorno.Substring(0, StringFinal.Length) = StringFinal And
-               StringRetorno.Substring(StringRetorno.Length - StringInicio.Length, StringInicio.Length) = StringInicio Then
-                Dim tmpRet As String = StringRetorno.Substring(StringFinal.Length)
+            If StringRetorno.Substring(0, StringInicio.Length) = StringInicio And
+               StringRetorno.Substring(StringRetorno.Length - StringFinal.Length, StringFinal.Length) = StringFinal Then
+                Dim tmpRet As String = StringRetorno.Substring(StringInicio.Length)
                 Dim i As Integer
-                tmpRet = tmpRet.Substring(0, tmpRet.Length - StringInicio.Length)
+                tmpRet = tmpRet.Substring(0, tmpRet.Length - StringFinal.Length)
 
                 i = tmpRet.IndexOf(COMM_InicioRegistros_Marcador)
                 If i > 0 Then
@@ -519,8 +519,8 @@ Salida:
         End While
 
         Dim sTabla As String = "PERIODSBYRANGE"
-        StringFinal = "TABLE=" + sTabla + ";"
-        StringInicio = ";ENDTABLE=" + sTabla + ";IDRANGE=" + IDRango.ToString()
+        StringInicio = "TABLE=" + sTabla + ";"
+        StringFinal = ";ENDTABLE=" + sTabla + ";IDRANGE=" + IDRango.ToString()
 
         StringMedio = "IDPERIOD;NAME;FROM;PRICE"
         oTable = New DataTable()
@@ -530,16 +530,16 @@ Salida:
         oTable.Columns.Add("Precio", GetType(Double))
 
 
-        StringRetornoComprobar = StringFinal + StringMedio + StringInicio
+        StringRetornoComprobar = StringInicio + StringMedio + StringFinal
 
 
         TotalLong = StringRetornoComprobar.Length
         If StringRetorno.Length > TotalLong Then
-            If StringRetorno.Substring(0, StringFinal.Length) = StringFinal And
-               StringRetorno.Substring(StringRetorno.Length - StringInicio.Length, StringInicio.Length) = StringInicio Then
-                Dim tmpRet As String = StringRetorno.Substring(StringFinal.Length)
+            If StringRetorno.Substring(0, StringInicio.Length) = StringInicio And
+               StringRetorno.Substring(StringRetorno.Length - StringFinal.Length, StringFinal.Length) = StringFinal Then
+                Dim tmpRet As String = StringRetorno.Substring(StringInicio.Length)
                 Dim i As Integer
-                tmpRet = tmpRet.Substring(0, tmpRet.Length - StringInicio.Length)
+                tmpRet = tmpRet.Substring(0, tmpRet.Length - StringFinal.Length)
 
                 i = tmpRet.IndexOf(COMM_InicioRegistros_Marcador)
                 If i > 0 Then
@@ -670,19 +670,19 @@ Salida:
         oTable.Columns.Add("AhorroSobreModelo", GetType(Double))
 
 
-        StringFinal = "TABLE=" + sTabla + ";"
-        StringInicio = ";ENDTABLE=" + sTabla + ";IDGROUP=" + IDAgrupacion.ToString()
+        StringInicio = "TABLE=" + sTabla + ";"
+        StringFinal = ";ENDTABLE=" + sTabla + ";IDGROUP=" + IDAgrupacion.ToString()
 
-        StringRetornoComprobar = StringFinal + StringMedio + StringInicio
+        StringRetornoComprobar = StringInicio + StringMedio + StringFinal
 
 
         TotalLong = StringRetornoComprobar.Length
         If StringRetorno.Length > TotalLong Then
-            If StringRetorno.Substring(0, StringFinal.Length) = StringFinal And
-               StringRetorno.Substring(StringRetorno.Length - StringInicio.Length, StringInicio.Length) = StringInicio Then
-                Dim tmpRet As String = StringRetorno.Substring(StringFinal.Length)
+            If StringRetorno.Substring(0, StringInicio.Length) = StringInicio And
+               StringRetorno.Substring(StringRetorno.Length - StringFinal.Length, StringFinal.Length) = StringFinal Then
+                Dim tmpRet As String = StringRetorno.Substring(StringInicio.Length)
                 Dim i As Integer
-                tmpRet = tmpRet.Substring(0, tmpRet.Length - StringInicio.Length)
+                tmpRet = tmpRet.Substring(0, tmpRet.Length - StringFinal.Length)
 
                 i = tmpRet.IndexOf(COMM_InicioRegistros_Marcador)
                 If i > 0 Then
