@@ -66,36 +66,36 @@ Partial Module mdlComunicacion
             ' an empty table.
             If StringRetorno.Substring(0, StringInicio.Length) = StringInicio And
                StringRetorno.Substring(StringRetorno.Length - StringFinal.Length, StringFinal.Length) = StringFinal Then
-                Dim tmpRet As String = StringRetorno.Substring(StringInicio.Length)
+                Dim sSubCadenaTabla As String = StringRetorno.Substring(StringInicio.Length)
                 Dim i As Integer
-                tmpRet = tmpRet.Substring(0, tmpRet.Length - StringFinal.Length)
+                sSubCadenaTabla = sSubCadenaTabla.Substring(0, sSubCadenaTabla.Length - StringFinal.Length)
 
                 ' Skip everything up to and including the first record marker. A marker at index 0
                 ' is left in place, and when no marker is found the text is split as it stands.
-                i = tmpRet.IndexOf(COMM_InicioRegistros_Marcador)
+                i = sSubCadenaTabla.IndexOf(COMM_InicioRegistros_Marcador)
                 If i > 0 Then
                     Try
-                        tmpRet = tmpRet.Substring(i + COMM_InicioRegistros_Marcador.Length)
+                        sSubCadenaTabla = sSubCadenaTabla.Substring(i + COMM_InicioRegistros_Marcador.Length)
                     Catch ex As Exception
                         DBG_Excepcion(True, "mdlComunicacion",
                                       "COMM_GET_PideTarifasPorDispositivo", "1", "", "")
                         ' On failure the record text is emptied, so the table comes back with no
                         ' rows.
-                        tmpRet = ""
+                        sSubCadenaTabla = ""
                     End Try
                 End If
                 ' Comprobamos si termina bien:
-                If tmpRet.Length >= 2 AndAlso tmpRet.Substring(tmpRet.Length - 2) = _
+                If sSubCadenaTabla.Length >= 2 AndAlso sSubCadenaTabla.Substring(sSubCadenaTabla.Length - 2) = _
                    ";" + MYSQL_FinRegistro Then
                     ' Only a two-character ending is compared, so this trim applies only when
                     ' MYSQL_FinRegistro is one character long.
-                    tmpRet = tmpRet.Substring(0, _
-                            tmpRet.Length - 2)
+                    sSubCadenaTabla = sSubCadenaTabla.Substring(0, _
+                            sSubCadenaTabla.Length - 2)
                 End If
-                If tmpRet.Length > 0 Then
+                If sSubCadenaTabla.Length > 0 Then
                     ' Split leaves an empty item when the text ends with a terminator or holds two
                     ' in a row. Empty items are skipped below.
-                    Dim vecRegistros() As String = Split(tmpRet, MYSQL_FinRegistro)
+                    Dim vecRegistros() As String = Split(sSubCadenaTabla, MYSQL_FinRegistro)
                     If vecRegistros.Length > 0 Then
                         Dim vecRegistroActual As String
                         Dim ID As Integer = 0
@@ -210,28 +210,28 @@ Salida:
         If StringRetorno.Length > TotalLong Then
             If StringRetorno.Substring(0, StringInicio.Length) = StringInicio And
                StringRetorno.Substring(StringRetorno.Length - StringFinal.Length, StringFinal.Length) = StringFinal Then
-                Dim tmpRet As String = StringRetorno.Substring(StringInicio.Length)
+                Dim sSubCadenaTabla As String = StringRetorno.Substring(StringInicio.Length)
                 Dim i As Integer
-                tmpRet = tmpRet.Substring(0, tmpRet.Length - StringFinal.Length)
+                sSubCadenaTabla = sSubCadenaTabla.Substring(0, sSubCadenaTabla.Length - StringFinal.Length)
 
-                i = tmpRet.IndexOf(COMM_InicioRegistros_Marcador)
+                i = sSubCadenaTabla.IndexOf(COMM_InicioRegistros_Marcador)
                 If i > 0 Then
                     Try
-                        tmpRet = tmpRet.Substring(i + COMM_InicioRegistros_Marcador.Length)
+                        sSubCadenaTabla = sSubCadenaTabla.Substring(i + COMM_InicioRegistros_Marcador.Length)
                     Catch ex As Exception
                         DBG_Excepcion(True, "mdlComunicacion",
                                       "COMM_GET_PideDispositivosPorAgrupacion", "1", "", "")
-                        tmpRet = ""
+                        sSubCadenaTabla = ""
                     End Try
                 End If
                 ' Comprobamos si termina bien:
-                If tmpRet.Length >= 2 AndAlso tmpRet.Substring(tmpRet.Length - 2) = _
+                If sSubCadenaTabla.Length >= 2 AndAlso sSubCadenaTabla.Substring(sSubCadenaTabla.Length - 2) = _
                    ";" + MYSQL_FinRegistro Then
-                    tmpRet = tmpRet.Substring(0, _
-                            tmpRet.Length - 2)
+                    sSubCadenaTabla = sSubCadenaTabla.Substring(0, _
+                            sSubCadenaTabla.Length - 2)
                 End If
-                If tmpRet.Length > 0 Then
-                    Dim vecRegistros() As String = Split(tmpRet, MYSQL_FinRegistro)
+                If sSubCadenaTabla.Length > 0 Then
+                    Dim vecRegistros() As String = Split(sSubCadenaTabla, MYSQL_FinRegistro)
                     If vecRegistros.Length > 0 Then
                         Dim vecRegistroActual As String
                         Dim ID As Integer = 0
@@ -337,28 +337,28 @@ Salida:
         If StringRetorno.Length > TotalLong Then
             If StringRetorno.Substring(0, StringInicio.Length) = StringInicio And
                StringRetorno.Substring(StringRetorno.Length - StringFinal.Length, StringFinal.Length) = StringFinal Then
-                Dim tmpRet As String = StringRetorno.Substring(StringInicio.Length)
+                Dim sSubCadenaTabla As String = StringRetorno.Substring(StringInicio.Length)
                 Dim i As Integer
-                tmpRet = tmpRet.Substring(0, tmpRet.Length - StringFinal.Length)
+                sSubCadenaTabla = sSubCadenaTabla.Substring(0, sSubCadenaTabla.Length - StringFinal.Length)
 
-                i = tmpRet.IndexOf(COMM_InicioRegistros_Marcador)
+                i = sSubCadenaTabla.IndexOf(COMM_InicioRegistros_Marcador)
                 If i > 0 Then
                     Try
-                        tmpRet = tmpRet.Substring(i + COMM_InicioRegistros_Marcador.Length)
+                        sSubCadenaTabla = sSubCadenaTabla.Substring(i + COMM_InicioRegistros_Marcador.Length)
                     Catch ex As Exception
                         DBG_Excepcion(True, "mdlComunicacion",
                                       "COMM_GET_RangosPorTarifa", "1", "", "")
-                        tmpRet = ""
+                        sSubCadenaTabla = ""
                     End Try
                 End If
                 ' Comprobamos si termina bien:
-                If tmpRet.Length >= 2 AndAlso tmpRet.Substring(tmpRet.Length - 2) = _
+                If sSubCadenaTabla.Length >= 2 AndAlso sSubCadenaTabla.Substring(sSubCadenaTabla.Length - 2) = _
                    ";" + MYSQL_FinRegistro Then
-                    tmpRet = tmpRet.Substring(0, _
-                            tmpRet.Length - 2)
+                    sSubCadenaTabla = sSubCadenaTabla.Substring(0, _
+                            sSubCadenaTabla.Length - 2)
                 End If
-                If tmpRet.Length > 0 Then
-                    Dim vecRegistros() As String = Split(tmpRet, MYSQL_FinRegistro)
+                If sSubCadenaTabla.Length > 0 Then
+                    Dim vecRegistros() As String = Split(sSubCadenaTabla, MYSQL_FinRegistro)
                     If vecRegistros.Length > 0 Then
                         Dim vecRegistroActual As String
                         Dim ID As Integer = 0
@@ -537,28 +537,28 @@ Salida:
         If StringRetorno.Length > TotalLong Then
             If StringRetorno.Substring(0, StringInicio.Length) = StringInicio And
                StringRetorno.Substring(StringRetorno.Length - StringFinal.Length, StringFinal.Length) = StringFinal Then
-                Dim tmpRet As String = StringRetorno.Substring(StringInicio.Length)
+                Dim sSubCadenaTabla As String = StringRetorno.Substring(StringInicio.Length)
                 Dim i As Integer
-                tmpRet = tmpRet.Substring(0, tmpRet.Length - StringFinal.Length)
+                sSubCadenaTabla = sSubCadenaTabla.Substring(0, sSubCadenaTabla.Length - StringFinal.Length)
 
-                i = tmpRet.IndexOf(COMM_InicioRegistros_Marcador)
+                i = sSubCadenaTabla.IndexOf(COMM_InicioRegistros_Marcador)
                 If i > 0 Then
                     Try
-                        tmpRet = tmpRet.Substring(i + COMM_InicioRegistros_Marcador.Length)
+                        sSubCadenaTabla = sSubCadenaTabla.Substring(i + COMM_InicioRegistros_Marcador.Length)
                     Catch ex As Exception
                         DBG_Excepcion(True, "mdlComunicacion",
                                       "COMM_GET_PeriodosPorRango", "1", "", "")
-                        tmpRet = ""
+                        sSubCadenaTabla = ""
                     End Try
                 End If
                 ' Comprobamos si termina bien:
-                If tmpRet.Length >= 2 AndAlso tmpRet.Substring(tmpRet.Length - 2) = _
+                If sSubCadenaTabla.Length >= 2 AndAlso sSubCadenaTabla.Substring(sSubCadenaTabla.Length - 2) = _
                    ";" + MYSQL_FinRegistro Then
-                    tmpRet = tmpRet.Substring(0, _
-                            tmpRet.Length - 2)
+                    sSubCadenaTabla = sSubCadenaTabla.Substring(0, _
+                            sSubCadenaTabla.Length - 2)
                 End If
-                If tmpRet.Length > 0 Then
-                    Dim vecRegistros() As String = Split(tmpRet, MYSQL_FinRegistro)
+                If sSubCadenaTabla.Length > 0 Then
+                    Dim vecRegistros() As String = Split(sSubCadenaTabla, MYSQL_FinRegistro)
                     If vecRegistros.Length > 0 Then
                         Dim vecRegistroActual As String
                         Dim ID As Integer = 0
@@ -680,28 +680,28 @@ Salida:
         If StringRetorno.Length > TotalLong Then
             If StringRetorno.Substring(0, StringInicio.Length) = StringInicio And
                StringRetorno.Substring(StringRetorno.Length - StringFinal.Length, StringFinal.Length) = StringFinal Then
-                Dim tmpRet As String = StringRetorno.Substring(StringInicio.Length)
+                Dim sSubCadenaTabla As String = StringRetorno.Substring(StringInicio.Length)
                 Dim i As Integer
-                tmpRet = tmpRet.Substring(0, tmpRet.Length - StringFinal.Length)
+                sSubCadenaTabla = sSubCadenaTabla.Substring(0, sSubCadenaTabla.Length - StringFinal.Length)
 
-                i = tmpRet.IndexOf(COMM_InicioRegistros_Marcador)
+                i = sSubCadenaTabla.IndexOf(COMM_InicioRegistros_Marcador)
                 If i > 0 Then
                     Try
-                        tmpRet = tmpRet.Substring(i + COMM_InicioRegistros_Marcador.Length)
+                        sSubCadenaTabla = sSubCadenaTabla.Substring(i + COMM_InicioRegistros_Marcador.Length)
                     Catch ex As Exception
                         DBG_Excepcion(True, "mdlComunicacion",
                                       "COMM_GET_DesviacionesPorAgrupacion", "1", "", "")
-                        tmpRet = ""
+                        sSubCadenaTabla = ""
                     End Try
                 End If
                 ' Comprobamos si termina bien:
-                If tmpRet.Length >= 2 AndAlso tmpRet.Substring(tmpRet.Length - 2) = _
+                If sSubCadenaTabla.Length >= 2 AndAlso sSubCadenaTabla.Substring(sSubCadenaTabla.Length - 2) = _
                    ";" + MYSQL_FinRegistro Then
-                    tmpRet = tmpRet.Substring(0, _
-                            tmpRet.Length - 2)
+                    sSubCadenaTabla = sSubCadenaTabla.Substring(0, _
+                            sSubCadenaTabla.Length - 2)
                 End If
-                If tmpRet.Length > 0 Then
-                    Dim vecRegistros() As String = Split(tmpRet, MYSQL_FinRegistro)
+                If sSubCadenaTabla.Length > 0 Then
+                    Dim vecRegistros() As String = Split(sSubCadenaTabla, MYSQL_FinRegistro)
                     If vecRegistros.Length > 0 Then
                         Dim vecRegistroActual As String
                         Dim dGastoTotal As Double = 0.0
