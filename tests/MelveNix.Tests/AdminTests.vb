@@ -668,6 +668,8 @@ Public Class AdminTests
             Dim q As sxfrADMIN_AlertasQH = Abierto(Of sxfrADMIN_AlertasQH)()
             Assert.Equal(Filas(s, "qhalertdefs").Where(Function(r) r("CustomerID") = "10").Select(Function(r) r("AlertName")), Textos(q.grdDefinicionAlertas.DataSource, "AlertName"))
 
+            ' The wizard's Load lets the message loop run while it asks the WebAPI, so each step waits for
+            ' what Load fills last: the customer locked, or the value of the alert edited.
             Dim bSinValor As Boolean = True
             AlAbrirse(Of frmADMIN_AlertasQH_Wizard)(Sub(w)
                                                          w.txtNombre.Text = "Climatizacion alta"
@@ -681,7 +683,7 @@ Public Class AdminTests
                                                          bSinValor = (w.DialogResult = DialogResult.OK)
                                                          w.txtValor.Text = "40"
                                                          Avanzar(w, 1)
-                                                     End Sub)
+                                                     End Sub, Function(w) w.lueCliente.Properties.ReadOnly)
             q.sbtDefinicion_Añadir.PerformClick()
             Assert.False(bSinValor)
             Dim nueva = Fila(s, "qhalertdefs", "AlertName", "Climatizacion alta")
@@ -696,7 +698,7 @@ Public Class AdminTests
                                                          sLeido = w.txtNombre.Text & "|" & CStr(w.lueAgrupaciones.EditValue) & "|" & w.txtValor.Text
                                                          w.txtValor.Text = "45"
                                                          Avanzar(w, 4)
-                                                     End Sub)
+                                                     End Sub, Function(w) w.txtValor.Text <> "")
             q.sbtDefinicion_Editar.PerformClick()
             Assert.Equal("Climatizacion alta|103|40", sLeido)
             Assert.Equal("45", Fila(s, "qhalertdefs", "AlertName", "Climatizacion alta")("AlertValue"))
@@ -717,7 +719,7 @@ Public Class AdminTests
                                                          iGrupos = CType(w.grdAgrupacionesEnComparativa.DataSource, DataTable).Rows.Count
                                                          w.txtValor.Text = "250"
                                                          Avanzar(w, 4)
-                                                     End Sub)
+                                                     End Sub, Function(w) w.txtValor.Text <> "")
             q.sbtDefinicion_Editar.PerformClick()
             Dim comp = Fila(s, "qhalertdefs", "AlertID", "4")
             Assert.Equal({"2", "3", "102", "250", "102,103"}, {CStr(iGrupos), comp("AlertType"), comp("GroupID"), comp("AlertValue"), comp("Groups")})
