@@ -595,9 +595,9 @@ Module mdlComunicacion
                 End If
 
                 If IsDate(drDSP.Item("END")) Then
-                    odspTEMP.FechaAlta = CDate(drDSP.Item("END"))
+                    odspTEMP.FechaExpiacion = CDate(drDSP.Item("END"))
                 Else
-                    odspTEMP.FechaAlta = New Date(2100, 12, 31)
+                    odspTEMP.FechaExpiacion = New Date(2100, 12, 31)
                 End If
 
                 odspTEMP.IDCliente = CInt(drDSP.Item("IDCUST"))

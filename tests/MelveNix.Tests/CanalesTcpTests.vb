@@ -124,4 +124,20 @@ Public Class CanalesTcpTests
         Assert.True(fMainForm.tcpCliente.Connected)
         Assert.True(Esperar(Function() Not fMainForm.tcpCliente.Connected))
     End Sub
+
+    <Fact>
+    Public Sub TablasDeDispositivos_GuardanCadaCampo()
+        ' DEVICESDETAILS_BYCUST: BEGIN is the start date and END the end date.
+        NuevaVentanaPrincipal()
+        CONEX_HOST = "127.0.0.1"
+        CONEX_PUERTO_CONEXION = Escuchar(Sub(s)
+                                             LeerLinea(s)
+                                             Enviar(s, "TABLE=DEVICESDETAILS_BYCUST;FISCAL;IDDEV;NAME;ZONE;DEVTYPE;READTYPE;HOST;PORT;VERSION;ENABLED;SECONDS;CO2;BEGIN;END;IDCUST;CUSTOMER;CURRENCY;" &
+                                                    "~;False;1;Contador;NACIONAL;GCE4;ELEC;gce.local;9600;4.1;True;5;0.25;2025-01-01;2026-06-30;10;ACME;1;" & Chr(127) & ";ENDTABLE=DEVICESDETAILS_BYCUST;ENDCOMM" & vbCrLf)
+                                         End Sub)
+        GET_DEVICESDETAILS_BYCUST(10)
+        Dim d As clsDispositivosPorCliente = cllDispositivosPorCliente("1")
+        Assert.Equal(#1/1/2025#, d.FechaAlta)
+        Assert.Equal(#6/30/2026#, d.FechaExpiacion)
+    End Sub
 End Class
