@@ -400,7 +400,7 @@ Partial Module mdlComunicacion
                                     Dim VerGeneracion As Boolean = False
 
                                     'Orden de claves, aqui solo por si acaso.
-                                    Dim keys As String = "IDCLIENTE;CLIENTE;IDAGRUPACION;AGRUPACION;IDDEV;DEV;FISCAL;READSECONDS;TIPOCLIENTE;IDDIVISA;TIPOLECTURA;ZONA;SRC;VERGENERACION"
+                                    Dim keys As String = "IDCLIENTE;CLIENTE;IDAGRUPACION;AGRUPACION;IDDEV;DEV;FISCAL;READSECONDS;TIPOCLIENTE;IDDIVISA;TIPOLECTURA;ZONE;SRC;VERGENERACION"
 
                                     Dim q As Int32 = 0
 

@@ -139,5 +139,21 @@ Public Class CanalesTcpTests
         Dim d As clsDispositivosPorCliente = cllDispositivosPorCliente("1")
         Assert.Equal(#1/1/2025#, d.FechaAlta)
         Assert.Equal(#6/30/2026#, d.FechaExpiacion)
+
+        ' DEVGRP pushed with its fields by position: the zone is the twelfth.
+        dtAgrupacionesAutorizadas = Nothing
+        Dim listo As New ManualResetEventSlim
+        ConectarCanalPermanente(Escuchar(Sub(s)
+                                             Enviar(s, "TABLE=DEVGRP;IDCLIENTE;CLIENTE;IDAGRUPACION;AGRUPACION;IDDEV;DEV;FISCAL;READSECONDS;TIPOCLIENTE;IDDIVISA;TIPOLECTURA;ZONE;SRC;VERGENERACION;" &
+                                                    "~;10;ACME;7;Planta;15;Contador 1;0;300;PRO;1;ELEC;BAJACALIFORNIASUR;MED;0;" & Chr(127) & ";ENDTABLE=DEVGRP" & vbCrLf)
+                                             listo.Wait(5000)
+                                         End Sub))
+        Try
+            Assert.True(Esperar(Function() dtAgrupacionesAutorizadas IsNot Nothing))
+            Assert.Equal("BAJACALIFORNIASUR", dtAgrupacionesAutorizadas.Rows(0)("Zona"))
+        Finally
+            listo.Set()
+            fMainForm.tcpCliente.Close()
+        End Try
     End Sub
 End Class
