@@ -97,7 +97,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
             End If
 
             ' This returns True for any positive id, even when the closure query gave Nothing. In
-            ' that case dtCurvas keeps the empty table the caller passed in.
+            ' that case dtCurvas keeps the Nothing the caller passed in.
             Consultar_Temporal_ObtenerDatos = True
         Else
             ' The wait window is closed first, so it does not stay over the message box.
@@ -132,7 +132,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
 
 
             dtCierre = New DataTable
-            dtCurvas = New DataTable
+            dtCurvas = Nothing
 
             ' Lo consulto de la BBDD en la tablas de CierreCFiscal CierresHoria I <> '#'
             If Consultar_Temporal_ObtenerDatos(iIDDispositivo, dtCierre, dtCurvas) Then
