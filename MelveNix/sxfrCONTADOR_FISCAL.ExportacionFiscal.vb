@@ -186,6 +186,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
                     dFechaHora_DIURNO = Nothing
                     dFechaHora = Nothing
 
+                    If dtDatos2 IsNot Nothing Then
                     With dtDatos2.DefaultView
                         ' The curves are sorted newest first. That makes each calendar date one
                         ' contiguous run, and the first run is the latest day.
@@ -329,6 +330,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
                             End If
                         End If
                     End With
+                    End If
                 Else
                     '-> Grabar los datos en formato XML
                     sRutaSalida = sCarpeta & "\{0}_" & sCUPS & "_" & dFechaInicio.ToString("yyyy-MM-dd") & "_" & dFechaFin.ToString("yyyy-MM-dd") & ".xml"
