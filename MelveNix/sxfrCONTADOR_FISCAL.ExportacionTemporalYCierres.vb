@@ -142,6 +142,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
 
                         Dim DIA_ACTUAL As Date = Nothing
                         Dim DIA_TEMPO As Date = Nothing
+                        If dtCurvasTEMPORALES IsNot Nothing Then
                         Dim dvCurvas As DataView = dtCurvasTEMPORALES.DefaultView
                         ' Newest first, so row 0 is the latest reading and the days arrive in
                         ' descending order, as do the readings within each day.
@@ -274,6 +275,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
 
                             End If
                         End If
+                        End If
                     Else
 
                         'P2
@@ -320,39 +322,39 @@ Partial Public Class sxfrCONTADOR_FISCAL
                         If chkXML_ExportarCurvas.Checked Then
                             If dtCurvasTEMPORALES IsNot Nothing Then
 
-                            If dtCurvasTEMPORALES.Rows.Count > 0 Then
-                                'CurvasTempo
+                                If dtCurvasTEMPORALES.Rows.Count > 0 Then
+                                    'CurvasTempo
 
-                                sPatron = sCarpeta & "\TEMP-{0}_" & sCUPS & "_" & dDESDE.ToString("yyyy-MM-dd") & "_" & dHASTA.ToString("yyyy-MM-dd") & ".xml"
-                                sNombreFichero = String.Format(sPatron, "Curvas")
+                                    sPatron = sCarpeta & "\TEMP-{0}_" & sCUPS & "_" & dDESDE.ToString("yyyy-MM-dd") & "_" & dHASTA.ToString("yyyy-MM-dd") & ".xml"
+                                    sNombreFichero = String.Format(sPatron, "Curvas")
 
-                                If My.Computer.FileSystem.FileExists(sNombreFichero) Then My.Computer.FileSystem.DeleteFile(sNombreFichero)
-                                My.Computer.FileSystem.WriteAllText(sNombreFichero, String.Empty, False)
+                                    If My.Computer.FileSystem.FileExists(sNombreFichero) Then My.Computer.FileSystem.DeleteFile(sNombreFichero)
+                                    My.Computer.FileSystem.WriteAllText(sNombreFichero, String.Empty, False)
 
-                                Dim swCurvas As New System.IO.StreamWriter(sNombreFichero, True, New System.Text.UTF8Encoding(False))
+                                    Dim swCurvas As New System.IO.StreamWriter(sNombreFichero, True, New System.Text.UTF8Encoding(False))
 
-                                swCurvas.WriteLine("<?xml version=""1.0"" encoding=""UTF-8"" ?>")
-                                swCurvas.WriteLine(vbTab & "<CURVAS>")
+                                    swCurvas.WriteLine("<?xml version=""1.0"" encoding=""UTF-8"" ?>")
+                                    swCurvas.WriteLine(vbTab & "<CURVAS>")
 
-                                For Each rCurva As DataRow In dtCurvasTEMPORALES.Rows
-                                    swCurvas.WriteLine(vbTab & vbTab & "<CURVA>")
-                                    For Each COLUMN As DataColumn In dtCurvasTEMPORALES.Columns
-                                        swCurvas.Write(vbTab & vbTab & vbTab & "<" & COLUMN.ColumnName & ">")
-                                        swCurvas.Write(System.Security.SecurityElement.Escape(rCurva.Item(COLUMN.ColumnName).ToString()))
-                                        swCurvas.WriteLine("</" & COLUMN.ColumnName & ">")
+                                    For Each rCurva As DataRow In dtCurvasTEMPORALES.Rows
+                                        swCurvas.WriteLine(vbTab & vbTab & "<CURVA>")
+                                        For Each COLUMN As DataColumn In dtCurvasTEMPORALES.Columns
+                                            swCurvas.Write(vbTab & vbTab & vbTab & "<" & COLUMN.ColumnName & ">")
+                                            swCurvas.Write(System.Security.SecurityElement.Escape(rCurva.Item(COLUMN.ColumnName).ToString()))
+                                            swCurvas.WriteLine("</" & COLUMN.ColumnName & ">")
+                                        Next
+                                        swCurvas.WriteLine(vbTab & vbTab & "</CURVA>")
                                     Next
-                                    swCurvas.WriteLine(vbTab & vbTab & "</CURVA>")
-                                Next
 
-                                swCurvas.WriteLine(vbTab & "</CURVAS>")
+                                    swCurvas.WriteLine(vbTab & "</CURVAS>")
 
-                                swCurvas.Flush()
-                                swCurvas.Close()
+                                    swCurvas.Flush()
+                                    swCurvas.Close()
 
-                                bHayDatos = True
+                                    bHayDatos = True
 
 
-                            End If
+                                End If
                             End If
 
                         End If
