@@ -201,7 +201,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
                                 ' the following day.
                                 sCod_F = dFechaHora_DIURNO.AddHours(1).ToString("yyyyMMdd")
                                 sFicheroSalida = String.Format(sRutaSalida, sCod_P, sCod_F, sCod_U, sEXT)
-                                If My.Computer.FileSystem.FileExists(sFicheroSalida) Then My.Computer.FileSystem.DeleteFile(sFicheroSalida)
+                                If Not bExportandoTodos AndAlso My.Computer.FileSystem.FileExists(sFicheroSalida) Then My.Computer.FileSystem.DeleteFile(sFicheroSalida)
                                 For Each rwDV As DataRowView In dtDatos2.DefaultView
                                     dFechaHora = rwDV("FECHAHORA")
                                     ' A change of calendar date ends the current group. Its rows
@@ -217,7 +217,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
                                         dFechaHora_DIURNO = dFechaHora
                                         dtDatos = Crear_DT_P1()
                                         sFicheroSalida = String.Format(sRutaSalida, sCod_P, dFechaHora.AddHours(1).ToString("yyyyMMdd"), sCod_U, sEXT)
-                                        If My.Computer.FileSystem.FileExists(sFicheroSalida) Then My.Computer.FileSystem.DeleteFile(sFicheroSalida)
+                                        If Not bExportandoTodos AndAlso My.Computer.FileSystem.FileExists(sFicheroSalida) Then My.Computer.FileSystem.DeleteFile(sFicheroSalida)
                                     End If
 
                                     '-> Añadir al DataTable un row con los datos

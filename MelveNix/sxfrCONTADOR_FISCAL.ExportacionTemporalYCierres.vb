@@ -163,9 +163,9 @@ Partial Public Class sxfrCONTADOR_FISCAL
 
                                 ' The pattern's last slot takes the correlative, giving names like
                                 ' "P1_0007_<desde>_<today>.1". The name is built again for each day,
-                                ' and an earlier file of that name is deleted.
+                                ' and an earlier file of that name is deleted (not in Exportar todos).
                                 sNombreFichero = String.Format(sPatron, sPART, sDESDE, sHASTA, sCORRELATIVO)
-                                If My.Computer.FileSystem.FileExists(sNombreFichero) Then My.Computer.FileSystem.DeleteFile(sNombreFichero)
+                                If Not bExportandoTodos AndAlso My.Computer.FileSystem.FileExists(sNombreFichero) Then My.Computer.FileSystem.DeleteFile(sNombreFichero)
                                 Dim sZona As String = "NACIONAL" 'CambioHorario
 
                                 For Each drvCURVA As DataRowView In dvCurvas
@@ -185,7 +185,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
                                         'Para cada día crearemos un dt y tabla nuevo
                                         dt = Crear_DT_P1()
                                         sNombreFichero = String.Format(sPatron, sPART, DIA_ACTUAL.AddHours(1).ToString("yyyyMMdd"), sHASTA, sCORRELATIVO)
-                                        If My.Computer.FileSystem.FileExists(sNombreFichero) Then My.Computer.FileSystem.DeleteFile(sNombreFichero)
+                                        If Not bExportandoTodos AndAlso My.Computer.FileSystem.FileExists(sNombreFichero) Then My.Computer.FileSystem.DeleteFile(sNombreFichero)
 
                                     End If
 

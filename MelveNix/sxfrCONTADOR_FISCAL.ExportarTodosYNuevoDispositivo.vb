@@ -82,6 +82,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
                     sRuta_Dispostivos = sRuta_base
 
                     Dim row As DataRow
+                    bExportandoTodos = True
                     For Each row In dtb.Rows
                         iID_Dispositivo = CInt(row("IDDispositivo"))
                         Dim sDescrDispositivo As String
@@ -119,6 +120,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
                             If (sRutaCompleta <> "") AndAlso (sRutaCompleta_oldValue = "") Then sRutaCompleta_oldValue = sRutaCompleta
                         End If
                     Next
+                    bExportandoTodos = False
                 Else
                     WAIT_Close()
                     Me.Cursor = Cursors.Default

@@ -63,6 +63,11 @@ Partial Public Class sxfrCONTADOR_FISCAL
     Dim ACTUALIZAR_COMBO_DISPOSITIVO As Boolean = False
 
     Dim cllDispositivos_CONTADOROFICIAL_TEMPORAL As New Collection
+    ''' <summary>
+    ''' True while BTN_ExportarTodos runs. Its new folder gathers the rows of every meter of a day in
+    ''' that day's P1 file, so the exports then keep a file of that name instead of deleting it.
+    ''' </summary>
+    Dim bExportandoTodos As Boolean = False
 
 #End Region
 

@@ -523,6 +523,50 @@ Public Class ConsultasTests
         End Using
     End Sub
 
+    ' Exporting all fiscal meters as P1: meters of the same participant share each day's file, which holds the rows
+    ' of every one of them (a second fiscal meter, Linea de Produccion, is added to the sample data).
+    <Fact>
+    Public Sub Q8_ContadorFiscal_ExportarTodosP1_CadaDiaConTodosLosContadores()
+        Using s As New Sesion()
+            Dim sDatos As String = Path.Combine(s.Carpeta, "data")
+            File.WriteAllLines(Path.Combine(sDatos, "devices.tsv"), File.ReadAllLines(Path.Combine(sDatos, "devices.tsv")) _
+                .Select(Function(l) If(l.StartsWith("2" & vbTab), l.Replace(vbTab & "Linea de Produccion" & vbTab & "0" & vbTab, vbTab & "Linea de Produccion" & vbTab & "1" & vbTab), l)))
+            File.AppendAllText(Path.Combine(sDatos, "fiscal.tsv"), String.Join(vbTab, {"2", "2027-12-31", "ES0021000087654321CD", "600100201", "1", "1", "7", "1234", "2026-11-01", "1", "1", "90", "90", "90", "90", "90", "120"}) & vbLf)
+            s.ReiniciarServidor()
+            s.Arrancar()
+            Elegir(10, "Contador Fiscal Nave 2")
+            fMainForm.bbiContadorFiscal.PerformClick()
+            Dim f As sxfrCONTADOR_FISCAL = Ventana(Of sxfrCONTADOR_FISCAL)()
+            f.rgpPeriodoHorario.EditValue = "H"
+            f.rgpFormatoFichero.EditValue = "P1"
+            Dim lista As New List(Of String)
+            AlAbrirse(Of sxfrSelectorDeClientes)(Sub(d)
+                                                     AlPreguntar(lista, DialogResult.No)
+                                                     d.sbtAceptar.PerformClick()
+                                                 End Sub)
+            f.sbtExportarTodos.PerformClick()
+            Assert.Equal({"Atención"}, lista)
+            Dim sCarpeta As String = Directory.GetDirectories(f.txtGuardarRutaExportacion.Text).Single
+            Assert.Equal(30, Directory.GetFiles(sCarpeta, "P1_*").Length)
+            Dim lineas = File.ReadAllLines(Path.Combine(sCarpeta, "P1_1234_20261121_" & Today.ToString("yyyyMMdd") & ".1"))
+            Assert.Equal({"ES0021000012345678AB", "ES0021000087654321CD"}, lineas.Select(Function(l) l.Split(";"c)(0)).Distinct.OrderBy(Function(c) c))
+            Assert.Equal(2 * 24, lineas.Length)
+
+            ' The same for the temporal closure of a week (into a folder of its own, named to the second).
+            Threading.Thread.Sleep(1000)
+            f.xtcTabs.SelectedTabPage = f.xtpCierreTemporal
+            f.dteDesde.DateTime = #12/1/2026#
+            AlAbrirse(Of sxfrSelectorDeClientes)(Sub(d)
+                                                     AlPreguntar(lista, DialogResult.No)
+                                                     d.sbtAceptar.PerformClick()
+                                                 End Sub)
+            f.sbtExportarTodos.PerformClick()
+            sCarpeta = Directory.GetDirectories(f.txtGuardarRutaExportacion.Text).Single(Function(d) d <> sCarpeta)
+            Assert.Equal(7, Directory.GetFiles(sCarpeta, "P1_*").Length)
+            Assert.Equal(2 * 24, File.ReadAllLines(Path.Combine(sCarpeta, "P1_1234_20261205_" & Today.ToString("yyyyMMdd") & ".1")).Length)
+        End Using
+    End Sub
+
     ' A window per key is brought back on a second click; the weekly charts open a new one each time. The fiscal
     ' meter button is there only while a fiscal meter is chosen.
     <Fact>
