@@ -175,6 +175,7 @@ Partial Public Class frmMain
 
         'Cargamos el quick toolbar
         '=========================
+        sQuickXML = sRutaApp & "QuickToolbar.xml"
         Call CargaQuickToolbar()
 
         ' The setting is in seconds. For example, 30 gives a 30000 ms wait and a first check 30 s

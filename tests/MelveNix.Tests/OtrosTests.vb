@@ -470,6 +470,23 @@ Public Class OtrosTests
     End Sub
 
     <Fact>
+    Public Sub O15_Salir_GuardaLaBarraRapida_YElArranqueLaRecupera()
+        Dim sXML As String
+        Using s As New Sesion(20, "USUARIO", "USUARIO20")
+            s.Arrancar()
+            ' Yes saves the quick toolbar (GuardaQuickToolbar) just before End.
+            fMainForm.RibbonControl.Toolbar.ItemLinks.Add(fMainForm.bbiConsumosMensual)
+            fMainForm.GuardaQuickToolbar()
+            sXML = File.ReadAllText(Path.Combine(s.Carpeta, "QuickToolbar.xml"))
+        End Using
+        Using s As New Sesion(20, "USUARIO", "USUARIO20")
+            File.WriteAllText(Path.Combine(s.Carpeta, "QuickToolbar.xml"), sXML)
+            s.Arrancar()
+            Assert.Equal({"bbiConsumosMensual"}, fMainForm.RibbonControl.Toolbar.ItemLinks.Select(Function(l) l.Item.Name))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub O14_EnlacesWeb_LlamanAlNavegador()
         Using s As New Sesion(20, "USUARIO", "USUARIO20")
             s.Arrancar()
