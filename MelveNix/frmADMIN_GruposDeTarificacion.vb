@@ -169,7 +169,7 @@ Public Class frmADMIN_GruposDeTarificacion
         Dim ExCliente As Exception
         Try : iCliente = Me.lueClientes.EditValue : Catch ExCliente : iCliente = -1 : End Try
         'Seleccionamos automáticamente el primer cliente
-        If DirectCast(Me.lueClientes.Properties.DataSource, DataTable).Rows.Count > 0 Then
+        If Me.lueClientes.Properties.DataSource IsNot Nothing AndAlso DirectCast(Me.lueClientes.Properties.DataSource, DataTable).Rows.Count > 0 Then
             ' This always takes row 0's IDCliente, ignoring the current selection. The list needs
             ' an IDCliente column.
             GENERAL_IDCliente = DirectCast(Me.lueClientes.Properties.DataSource, DataTable).Rows(0).Item("IDCliente")

@@ -649,6 +649,22 @@ Public Class AdminTests
         End Using
     End Sub
 
+    ' A16: the admin of a customer with no groups yet (the main window's customer list stays empty) opens the
+    ' tariff groups window: its Load runs to its end.
+    <Fact>
+    Public Sub A14_A16_ClienteSinAgrupaciones_LasVentanasTerminanDeCargar()
+        Using s As New Sesion(30, "NUEVO", "NUEVO30")
+            File.AppendAllText(Path.Combine(s.Carpeta, "data", "customers.tsv"), String.Join(vbTab, {"30", "Nueva", "PRO", "1", "NACIONAL", "30", "TRUE", "0", "", "", ""}) & vbLf)
+            File.AppendAllText(Path.Combine(s.Carpeta, "data", "users.tsv"), String.Join(vbTab, {"30", "NUEVO", "NUEVO30", "1", "30", ""}) & vbLf)
+            s.ReiniciarServidor()
+            Assert.True(REALIZA_LOGIN(False))
+            fMainForm.Show()
+            Assert.True(Esperar(Function() Not PROCESO_MAIN, 20000))
+            fMainForm.bbtnADMIN_GrupoTarificacion.PerformClick()
+            Assert.False(Abierto(Of frmADMIN_GruposDeTarificacion)().INICIANDO)
+        End Using
+    End Sub
+
     ' Moves the wizard forward n pages and then finishes it, through its own buttons.
     Private Shared Sub Avanzar(ByVal w As frmADMIN_AlertasQH_Wizard, ByVal n As Integer)
         Dim botones = w.Controls.OfType(Of DevExpress.XtraWizard.WizardControl).Single.Controls.OfType(Of FlowLayoutPanel).Single.Controls.OfType(Of Button).ToList
