@@ -195,7 +195,7 @@ Public Class frmADMIN_TARIFAS
         Catch ex As Exception
             lIDCliente = -1
         End Try
-        If CType(Me.lueClientes.Properties.DataSource, DataTable).Rows.Count > 0 Then
+        If Me.lueClientes.Properties.DataSource IsNot Nothing AndAlso CType(Me.lueClientes.Properties.DataSource, DataTable).Rows.Count > 0 Then
             ' Picks row 0 of the shared list; the name is read only for a positive ID.
             GENERAL_IDCliente = CType(Me.lueClientes.Properties.DataSource, DataTable).Rows(0)("IDCliente")
             Me.lueClientes.EditValue = GENERAL_IDCliente

@@ -649,8 +649,8 @@ Public Class AdminTests
         End Using
     End Sub
 
-    ' A16: the admin of a customer with no groups yet (the main window's customer list stays empty) opens the
-    ' tariff groups window: its Load runs to its end.
+    ' A14, A16: the admin of a customer with no groups yet (the main window's customer list stays empty) opens the
+    ' tariffs and the tariff groups windows: their Load runs to its end.
     <Fact>
     Public Sub A14_A16_ClienteSinAgrupaciones_LasVentanasTerminanDeCargar()
         Using s As New Sesion(30, "NUEVO", "NUEVO30")
@@ -660,7 +660,9 @@ Public Class AdminTests
             Assert.True(REALIZA_LOGIN(False))
             fMainForm.Show()
             Assert.True(Esperar(Function() Not PROCESO_MAIN, 20000))
+            fMainForm.bbtnADMIN_Tarifas.PerformClick()
             fMainForm.bbtnADMIN_GrupoTarificacion.PerformClick()
+            Assert.False(Abierto(Of frmADMIN_TARIFAS)().INICIANDO)
             Assert.False(Abierto(Of frmADMIN_GruposDeTarificacion)().INICIANDO)
         End Using
     End Sub
