@@ -791,7 +791,7 @@ SinNiveles:
         cColor = QH_ColorPorDefecto
         Color = DR("Color")
         ' A colour that is not numeric keeps the default quarter-hour colour.
-        If IsNumeric(Color) Then cColor = DameColor(Color)
+        If IsNumeric(Color) Then cColor = DameColor(CInt(Color))
 
         bProductivo = Me.chkHORA_Productivo.Checked
 

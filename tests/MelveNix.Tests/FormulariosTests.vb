@@ -75,6 +75,19 @@ Public Class FormulariosTests
             Assert.Empty(lFuera)
             Assert.Equal(16, iDesde)
 
+            ' A band added for the level Punta takes that level's colour (DC143C) in the chart.
+            Dim iColor As Integer = -1
+            AlAbrirse(Of frmADMIN_Modelo)(Sub(m)
+                                              m.xtcTABS.SelectedTabPage = m.tabModelo
+                                              m.cmbHORA_Nivel.EditValue = 3
+                                              m.sbtHORA_Añadir.PerformClick()
+                                              Dim cll As Collection = GetType(frmADMIN_Modelo).GetField("cllQH", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(m)
+                                              iColor = CType(cll(New Date(1, 1, 1).AddMinutes(15 * m.rtcHoras.Value.Minimum).ToString("HH:mm")), clsADMIN_QH).ColorBarra.ToArgb And &HFFFFFF
+                                              m.Close()
+                                          End Sub)
+            frmA.sbtMOD_Editar.PerformClick()
+            Assert.Equal(&HDC143C, iColor)
+
             ' Saving Laborable unchanged stores its band as it was (06:00 to the start of its last quarter, 21:45).
             AlAbrirse(Of frmADMIN_Modelo)(Sub(m)
                                               AlAbrirse(Of Form)(Sub(q) q.DialogResult = DialogResult.Yes, Function(q) q.GetType.Name = "MessageBoxForm")
