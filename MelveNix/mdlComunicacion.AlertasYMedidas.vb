@@ -299,10 +299,10 @@ Partial Module mdlComunicacion
                                         ValorAlerta = myHash("VALORALERTA").ToString
 
                                         ' The value stays text. Commas and dots are replaced with
-                                        ' the current culture's group and decimal separators
-                                        ' before it is stored.
-                                        ValorAlerta = ValorAlerta.Replace(",", CultureInfo.CurrentCulture.NumberFormat.NumberGroupSeparator)
-                                        ValorAlerta = ValorAlerta.Replace(".", CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
+                                        ' the current culture's group and decimal separators in
+                                        ' one pass before it is stored, so "1,234.5" gives "1.234,5"
+                                        ' on es-ES.
+                                        ValorAlerta = String.Join(CultureInfo.CurrentCulture.NumberFormat.NumberGroupSeparator, ValorAlerta.Split(","c).Select(Function(sParte) sParte.Replace(".", CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)))
                                     End If
 
                                     myRow("IDAlertaHistorico") = IDAlertaHistorico
