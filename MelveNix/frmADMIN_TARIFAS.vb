@@ -140,11 +140,11 @@ Public Class frmADMIN_TARIFAS
     Private Function IDClienteSeleccionado(ByRef sCliente As String, ByVal bForzado As Boolean) As Integer
         Dim lIDCliente As Integer = -1
         lIDCliente = lueClientes.EditValue
-        sCliente = ""
         ' Reload happens only on a real change; setting GENERAL_IDCliente to -1 beforehand is the
         ' way to force one.
         If lIDCliente <> GENERAL_IDCliente Then
             GENERAL_IDCliente = lIDCliente
+            sCliente = ""
             If lIDCliente > 0 Then
                 ' sCliente is passed ByRef from GENERAL_Cliente, so the name must be stored here
                 ' before IDCliente_Changed, which writes it into lblCliente.

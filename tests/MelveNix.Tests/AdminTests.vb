@@ -531,6 +531,15 @@ Public Class AdminTests
             Dim dt As DataTable = t.grdTarifas.DataSource
             Assert.Equal(Filas(s, "rates").Where(Function(r) r("IDCUST") = "0" OrElse r("IDCUST") = "10").Select(Function(r) r("NAME")), Textos(dt, "NAME"))
             Assert.Equal({True, True, True, False, False}, dt.Rows.Cast(Of DataRow).Select(Function(r) CBool(r("TEMPLATE"))).ToArray)
+            ' F5 (a forced reload) with the same customer keeps its name for the actions dialog.
+            t.ClienteCambiado(True)
+            Dim sCliente As String = Nothing
+            AlAbrirse(Of frmADMIN_Acciones)(Sub(a)
+                                                sCliente = a.lblCliente.Text
+                                                a.Close()
+                                            End Sub)
+            t.sbtCLIENTE_Acciones.PerformClick()
+            Assert.Equal(Fila(s, "customers", "IDCUST", "10")("NAME"), sCliente)
 
             t.grvTarifas.FocusedRowHandle = 0
             t.sbtTARIFA_Eliminar.PerformClick()
