@@ -496,9 +496,12 @@ Public Class frmADMIN_TARIFAS
                         Me.Enabled = False
                         Dim bResultado As Boolean = EXEC_TarifaDeDispositivo_Vincular(0, Me.iIDTarifa, lIDDispositivo, dFechaVinculacion)
                         TAR_2_CargarDispositivosDeTarifa(iIDTarifa)
+                        ' Reloads the tariff list too so its DEVICES count reflects the new link.
+                        If bResultado Then RecargaListaTarifas()
                         WAIT_Close()
                         Cursor = Cursors.Default
                         Me.Enabled = True
+                        If Not bResultado Then XtraMessageBox.Show("No se ha podido vincular el dispositivo a la tarifa seleccionada. Contacte con su distribuidor", MSG_Caption, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
                 End If
                 ofrmADMIN_VincularDispositivo.Close()

@@ -565,6 +565,10 @@ Public Class AdminTests
             t.sbtDIS_Agregar.PerformClick()
             Assert.Equal({"Climatizacion"}, Textos(t.grdDispositivos.DataSource, "NAME"))
             Assert.Contains(Filas(s, "devrates"), Function(r) r("IDRATE") = nueva("IDRATE") AndAlso r("IDDEV") = "3" AndAlso r("FROM") = "2026-12-01")
+            ' The tariff list counts the new link, so the tariff can't be removed while it has it.
+            Dim msgEliminar = Responder(DialogResult.No)
+            t.sbtTARIFA_Eliminar.PerformClick()
+            Assert.Equal({"No se puede eliminar la tarifa porque existen dispositivos relacionados"}, msgEliminar)
             ' "Go to device" opens the device window on it.
             t.grvDispositivos.FocusedRowHandle = 0
             t.sbtTAR_Tarifa.PerformClick()
@@ -592,6 +596,29 @@ Public Class AdminTests
             fMainForm.ClienteCambiado()
             fMainForm.bbtnADMIN_Tarifas.PerformClick()
             Assert.Equal(Filas(s, "rates").Where(Function(r) r("IDCUST") = "0" OrElse r("IDCUST") = "20").Select(Function(r) r("NAME")), Textos(Abierto(Of frmADMIN_TARIFAS)().grdTarifas.DataSource, "NAME"))
+        End Using
+    End Sub
+
+    ' A14: a meter linked to a tariff that was removed on the server meanwhile: the failure is reported.
+    <Fact>
+    Public Sub A14_VincularATarifaYaEliminada_AvisaDelFallo()
+        Using s As New Sesion()
+            s.Arrancar()
+            fMainForm.bbtnADMIN_Tarifas.PerformClick()
+            Dim t As frmADMIN_TARIFAS = Abierto(Of frmADMIN_TARIFAS)()
+            t.CargaTarifa(10, 30)
+            Dim sRates As String = Path.Combine(s.Carpeta, "data", "rates.tsv")
+            File.WriteAllText(sRates, String.Join(vbLf, File.ReadAllLines(sRates).Where(Function(x) Not x.StartsWith("30" & vbTab))) & vbLf)
+            s.ReiniciarServidor()
+            Assert.True(REALIZA_LOGIN(False))
+            AlAbrirse(Of frmADMIN_VincularDispositivo)(Sub(v)
+                                                            v.lbcDispositivos.SelectedValue = 3.0
+                                                            v.sbtVincular.PerformClick()
+                                                        End Sub)
+            Dim msg = Responder(DialogResult.OK)
+            t.sbtDIS_Agregar.PerformClick()
+            Assert.Contains(msg, Function(m) m.StartsWith("No se ha podido vincular el dispositivo"))
+            Assert.DoesNotContain(Filas(s, "devrates"), Function(r) r("IDRATE") = "30" AndAlso r("IDDEV") = "3")
         End Using
     End Sub
 
