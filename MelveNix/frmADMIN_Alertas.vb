@@ -461,7 +461,7 @@ Public Class frmADMIN_Alertas
         ' are not checked.
         If iIDAlerta = 0 Then
             For Each Item As String In lstExcepciones.Items
-                Call SET_Alertas_Dias_Añadir(Item)
+                Call SET_Alertas_Dias_Añadir(CDate(Item).ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture))
             Next
         End If
 
@@ -812,15 +812,15 @@ Public Class frmADMIN_Alertas
         If ES_AGRUPACION_DE_PRUEBAS() Then Exit Sub
 
         ' For a saved alert, the day is stored on the server first and listed only if the text is
-        ' a date and the call succeeds. For a new alert it is only listed, and Guardar sends it
-        ' later.
+        ' a date and the call succeeds. For a new alert it is only listed, if it is a date, and
+        ' Guardar sends it later in the same yyyy/MM/dd form.
         If iIDAlerta > 0 Then
             If IsDate(dtpExcepcion.Text) Then
                 If SET_Alertas_Dias_Añadir(CDate(dtpExcepcion.Text).ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture)) Then
                     lstExcepciones.Items.Add(dtpExcepcion.Text)
                 End If
             End If
-        Else
+        ElseIf IsDate(dtpExcepcion.Text) Then
             lstExcepciones.Items.Add(dtpExcepcion.Text)
         End If
 

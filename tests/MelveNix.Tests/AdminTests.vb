@@ -354,23 +354,51 @@ Public Class AdminTests
                 fMainForm.bbtnADMIN_Dispositivos.PerformClick()
                 Dim u = Abierto(Of frmADMIN_Dispositivos)().uAgrYDisp
                 u.lbcAgrupaciones.SelectedValue = 105
-                Dim sAlertas As String() = Nothing
+                Dim sAlertas As String() = Nothing, sDias As String = Nothing
                 AlAbrirse(Of frmADMIN_Alertas)(Sub(a)
                                                    a.btnNuevo.PerformClick()
                                                    a.txtDescripcion.Text = "Tienda sin consumo"
                                                    a.chkLunes.Checked = True
                                                    a.txtValorAlerta.Text = "0,5"
+                                                   a.btnExcepcion_Añadir.PerformClick()
                                                    a.dtpExcepcion.Text = "25/12/2026"
                                                    a.btnExcepcion_Añadir.PerformClick()
+                                                   sDias = String.Join(",", a.lstExcepciones.Items.Cast(Of Object))
                                                    a.btnGuardar.PerformClick()
                                                    sAlertas = Textos(a.lbcAlertas.DataSource, "Descripcion")
                                                    a.Close()
                                                End Sub, Function(a) a.grdAcciones.DataSource IsNot Nothing)
                 u.sbtGROUP_Alertas.PerformClick()
                 Assert.Equal({"Tienda encendida de noche", "Tienda sin consumo"}, sAlertas)
+                ' The empty date box added nothing.
+                Assert.Equal("25/12/2026", sDias)
                 Dim nueva = Fila(s, "alerts", "DESCRIPTION", "Tienda sin consumo")
                 Assert.Equal({"105", "L", "0.5"}, {nueva("IDGROUP"), nueva("DAYS"), nueva("VALUE")})
                 Assert.Equal({nueva("IDALERT")}, Filas(s, "alertdays").Where(Function(r) r("DAY") = "2026-12-25").Select(Function(r) r("IDALERT")).Where(Function(x) x <> "1"))
+            End Using
+        End Sub)
+    End Sub
+
+    ' A9, a new alert in English: its exception day, shown month first, is stored as that day.
+    <Fact>
+    Public Sub A9_AlertaNueva_DiaDeExcepcionEnIngles()
+        EnCultura(New CultureInfo("en-US"), Sub()
+            Using s As New Sesion(20, "GESTOR", "GESTOR20")
+                s.Arrancar()
+                fMainForm.bbtnADMIN_Dispositivos.PerformClick()
+                Dim u = Abierto(Of frmADMIN_Dispositivos)().uAgrYDisp
+                u.lbcAgrupaciones.SelectedValue = 105
+                AlAbrirse(Of frmADMIN_Alertas)(Sub(a)
+                                                   a.btnNuevo.PerformClick()
+                                                   a.txtDescripcion.Text = "Tienda sin consumo"
+                                                   a.dtpExcepcion.Text = "12/25/2026"
+                                                   a.btnExcepcion_Añadir.PerformClick()
+                                                   a.btnGuardar.PerformClick()
+                                                   a.Close()
+                                               End Sub, Function(a) a.grdAcciones.DataSource IsNot Nothing)
+                u.sbtGROUP_Alertas.PerformClick()
+                Dim nueva = Fila(s, "alerts", "DESCRIPTION", "Tienda sin consumo")
+                Assert.Contains(Filas(s, "alertdays"), Function(r) r("IDALERT") = nueva("IDALERT") AndAlso r("DAY") = "2026-12-25")
             End Using
         End Sub)
     End Sub
