@@ -752,8 +752,8 @@ Public Class frmADMIN_Alertas
         sComando = AnexaAComunicacion(sComando, "SET_TIPOALERTA", cmbTipoAlerta.SelectedIndex)
         sComando = AnexaAComunicacion(sComando, "SET_VALORALERTA", txtValorAlerta.Text)
         ' Minutes typed here are sent as seconds, so 5 becomes 300. This is the inverse of the
-        ' division in GET_Alerta.
-        sComando = AnexaAComunicacion(sComando, "SET_SEGUNDOS", CInt(txtSegundos.Text) * 60)
+        ' division in GET_Alerta. Empty or non-numeric text is sent as 0.
+        sComando = AnexaAComunicacion(sComando, "SET_SEGUNDOS", If(IsNumeric(txtSegundos.Text), CInt(txtSegundos.Text) * 60, 0))
         sComando = AnexaAComunicacion(sComando, "SET_ESPERA", txtEsperaEntreAlertas.Text)
         sComando = AnexaAComunicacion(sComando, "SET_CADUCIDAD", txtCaducidadAlerta.Text)
         sComando = AnexaAComunicacion(sComando, "SET_MENSAJE", txtMensaje.Text)

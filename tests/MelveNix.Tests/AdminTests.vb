@@ -360,6 +360,7 @@ Public Class AdminTests
                                                    a.txtDescripcion.Text = "Tienda sin consumo"
                                                    a.chkLunes.Checked = True
                                                    a.txtValorAlerta.Text = "0,5"
+                                                   a.txtSegundos.Text = ""
                                                    a.btnExcepcion_Añadir.PerformClick()
                                                    a.dtpExcepcion.Text = "25/12/2026"
                                                    a.btnExcepcion_Añadir.PerformClick()
@@ -373,7 +374,7 @@ Public Class AdminTests
                 ' The empty date box added nothing.
                 Assert.Equal("25/12/2026", sDias)
                 Dim nueva = Fila(s, "alerts", "DESCRIPTION", "Tienda sin consumo")
-                Assert.Equal({"105", "L", "0.5"}, {nueva("IDGROUP"), nueva("DAYS"), nueva("VALUE")})
+                Assert.Equal({"105", "L", "0.5", "0"}, {nueva("IDGROUP"), nueva("DAYS"), nueva("VALUE"), nueva("SECONDS")})
                 Assert.Equal({nueva("IDALERT")}, Filas(s, "alertdays").Where(Function(r) r("DAY") = "2026-12-25").Select(Function(r) r("IDALERT")).Where(Function(x) x <> "1"))
             End Using
         End Sub)
