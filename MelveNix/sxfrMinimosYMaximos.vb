@@ -436,10 +436,10 @@ Public Class sxfrMinimosYMaximos
                     ' is at 124. A hit on another series narrows from below and a miss narrows
                     ' from above.
                     Dim y As Integer = y1 + CInt(Fix(halfDistance * 0.62 + 0.5))
-                    Dim bHitTestingPrevio As Boolean = Me.ChartControl.RuntimeHitTesting
-                    Me.ChartControl.RuntimeHitTesting = True
+                    Dim bHitTestingPrevio As Boolean = Me.ChartControl_Dia.RuntimeHitTesting
+                    Me.ChartControl_Dia.RuntimeHitTesting = True
                     Dim hi As DevExpress.XtraCharts.ChartHitInfo = Me.ChartControl_Dia.CalcHitInfo(New System.Drawing.Point(e.HitInfo.HitPoint.X, y))
-                    Me.ChartControl.RuntimeHitTesting = bHitTestingPrevio
+                    Me.ChartControl_Dia.RuntimeHitTesting = bHitTestingPrevio
 
                     If hi.Series Is serieSeleccionada AndAlso hi.InSeries Then
                         DrawPoint_Dia(hi)
@@ -1384,9 +1384,9 @@ Public Class sxfrMinimosYMaximos
     Private Sub ChartControl_Dia_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ChartControl_Dia.MouseMove
         dMinutoSeleccionado = Nothing
 
-        Me.ChartControl.RuntimeHitTesting = True
+        Me.ChartControl_Dia.RuntimeHitTesting = True
         Dim hi As DevExpress.XtraCharts.ChartHitInfo = Me.ChartControl_Dia.CalcHitInfo(e.Location)
-        Me.ChartControl.RuntimeHitTesting = False
+        Me.ChartControl_Dia.RuntimeHitTesting = False
 
         Dim output As New System.Text.StringBuilder
         If hi.InSeries Or hi.InSeriesLabel Then

@@ -128,8 +128,9 @@ Namespace DevExpress.XtraCharts
             MyBase.OnPaint(e)
         End Sub
 
+        ''' <summary>Empty unless RuntimeHitTesting is on, as the callers switch it on around each call.</summary>
         Public Function CalcHitInfo(pt As Point) As ChartHitInfo
-            Return New ChartHitInfo(LastLayout, pt)
+            Return New ChartHitInfo(If(RuntimeHitTesting, LastLayout, Nothing), pt)
         End Function
         Public Function CalcHitInfo(x As Integer, y As Integer) As ChartHitInfo
             Return CalcHitInfo(New Point(x, y))
@@ -137,7 +138,7 @@ Namespace DevExpress.XtraCharts
 
         Protected Overrides Sub OnMouseMove(e As MouseEventArgs)
             MyBase.OnMouseMove(e)
-            Dim hi As ChartHitInfo = CalcHitInfo(e.Location)
+            Dim hi As New ChartHitInfo(LastLayout, e.Location)
             If _lastHit Is Nothing OrElse hi.Series IsNot _lastHit.Series OrElse hi.SeriesPoint IsNot _lastHit.SeriesPoint OrElse hi.InDiagram <> _lastHit.InDiagram OrElse hi.InSeries <> _lastHit.InSeries Then
                 _lastHit = hi
                 RaiseEvent ObjectHotTracked(Me, New HotTrackEventArgs(hi))

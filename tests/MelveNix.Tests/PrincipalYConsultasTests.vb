@@ -467,6 +467,17 @@ Public Class PrincipalYConsultasTests
             f.cmbVariable_Dia.SelectedIndex = 2
             Assert.EndsWith(f.cmbVariable_Dia.Text, chDia.Titles(1).Text)
             Assert.NotEqual(l.Select(Function(x) x.Item4).ToArray, chDia.Series("Maximos").Points.Cast(Of DevExpress.XtraCharts.SeriesPoint).Select(Function(p) p.Values(0)).ToArray)
+
+            ' Hovering the day chart's line picks the minute of the point under the pointer (the hint's "Minuto").
+            chDia.Refresh()
+            Dim hiDia As DevExpress.XtraCharts.ChartHitInfo = Nothing
+            AddHandler chDia.ObjectHotTracked, Sub(o, e) hiDia = e.HitInfo
+            For iY As Integer = 0 To chDia.Height Step 2
+                GetType(Control).GetMethod("OnMouseMove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(chDia, {New MouseEventArgs(MouseButtons.None, 0, chDia.Width \ 2, iY, 0)})
+                If hiDia IsNot Nothing AndAlso hiDia.InSeries Then Exit For
+            Next
+            Assert.True(hiDia.InSeries)
+            Assert.Equal(CDate(hiDia.SeriesPoint.Argument), CDate(GetType(sxfrMinimosYMaximos).GetField("dMinutoSeleccionado", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
         End Using
     End Sub
 
