@@ -37,6 +37,8 @@ Partial Class rptTendenciaConsumo
         Me.cellNoProductivo = New DevExpress.XtraReports.UI.XRTableCell()
         Me.cellEurosNoProductivos = New DevExpress.XtraReports.UI.XRTableCell()
         Me.cellTendenciaNoProductiva = New DevExpress.XtraReports.UI.XRTableCell()
+        Me.Tendencia_Positiva_NoProductiva = New DevExpress.XtraReports.UI.FormattingRule()
+        Me.Tendencia_Negativa_NoProductiva = New DevExpress.XtraReports.UI.FormattingRule()
         Me.TopMargin = New DevExpress.XtraReports.UI.TopMarginBand()
         Me.pctLogo_Mini = New DevExpress.XtraReports.UI.XRPictureBox()
         Me.xrpiFecha = New DevExpress.XtraReports.UI.XRPageInfo()
@@ -168,12 +170,25 @@ Partial Class rptTendenciaConsumo
         'cellTendenciaNoProductiva
         '
         resources.ApplyResources(Me.cellTendenciaNoProductiva, "cellTendenciaNoProductiva")
-        Me.cellTendenciaNoProductiva.FormattingRules.Add(Me.Tendencia_Positiva)
-        Me.cellTendenciaNoProductiva.FormattingRules.Add(Me.Tendencia_Negativa)
+        Me.cellTendenciaNoProductiva.FormattingRules.Add(Me.Tendencia_Positiva_NoProductiva)
+        Me.cellTendenciaNoProductiva.FormattingRules.Add(Me.Tendencia_Negativa_NoProductiva)
         Me.cellTendenciaNoProductiva.Name = "cellTendenciaNoProductiva"
         Me.cellTendenciaNoProductiva.StylePriority.UseFont = False
         Me.cellTendenciaNoProductiva.StylePriority.UseTextAlignment = False
         Me.cellTendenciaNoProductiva.Weight = 0.5527948711929086R
+        '
+        'Tendencia_Positiva_NoProductiva
+        '
+        Me.Tendencia_Positiva_NoProductiva.Condition = "[NoProductivo_Tendencia] > 0"
+        Me.Tendencia_Positiva_NoProductiva.Formatting.Font = New System.Drawing.Font("Lucida Sans", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Tendencia_Positiva_NoProductiva.Formatting.ForeColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.Tendencia_Positiva_NoProductiva.Name = "Tendencia_Positiva_NoProductiva"
+        '
+        'Tendencia_Negativa_NoProductiva
+        '
+        Me.Tendencia_Negativa_NoProductiva.Condition = "[NoProductivo_Tendencia] <= 0"
+        Me.Tendencia_Negativa_NoProductiva.Formatting.ForeColor = System.Drawing.Color.Green
+        Me.Tendencia_Negativa_NoProductiva.Name = "Tendencia_Negativa_NoProductiva"
         '
         'TopMargin
         '
@@ -420,7 +435,7 @@ Partial Class rptTendenciaConsumo
         '
         Me.Bands.AddRange(New DevExpress.XtraReports.UI.Band() {Me.Detail, Me.TopMargin, Me.BottomMargin, Me.GroupFooter1})
         resources.ApplyResources(Me, "$this")
-        Me.FormattingRuleSheet.AddRange(New DevExpress.XtraReports.UI.FormattingRule() {Me.Tendencia_Positiva, Me.Tendencia_Negativa})
+        Me.FormattingRuleSheet.AddRange(New DevExpress.XtraReports.UI.FormattingRule() {Me.Tendencia_Positiva, Me.Tendencia_Negativa, Me.Tendencia_Positiva_NoProductiva, Me.Tendencia_Negativa_NoProductiva})
         Me.PageHeight = 2969
         Me.PageWidth = 2101
         Me.PaperKind = System.Drawing.Printing.PaperKind.A4
@@ -472,5 +487,7 @@ Partial Class rptTendenciaConsumo
     Friend WithEvents cellNoProductivo_SUM As DevExpress.XtraReports.UI.XRTableCell
     Friend WithEvents Tendencia_Positiva As DevExpress.XtraReports.UI.FormattingRule
     Friend WithEvents Tendencia_Negativa As DevExpress.XtraReports.UI.FormattingRule
+    Friend WithEvents Tendencia_Positiva_NoProductiva As DevExpress.XtraReports.UI.FormattingRule
+    Friend WithEvents Tendencia_Negativa_NoProductiva As DevExpress.XtraReports.UI.FormattingRule
     Friend WithEvents pctLogo_Mini As DevExpress.XtraReports.UI.XRPictureBox
 End Class

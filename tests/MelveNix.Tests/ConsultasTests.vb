@@ -211,6 +211,35 @@ Public Class ConsultasTests
             AlPreguntar(lista)
             f.btnVistaPrevia.PerformClick()
             Assert.Equal({"rptTendenciaConsumo"}, lista)
+
+            ' Each change is red when its own spend rose and green otherwise: on the days where the productive and the
+            ' non-productive change go opposite ways (06/12: -100.00 and 122.78), the two coloured figures of the line differ.
+            Dim iOpuestos As Integer = Tabla(f.grdConsumos).Rows.Cast(Of DataRow).Count(Function(x) Not IsDBNull(x("Productivo_Tendencia")) AndAlso Not IsDBNull(x("NoProductivo_Tendencia")) AndAlso (CDbl(x("Productivo_Tendencia")) > 0) <> (CDbl(x("NoProductivo_Tendencia")) > 0))
+            Dim iDistintas As Integer = 0
+            AlAbrirse(Of Form)(Sub(w)
+                                   For Each bmp As Drawing.Bitmap In w.Controls.OfType(Of FlowLayoutPanel).Single.Controls.OfType(Of PictureBox).Select(Function(p) CType(p.Image, Drawing.Bitmap))
+                                       Dim xMin As Integer = Integer.MaxValue, xMax As Integer = -1, cMin As Char = " "c, cMax As Char = " "c
+                                       For y As Integer = 0 To bmp.Height - 1
+                                           Dim bColor As Boolean = False
+                                           For x As Integer = 0 To bmp.Width - 1
+                                               Dim c As Drawing.Color = bmp.GetPixel(x, y)
+                                               Dim t As Char = If(c.R > 180 AndAlso c.G < 90 AndAlso c.B < 90, "R"c, If(c.G > 90 AndAlso c.R < 60 AndAlso c.B < 60, "V"c, " "c))
+                                               If t = " "c Then Continue For
+                                               bColor = True
+                                               If x < xMin Then xMin = x : cMin = t
+                                               If x > xMax Then xMax = x : cMax = t
+                                           Next
+                                           If Not bColor AndAlso xMax >= 0 Then
+                                               If cMin <> cMax Then iDistintas += 1
+                                               xMin = Integer.MaxValue : xMax = -1
+                                           End If
+                                       Next
+                                   Next
+                                   w.DialogResult = DialogResult.OK
+                               End Sub, Function(w) w.Modal AndAlso w IsNot fMainForm)
+            f.btnVistaPrevia.PerformClick()
+            Assert.True(iOpuestos > 0)
+            Assert.Equal(iOpuestos, iDistintas)
         End Using
     End Sub
 
