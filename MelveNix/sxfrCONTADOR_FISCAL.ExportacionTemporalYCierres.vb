@@ -516,7 +516,7 @@ Partial Public Class sxfrCONTADOR_FISCAL
 
             If dt.Rows.Count > 0 Then
 
-                If cmbDispositivos_Fiscales.ItemIndex < 0 Then
+                If cmbDispositivo_Temporal.ItemIndex < 0 Then
                 Else
                     'Modificamos las variables _IDDISPOSITIVO, para pasarlo a los formularios que llamemos..
                     Dim drv As DataRowView = cmbDispositivo_Temporal.GetSelectedDataRow()

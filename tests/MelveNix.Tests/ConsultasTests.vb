@@ -549,6 +549,14 @@ Public Class ConsultasTests
             Dim sCarpeta As String = Directory.GetDirectories(sRuta).Single
             Assert.Equal({"TEMP-Cierres_ES0021000012345678AB_2026-12-01_2026-12-07.xml", "TEMP-Curvas_ES0021000012345678AB_2026-12-01_2026-12-07.xml"},
                          Directory.GetFiles(sCarpeta).Select(Function(n) Path.GetFileName(n)).OrderBy(Function(n) n))
+
+            ' A temporal device chosen while the fiscal combo has none is taken, and the grids of the last query go.
+            f.sbtConsultar_Temporal.PerformClick()
+            Assert.NotNull(f.grdTEMPORAL_Cierre.DataSource)
+            f.cmbDispositivos_Fiscales.EditValue = Nothing
+            f.cmbDispositivo_Temporal.EditValue = Nothing
+            f.cmbDispositivo_Temporal.ItemIndex = 0
+            Assert.Null(f.grdTEMPORAL_Cierre.DataSource)
         End Using
     End Sub
 
