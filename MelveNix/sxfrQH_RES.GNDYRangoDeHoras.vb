@@ -46,14 +46,17 @@ Partial Public Class sxfrQH_RES
                     ' nothing more is requested for this date.
                     If dDesde.Date = Me.dteFecha.DateTime.Date Then
                         Me.ChartControl.BeginInit()
-                        PedirQHDesde(dDesde)
-                        Me.ChartControl.EndInit()
+                        Try
+                            PedirQHDesde(dDesde)
+                        Finally
+                            Me.ChartControl.EndInit()
+                        End Try
                     End If
                 End If
             End If
 
         Catch ex As Exception
-
+            DBG_Excepcion(True, "sxfrQH_RES", "tmrRepedirQH_Tick", , , ex.Message)
         End Try
         tmrRepedirQH.Enabled = True
 

@@ -475,4 +475,25 @@ Public Class EnergiaDiariaTests
             f.Close()
         End Try
     End Sub
+
+    ' Today shown while the server does not answer: the poll's failed request leaves the chart out of its BeginInit,
+    ' goes to the error log, and polling goes on.
+    <Fact>
+    Public Sub SondeoDeHoy_SinServidor_CierraElGraficoYAnotaElError()
+        Dim f = AbrirDia("Contador General", Date.Today.AddDays(-1))
+        Dim iPuerto As Integer = CONEX_PUERTO_CONEXION
+        Try
+            ' Loading today fails too, and says so in a message, answered.
+            CONEX_PUERTO_CONEXION = Sesion.PuertoLibre()
+            AlAbrirse(Of Form)(Sub(d) d.DialogResult = DialogResult.OK, Function(d) d.Modal AndAlso d IsNot fMainForm)
+            f.dteFecha.DateTime = Date.Today
+            GetType(Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.tmrRepedirQH, {EventArgs.Empty})
+            Assert.Equal(0, CInt(GetType(ChartControl).GetField("_initCount", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Grafico(f))))
+            Assert.Contains("sxfrQH_RES.tmrRepedirQH_Tick", File.ReadAllText(sPathLOG_DEBUG_ERROR))
+            Assert.True(f.tmrRepedirQH.Enabled)
+        Finally
+            CONEX_PUERTO_CONEXION = iPuerto
+            f.Close()
+        End Try
+    End Sub
 End Class
